@@ -1,0 +1,6 @@
+''' <summary>
+''' Buttons are Protected WithEvents, so a derived toolbar handles their clicks.
+''' </summary>
+Public Class ucToolbar
+
+End Class
