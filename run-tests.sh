@@ -1,0 +1,28 @@
+#!/usr/bin/env bash
+# Installs what is missing from Debian's packages, starts the SQL Server stand-in, builds every
+# part and runs the tests under Mono and Xvfb. Ends with the line "N passed, N failed".
+set -euo pipefail
+cd "$(dirname "$0")"
+need=()
+for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth mariadb-server; do
+  dpkg -s "$p" >/dev/null 2>&1 || need+=("$p")
+done
+if [ ${#need[@]} -gt 0 ]; then
+  apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
+fi
+[ -f stubs/SqlServer/start.sh ] && bash stubs/SqlServer/start.sh
+dotnet build DorneVex.sln -nologo -v q
+runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/nunit.consolerunner/3.16.3/tools/nunit3-console.exe"
+export MONO_IOMAP=all
+set +e
+xvfb-run -a -s "-screen 0 1024x768x24" mono "$runner" bin/DorneVex.Tests/DorneVex.Tests.dll \
+  --noresult --workers=1 > /tmp/dornevex-tests.log 2>&1
+rc=$?
+set -e
+grep -E "^\s*(Test Count|Overall result)|^[0-9]+\) " /tmp/dornevex-tests.log || tail -40 /tmp/dornevex-tests.log
+summary=$(grep -m1 "Test Count:" /tmp/dornevex-tests.log || true)
+passed=$(echo "$summary" | sed -n 's/.*Passed: \([0-9]*\).*/\1/p')
+failed=$(echo "$summary" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p')
+echo "${passed:-0} passed, ${failed:-0} failed"
+[ "$rc" -eq 0 ] && [ -n "$passed" ]
