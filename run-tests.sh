@@ -17,7 +17,7 @@ runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export MONO_IOMAP=all
 set +e
 xvfb-run -a -s "-screen 0 1024x768x24" mono "$runner" bin/DorneVex.Tests/DorneVex.Tests.dll \
-  --noresult --workers=1 > /tmp/dornevex-tests.log 2>&1
+  --noresult --inprocess --workers=1 > /tmp/dornevex-tests.log 2>&1
 rc=$?
 set -e
 grep -E "^\s*(Test Count|Overall result)|^[0-9]+\) " /tmp/dornevex-tests.log || tail -40 /tmp/dornevex-tests.log

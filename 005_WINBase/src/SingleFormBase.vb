@@ -23,10 +23,10 @@ Partial Public Class SingleFormBase
     ''' <summary>
     ''' The enum value is used as an index into PanelBar.Controls, so ButtonType values must follow
     ''' the designer's Add order. Call this before Load, because InitToolBar places only the buttons
-    ''' that are still visible then.
+    ''' that are still visible then. A value past the toolbar names no button here and is ignored.
     ''' </summary>
     Protected Sub InitButtonHide(ByVal type As ButtonType)
-        PanelBar.Controls.Item(type).Visible = False
+        If type < PanelBar.Controls.Count Then PanelBar.Controls.Item(type).Visible = False
     End Sub
 
     ''' <summary>

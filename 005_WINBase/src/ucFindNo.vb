@@ -42,7 +42,8 @@ Public Class ucFindNo
 
 #Region "事件申明區塊"
 
-    Friend Event Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    ' Public Shadows, so Handles x.Click in other assemblies binds here and hears the picture box.
+    Public Shadows Event Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
     Private Sub ucFindNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click

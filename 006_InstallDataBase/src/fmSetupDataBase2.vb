@@ -17,17 +17,17 @@ Public Class fmSetupDataBase2
 		For Each Temparg As String In Args
 			' Look for the "=" character. 
 			Index = Temparg.IndexOf("=")
-			' Text after the first character up to "=" is the key, the rest the value, both
-			' lowercased: "/restore=yes" gives "restore" and "yes". An argument with no "="
-			' throws, and a repeated key throws in Add.
+			' Text after the first character up to "=" is the key (lowercased), the rest the value,
+			' which keeps its case (a folder path): "/restore=yes" gives "restore" and "yes". An
+			' argument with no "=" throws, and a repeated key throws in Add.
 			Key = Temparg.Substring(1, Index - 1).ToLower()
-			Value = Temparg.Substring(Index + 1).ToLower()
+			Value = Temparg.Substring(Index + 1)
 			' add key/value pair to hash table. 
 			CmdArgs.Add(Key, Value)
 		Next
 
 		If CmdArgs.ContainsKey("restore") Then
-			If CmdArgs.Item("restore").ToString() = "yes" Then
+			If CmdArgs.Item("restore").ToString().ToLower() = "yes" Then
 				isInstallDB = True
 			Else
 				isInstallDB = False
@@ -86,7 +86,7 @@ Public Class fmSetupDataBase2
 
 		Dim sqlFileReader As StreamReader
 		Dim SqlFileWriter As StreamWriter
-		Dim tmpFileName As String = Application.StartupPath & "\" & sourceData_FILE
+		Dim tmpFileName As String = Path.Combine(Application.StartupPath, sourceData_FILE)
 
 		Try
 			sqlFileReader = New StreamReader(tmpFileName)
@@ -158,8 +158,8 @@ Public Class fmSetupDataBase2
 		End If
 
 		' 清空 script 檔案內容
-		If File.Exists(Application.StartupPath & "\" & sourceData_FILE) Then
-			Dim sqlFileWriter As New StreamWriter(Application.StartupPath & "\" & sourceData_FILE)
+		If File.Exists(Path.Combine(Application.StartupPath, sourceData_FILE)) Then
+			Dim sqlFileWriter As New StreamWriter(Path.Combine(Application.StartupPath, sourceData_FILE))
 			sqlFileWriter.Write("")
 			sqlFileWriter.Close()
 		End If
@@ -177,7 +177,7 @@ Public Class fmSetupDataBase2
 
 		' 更新應用程式組態檔
 		Try
-			' strTargetdir is joined with no separator, so it must end in a backslash. Without
+			' strTargetdir is joined with no separator, so it must end in a path separator. Without
 			' a file argument it is Nothing and the bare file name is used.
 			If config.Generate(strTargetdir & config_OutputFile, CONFIG_TAG, connStr) Then
 				result.Append("應用程式組態檔(" & config_OutputFile & ") 編輯 (" _

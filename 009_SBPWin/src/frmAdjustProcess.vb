@@ -18,7 +18,7 @@ Public Class frmAdjustProcess
     Private WithEvents bmMaster As System.Windows.Forms.BindingManagerBase
 
     Dim objAdjustOrder As New AdjustOrder
-    Dim objUti As New Utility
+    Dim objUti As New SBPDAL.Utility
     Dim dsAdjustOrder As DataSet
 
 #Region "自己宣告的函式"

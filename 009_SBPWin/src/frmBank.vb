@@ -6,7 +6,7 @@ Imports WINBase.FunctionControl
 Public Class frmBank
     Inherits WINBase.SingleFormBase
     Private objBank As New Bank
-    Private objUti As New Utility
+    Private objUti As New SBPDAL.Utility
     Private dsBank As DataSet
     Private bmMaster As BindingManagerBase
 

@@ -82,7 +82,7 @@ Public Class frmDeliveryQuery
 
     Private Sub dtBegDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtBegDate.ValueChanged, dtEndDate.ValueChanged, dtBegInvDate.ValueChanged, dtEndInvDate.ValueChanged
         Dim strDate As String
-        Dim objUtility As New Utility
+        Dim objUtility As New SBPDAL.Utility
         ' One handler serves all four pickers. The Select Case matches control names, so renaming
         ' a picker silently stops its text box from updating.
         strDate = objUtility.FormatDateString(sender.text)

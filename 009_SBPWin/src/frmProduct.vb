@@ -12,7 +12,7 @@ Public Class frmProduct
     Inherits SingleFormBase
 
     Private objProduct As New MidaTo.Product
-    Private objUti As New Utility
+    Private objUti As New SBPDAL.Utility
 
     Private dsProducts As DataSet
     Private bmMaster As BindingManagerBase

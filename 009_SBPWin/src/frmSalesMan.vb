@@ -6,7 +6,7 @@ Public Class frmSalesMan
 
 #Region "宣告"
     Private objSalesMan As New SalesMan      '定義Object
-    Private objUti As New Utility
+    Private objUti As New SBPDAL.Utility
     Private dsSalesMan As DataSet
     Private bmMaster As BindingManagerBase
 #End Region

@@ -1,0 +1,30 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports NUnit.Framework
+
+''' <summary>
+''' Before any test, a fresh database DorneVexTest is made on the SQL Server stand-in from the
+''' installer's script, through the installer's own SQLHelper, as the installer's OK button does.
+''' </summary>
+<SetUpFixture>
+Public Class TestDatabase
+
+    Public Const Name As String = "DorneVexTest"
+
+    <OneTimeSetUp>
+    Public Sub CreateDatabase()
+        Dim helper As New InstallDataBase.SQLHelper
+        helper.AuthMode = "2" : helper.LoginUser = "sa" : helper.Password = "sa" : helper.Server = "(local)"
+        Using cn As New SqlConnection(helper.GetConnectionString("master"))
+            cn.Open()
+            Try
+                Call New SqlCommand("DROP DATABASE " & Name, cn).ExecuteNonQuery()
+            Catch ex As SqlException
+                ' not there yet
+            End Try
+        End Using
+        InstallDataBase.sqlScript.sqlString = File.ReadAllText(Path.Combine(TestContext.CurrentContext.TestDirectory, "DorneVex.sql"))
+        Assert.IsTrue(helper.AppendData(Name, "DorneVex.sql"), "the database script runs")
+    End Sub
+
+End Class
