@@ -20,7 +20,7 @@ Partial Class frmQuotation
     Friend WithEvents dtDeliveryDate As System.Windows.Forms.DateTimePicker
     Friend WithEvents cboDeliveryAddress As System.Windows.Forms.ComboBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents copQuotationNo As DorleBex.ucFindNo
+    Friend WithEvents copQuotationNo As WINBase.ucFindNo
     Friend WithEvents dUnit As System.Windows.Forms.DataGridTextBoxColumn
     Friend WithEvents dNotes As System.Windows.Forms.DataGridTextBoxColumn
     Friend WithEvents dDiscountRate As System.Windows.Forms.DataGridTextBoxColumn
@@ -87,7 +87,7 @@ Partial Class frmQuotation
         Me.txNotes = New System.Windows.Forms.TextBox
         Me.txDeliveryAddress = New System.Windows.Forms.TextBox
         Me.txQuotationDate = New System.Windows.Forms.TextBox
-        Me.copQuotationNo = New DorleBex.ucFindNo
+        Me.copQuotationNo = New WINBase.ucFindNo
         Me.txValidPeriod = New System.Windows.Forms.TextBox
         Me.txDeliveryDate = New System.Windows.Forms.TextBox
         Me.txPayMode = New System.Windows.Forms.TextBox

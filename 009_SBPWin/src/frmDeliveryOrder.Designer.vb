@@ -100,7 +100,7 @@ Partial Class frmDeliveryOrder
         Me.txDeliveryAddress = New System.Windows.Forms.TextBox()
         Me.cboInvType = New System.Windows.Forms.ComboBox()
         Me.cboDeliveryNotes = New System.Windows.Forms.ComboBox()
-        Me.copDeliveryID = New SBPWin.ucFindNo()
+        Me.copDeliveryID = New WINBase.ucFindNo()
         Me.txInvoiceDate = New System.Windows.Forms.TextBox()
         Me.txDeliveryDate = New System.Windows.Forms.TextBox()
         Me.cboDeliveryAddress = New System.Windows.Forms.ComboBox()

@@ -40,7 +40,7 @@ Partial Class frmProduct
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents cboID As System.Windows.Forms.ComboBox
-    Friend WithEvents butFindNo As SBPWin.ucFindNo
+    Friend WithEvents butFindNo As WINBase.ucFindNo
     Friend WithEvents txHProductID As System.Windows.Forms.TextBox
     Friend WithEvents txHItemSpec As System.Windows.Forms.TextBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
@@ -60,7 +60,7 @@ Partial Class frmProduct
         Me.lbHItemSpec = New System.Windows.Forms.Label
         Me.txHProductID = New System.Windows.Forms.TextBox
         Me.txHItemSpec = New System.Windows.Forms.TextBox
-        Me.butFindNo = New SBPWin.ucFindNo
+        Me.butFindNo = New WINBase.ucFindNo
         Me.txNotes = New System.Windows.Forms.TextBox
         Me.Label9 = New System.Windows.Forms.Label
         Me.txUnit = New System.Windows.Forms.TextBox

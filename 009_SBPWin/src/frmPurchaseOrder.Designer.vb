@@ -92,7 +92,7 @@ Partial Class frmPurchaseOrder
         Me.dPurchaseAmount = New System.Windows.Forms.DataGridTextBoxColumn
         Me.dNotes = New System.Windows.Forms.DataGridTextBoxColumn
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.copPurchaseID = New SBPWin.ucFindNo
+        Me.copPurchaseID = New WINBase.ucFindNo
         Me.txPurchaseDate = New System.Windows.Forms.TextBox
         Me.txInvoiceDate = New System.Windows.Forms.TextBox
         Me.txEmployeeID = New System.Windows.Forms.TextBox

@@ -43,7 +43,7 @@ Partial Class frmSalesMan
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.butFindNo = New SBPWin.ucFindNo
+        Me.butFindNo = New WINBase.ucFindNo
         Me.txEMail = New System.Windows.Forms.TextBox
         Me.txContactAddress = New System.Windows.Forms.TextBox
         Me.txMobilePhone = New System.Windows.Forms.TextBox

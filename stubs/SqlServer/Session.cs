@@ -402,7 +402,10 @@ public sealed partial class Session
     {
         if (f.TableVars.Count > 0)
             flat = flat.Select(t => t.Kind == K.Var && f.TableVars.Contains(t.Text.ToLowerInvariant()) ? new Tok { Kind = K.Ident, Text = "#tv_" + t.Text.Substring(1).ToLowerInvariant(), Sp = t.Sp } : t).ToList();
-        var tree = TSql.Translate(TSql.Tree(flat, 0, flat.Count), f.StringVars);
+        var sv = f.StringVars;
+        if (flat.Any(t => t.IsSym("+"))) sv.UnionWith(StringColumns());
+        var tree = TSql.Translate(TSql.Tree(flat, 0, flat.Count), sv);
+        if (flat.Count > 0 && flat[0].U is "CREATE" or "ALTER" or "DROP") lock (StringCols) StringCols.Remove(Db.ToLowerInvariant());
         tree = TSql.Ddl(Rewrite(tree));
         if (tree.Count > 3 && tree[0].Is("CREATE") && tree[1].Is("TEMPORARY")) Tmp.Add(tree[3].Text);
         var cmd = new MySqlCommand(TSql.Render(tree), _my) { CommandTimeout = 0 };
@@ -466,6 +469,26 @@ public sealed partial class Session
                 bool dbs = o[i + 2].Is("databases");
                 o.RemoveRange(i, 3); o.InsertRange(i, TSql.Lex(dbs ? "master.sysdatabases" : "sysobjects")); o[i].Sp = t.Sp;
             }
+        }
+    }
+
+    static readonly Dictionary<string, HashSet<string>> StringCols = new();
+
+    /// <summary>Columns of the current database that are character columns in every table that has them.</summary>
+    HashSet<string> StringColumns()
+    {
+        lock (StringCols)
+        {
+            if (StringCols.TryGetValue(Db.ToLowerInvariant(), out var set)) return set;
+            var kinds = new Dictionary<string, bool>();
+            using (var c = new MySqlCommand("SELECT column_name, data_type FROM information_schema.columns WHERE table_schema = DATABASE()", _my))
+            using (var rd = c.ExecuteReader())
+                while (rd.Read())
+                {
+                    string n = rd.GetString(0).ToLowerInvariant(); bool str = rd.GetString(1).ToLowerInvariant() is "varchar" or "char" or "text" or "longtext" or "mediumtext" or "tinytext";
+                    kinds[n] = kinds.TryGetValue(n, out var k) ? k && str : str;
+                }
+            return StringCols[Db.ToLowerInvariant()] = kinds.Where(k => k.Value).Select(k => k.Key).ToHashSet();
         }
     }
 

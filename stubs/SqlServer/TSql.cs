@@ -106,7 +106,8 @@ public static class TSql
     static readonly HashSet<string> ExprStop = new(StringComparer.OrdinalIgnoreCase) { "AS", "FROM", "WHERE", "AND", "OR", "NOT", "THEN", "ELSE", "WHEN", "END", "ON", "SET", "SELECT", "BY", "LIKE", "IN", "IS", "BETWEEN", "CASE", "VALUES", "INTO", "ORDER", "GROUP", "HAVING", "UNION" };
     static readonly HashSet<string> StrFuncs = new(StringComparer.OrdinalIgnoreCase) { "LEFT", "RIGHT", "SUBSTRING", "LTRIM", "RTRIM", "UPPER", "LOWER", "REPLACE", "DATE_FORMAT", "CHAR", "NCHAR", "SPACE", "CONCAT", "REPEAT", "TRIM" };
 
-    /// <summary>Rewrites one statement (a token tree) into MariaDB SQL. stringVars: @names declared as character types.</summary>
+    /// <summary>Rewrites one statement (a token tree) into MariaDB SQL. stringVars: @names declared as character types
+    /// and names of character columns.</summary>
     public static List<Tok> Translate(List<Tok> seq, ISet<string> stringVars)
     {
         var o = new List<Tok>();
@@ -304,7 +305,7 @@ public static class TSql
         }
     }
 
-    /// <summary>a + b where either side is a string → CONCAT(a, b).</summary>
+    /// <summary>a + b where either side is a string (literal, string function, character @variable or column) → CONCAT(a, b).</summary>
     static void Concat(List<Tok> o, ISet<string> sv)
     {
         int start = 0;
@@ -318,7 +319,7 @@ public static class TSql
             {
                 var parts = new List<List<Tok>> { new() };
                 foreach (var t in run) { if (t.IsSym("+")) parts.Add(new()); else parts[^1].Add(t); }
-                bool stringy = parts.Any(p => p.Count > 0 && (p[0].Kind == K.Str && p.Count == 1 || p[0].Kind == K.Var && p.Count == 1 && sv.Contains(p[0].Text.ToLowerInvariant())
+                bool stringy = parts.Any(p => p.Count > 0 && (p[0].Kind == K.Str && p.Count == 1 || p[0].Kind is K.Var or K.Word or K.Ident && (p.Count == 1 || p.Count == 3 && p[1].IsSym(".")) && sv.Contains(p[^1].Text.ToLowerInvariant())
                                    || p.Count == 2 && p[0].Kind == K.Word && StrFuncs.Contains(p[0].Text) && p[1].Kind == K.Group
                                    || p.Count == 2 && p[0].Is("CAST") && p[1].Items.Any(x => x.Is("CHAR") || x.Text.StartsWith("CHAR(", StringComparison.OrdinalIgnoreCase))));
                 if (stringy && parts.All(p => p.Count > 0))
