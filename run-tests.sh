@@ -4,7 +4,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 need=()
-for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth mariadb-server; do
+for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth mariadb-server fonts-urw-base35 fonts-arphic-uming; do
   dpkg -s "$p" >/dev/null 2>&1 || need+=("$p")
 done
 if [ ${#need[@]} -gt 0 ]; then
@@ -14,14 +14,15 @@ fi
 [ -f stubs/SqlServer/start.sh ] && bash stubs/SqlServer/start.sh
 dotnet build DorneVex.sln -nologo -v q
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/nunit.consolerunner/3.16.3/tools/nunit3-console.exe"
-export MONO_IOMAP=all
+export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/fonts.conf"
+log=$(mktemp)
 set +e
 xvfb-run -a -s "-screen 0 1024x768x24" mono "$runner" bin/DorneVex.Tests/DorneVex.Tests.dll \
-  --noresult --inprocess --workers=1 > /tmp/dornevex-tests.log 2>&1
+  --noresult --inprocess --workers=1 > "$log" 2>&1
 rc=$?
 set -e
-grep -E "^\s*(Test Count|Overall result)|^[0-9]+\) " /tmp/dornevex-tests.log || tail -40 /tmp/dornevex-tests.log
-summary=$(grep -m1 "Test Count:" /tmp/dornevex-tests.log || true)
+sed -n "/^Errors, Failures/,/^Run Settings/p" "$log" | head -60
+summary=$(grep -m1 "Test Count:" "$log" || true)
 passed=$(echo "$summary" | sed -n 's/.*Passed: \([0-9]*\).*/\1/p')
 failed=$(echo "$summary" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p')
 echo "${passed:-0} passed, ${failed:-0} failed"

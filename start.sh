@@ -3,7 +3,7 @@
 # database DorneVex and writes the program's connection string.
 set -e
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/fonts.conf"
 bash stubs/SqlServer/start.sh
 [ -f bin/jalroNexDorneVex/jalroNex.DorneVex.exe ] || dotnet build DorneVex.sln -nologo -v q
 if ! mariadb -h 127.0.0.1 -P "${DORNEVEX_MYSQL_PORT:-3307}" -u root -e "USE DorneVex" 2>/dev/null; then

@@ -163,6 +163,10 @@ Public Class MainForm
                         newChildForm = New GalbeFen.frmAP280Dlg
                     End If
                     '----Sales Daily Operation-----'
+                Case "DL100"
+                    If Not CheckChildFormExist(GetType(DorleBex.frmQuotation)) Then
+                        newChildForm = New DorleBex.frmQuotation()
+                    End If
                 Case "DL110"
                     If Not CheckChildFormExist(GetType(SBPWin.frmDeliveryOrder)) Then
                         newChildForm = New SBPWin.frmDeliveryOrder()
@@ -307,6 +311,10 @@ Public Class MainForm
                 Case "TL400"
                     If Not CheckChildFormExist(GetType(SBPWin.frmTL400)) Then
                         newChildForm = New SBPWin.frmTL400
+                    End If
+                Case "TL500"
+                    If Not CheckChildFormExist(GetType(SBPWin.frmAutoVouc)) Then
+                        newChildForm = New SBPWin.frmAutoVouc
                     End If
                 Case Else
 
@@ -505,10 +513,10 @@ Public Class MainForm
                         ' The time stamp is written before the backup screen runs, whatever that
                         ' screen's outcome.
                         setPara.UpdateSingleParameter("sysLastBackDB", Now.ToString)
-                        ' {1} is the folder and {0} the time, and "hh" is the 12-hour clock. A
-                        ' backup at 2:05:09 PM ends in "020509.HDB", the same as one at 2:05:09
-                        ' AM.
-                        Dim backupFileName As String = String.Format("{1}\DorneVexSBP{0:yyMMddhhmmss}.HDB", Now, lastBackPath)
+                        ' {1} is the folder, {2} the system's path separator and {0} the time, and
+                        ' "hh" is the 12-hour clock. A backup at 2:05:09 PM ends in "020509.HDB",
+                        ' the same as one at 2:05:09 AM.
+                        Dim backupFileName As String = String.Format("{1}{2}DorneVexSBP{0:yyMMddhhmmss}.HDB", Now, lastBackPath, IO.Path.DirectorySeparatorChar)
                         Dim backupForm As New SBPWin.frmTL300
 
 

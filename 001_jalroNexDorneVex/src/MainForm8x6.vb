@@ -173,6 +173,10 @@ Public Class MainForm8x6
                     End If
 
                     '銷貨管理
+                Case "DL100"
+                    If Not CheckChildFormExist(GetType(DorleBex.frmQuotation)) Then
+                        itemForm = New DorleBex.frmQuotation
+                    End If
                 Case "DL110"
                     If Not CheckChildFormExist(GetType(frmDeliveryOrder)) Then
                         itemForm = New frmDeliveryOrder
@@ -334,6 +338,10 @@ Public Class MainForm8x6
                 Case "TL400"
                     If Not CheckChildFormExist(GetType(frmTL400)) Then
                         itemForm = New frmTL400
+                    End If
+                Case "TL500"
+                    If Not CheckChildFormExist(GetType(frmAutoVouc)) Then
+                        itemForm = New frmAutoVouc
                     End If
             End Select
 

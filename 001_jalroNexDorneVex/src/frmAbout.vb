@@ -8,7 +8,7 @@ Public Class frmAbout
         Text = "關於"
         ClientSize = New Size(360, 120)
         Dim lblAbout As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter}
-        lblAbout.Text = "DorneVex 中小企業進銷存" & vbCrLf & "版本 " & Application.ProductVersion
+        lblAbout.Text = "DorneVex 中小企業進銷存"
         Controls.Add(lblAbout)
     End Sub
 

@@ -203,7 +203,7 @@ Partial Class frmCostProcess
         'nYearBeg
         '
         Me.nYearBeg.Location = New System.Drawing.Point(88, 32)
-        Me.nYearBeg.Maximum = New Decimal(New Integer() {2020, 0, 0, 0})
+        Me.nYearBeg.Maximum = New Decimal(New Integer() {2078, 0, 0, 0})
         Me.nYearBeg.Minimum = New Decimal(New Integer() {1990, 0, 0, 0})
         Me.nYearBeg.Name = "nYearBeg"
         Me.nYearBeg.TabIndex = 0
@@ -262,7 +262,7 @@ Partial Class frmCostProcess
         'nYearEnd
         '
         Me.nYearEnd.Location = New System.Drawing.Point(88, 80)
-        Me.nYearEnd.Maximum = New Decimal(New Integer() {2020, 0, 0, 0})
+        Me.nYearEnd.Maximum = New Decimal(New Integer() {2078, 0, 0, 0})
         Me.nYearEnd.Minimum = New Decimal(New Integer() {1990, 0, 0, 0})
         Me.nYearEnd.Name = "nYearEnd"
         Me.nYearEnd.TabIndex = 2

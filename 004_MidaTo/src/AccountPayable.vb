@@ -419,7 +419,7 @@ Public Class AccountPayable
     ''' </summary>
     Protected Overrides Function RunDeleteData(ByRef inDS As System.Data.DataSet) As Boolean
         ' Deletes from AccountPayableMaster
-
+        Dim suppliers As ArrayList = ChangedSuppliers(inDS)
         '先更新子檔
         Try
             If Not inDS.Tables(DetailTableName).GetChanges Is Nothing Then
@@ -430,6 +430,7 @@ Public Class AccountPayable
             If Not inDS.Tables(MasterTableName).GetChanges Is Nothing Then
                 sdaPayableMaster.Update(inDS, MasterTableName)
             End If
+            UpdateBalances(suppliers)
         Catch sqlEx As SqlClient.SqlException
             SetErrorMsg(sqlEx.Message, sqlEx.Number)
             Return False
@@ -448,7 +449,7 @@ Public Class AccountPayable
     ''' merge the changes.
     ''' </summary>
     Protected Overrides Function RunModifyData(ByRef inDS As System.Data.DataSet) As Boolean
-        Dim dtm As DataTable
+        Dim dtm As DataTable, suppliers As ArrayList = ChangedSuppliers(inDS)
 
         Try
             '先更新母檔
@@ -462,7 +463,7 @@ Public Class AccountPayable
             If Not dtm Is Nothing Then
                 sdaPayableDetail.Update(dtm)
             End If
-
+            UpdateBalances(suppliers)
         Catch sqlEx As SqlClient.SqlException
             SetErrorMsg(sqlEx.Message, sqlEx.Number)
             Return False
@@ -484,6 +485,7 @@ Public Class AccountPayable
         Try
             If Not inDS.Tables(MasterTableName) Is Nothing Then
                 intCount = sdaPayableMaster.Update(inDS.Tables(MasterTableName))
+                UpdateBalances(ChangedSuppliers(inDS))
             End If
             blnResult = intCount > 0
         Catch sqlEx As SqlClient.SqlException
@@ -499,6 +501,7 @@ Public Class AccountPayable
         Dim ec As ErrorCatch
         Dim blnResult As Boolean
         If inDS Is Nothing Then Return False
+        Dim suppliers As ArrayList = ChangedSuppliers(inDS)
         ec = New ErrorCatch
         blnResult = False
 
@@ -515,6 +518,7 @@ Public Class AccountPayable
             If Not inDS.Tables(DetailTableName).GetChanges Is Nothing Then
                 sdaPayableDetail.Update(inDS, DetailTableName)
             End If
+            UpdateBalances(suppliers)
             blnResult = True
 
         Catch sqlEx As SqlClient.SqlException
@@ -525,5 +529,34 @@ Public Class AccountPayable
 
         Return blnResult
     End Function
+
+    ''' <summary>
+    ''' The suppliers of the payments held in inDS (a deleted row by its original value), taken
+    ''' before a write removes deleted rows.
+    ''' </summary>
+    Private Function ChangedSuppliers(ByVal inDS As DataSet) As ArrayList
+        Dim al As New ArrayList, v As Object
+        For Each dr As DataRow In inDS.Tables(MasterTableName).Rows
+            v = dr("SupplierID", If(dr.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current))
+            If Not IsDBNull(v) AndAlso Not al.Contains(v) Then al.Add(v)
+        Next
+        Return al
+    End Function
+
+    ''' <summary>
+    ''' Brings the suppliers' purchases (Paid) and prepaid balance in line with their payments
+    ''' (sp_APBalance).
+    ''' </summary>
+    Private Sub UpdateBalances(ByVal suppliers As ArrayList)
+        Using cn As New SqlConnection(ConnectionString)
+            cn.Open()
+            For Each id As String In suppliers
+                Dim cmd As New SqlCommand("sp_APBalance", cn)
+                cmd.CommandType = CommandType.StoredProcedure
+                cmd.Parameters.Add("@SupplierID", SqlDbType.VarChar, 8).Value = id
+                cmd.ExecuteNonQuery()
+            Next
+        End Using
+    End Sub
 
 End Class

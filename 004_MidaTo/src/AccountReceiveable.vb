@@ -277,6 +277,7 @@ Public Class AccountReceiveable
     cmd.Parameters("@oldReceiveID").SourceVersion = DataRowVersion.Original
     cmd.Parameters("@oldDeliveryID").SourceVersion = DataRowVersion.Original
     sdaReceivableDetail.UpdateCommand = cmd
+    cn.Close()
   End Sub
 
   Private Sub AddMasterParameters(ByVal cmd As SqlCommand)
@@ -381,6 +382,7 @@ Public Class AccountReceiveable
   End Function
 
   Protected Overrides Function RunDeleteData(ByRef inDS As DataSet) As Boolean
+    Dim customers As ArrayList = ChangedCustomers(inDS)
     Try
       ' Detail lines go first, so no detail row is left pointing at a master row that has already
       ' been removed.
@@ -391,6 +393,7 @@ Public Class AccountReceiveable
       If Not inDS.Tables(MasterTableName).GetChanges Is Nothing Then
         sdaReceivableMaster.Update(inDS, MasterTableName)
       End If
+      UpdateBalances(customers)
     Catch exSql As SqlException
       SetErrorMsg(exSql.Message, exSql.Number)
       Return False
@@ -402,6 +405,7 @@ Public Class AccountReceiveable
   End Function
 
   Protected Overrides Function RunModifyData(ByRef inDS As DataSet) As Boolean
+    Dim customers As ArrayList = ChangedCustomers(inDS)
     Try
       ' GetChanges returns a copy holding modified rows only, so added and deleted rows are not
       ' saved here and the rows in inDS stay marked as modified.
@@ -414,6 +418,7 @@ Public Class AccountReceiveable
       If Not dtTarget Is Nothing Then
         sdaReceivableDetail.Update(dtTarget)
       End If
+      UpdateBalances(customers)
     Catch exSql As SqlException
       SetErrorMsg(exSql.Message, exSql.Number)
       Return False
@@ -434,6 +439,7 @@ Public Class AccountReceiveable
       Dim dtMaster As DataTable = inDS.Tables(MasterTableName)
       If Not dtMaster Is Nothing Then
         intCount = sdaReceivableMaster.Update(dtMaster)
+        UpdateBalances(ChangedCustomers(inDS))
       End If
       ' intCount stays 0 when the table is missing, which gives False.
       blnUpdated = (intCount > 0)
@@ -449,7 +455,7 @@ Public Class AccountReceiveable
 
     ' When inDS is Nothing the function reaches its end without a Return and yields False.
     If Not inDS Is Nothing Then
-      Dim blnUpdated As Boolean = False
+      Dim blnUpdated As Boolean = False, customers As ArrayList = ChangedCustomers(inDS)
       Try
         ' The adapters and their write commands come from CreateDataSet, which runs here with the
         ' current filter properties if the adapters are not yet built.
@@ -461,6 +467,7 @@ Public Class AccountReceiveable
         If Not inDS.Tables(DetailTableName).GetChanges Is Nothing Then
           sdaReceivableDetail.Update(inDS, DetailTableName)
         End If
+        UpdateBalances(customers)
         blnUpdated = True
 
       Catch exSql As SqlException
@@ -473,5 +480,33 @@ Public Class AccountReceiveable
 
   End Function
 
+  ''' <summary>
+  ''' The customers of the receipts held in inDS (a deleted row by its original value), taken
+  ''' before a write removes deleted rows.
+  ''' </summary>
+  Private Function ChangedCustomers(ByVal inDS As DataSet) As ArrayList
+    Dim al As New ArrayList, v As Object
+    For Each dr As DataRow In inDS.Tables(MasterTableName).Rows
+      v = dr("CustomerID", If(dr.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current))
+      If Not IsDBNull(v) AndAlso Not al.Contains(v) Then al.Add(v)
+    Next
+    Return al
+  End Function
+
+  ''' <summary>
+  ''' Brings the customers' sales (Received), advance and credit balance in line with their
+  ''' receipts (sp_ARBalance).
+  ''' </summary>
+  Private Sub UpdateBalances(ByVal customers As ArrayList)
+    Using cn As New SqlConnection(ConnectionString)
+      cn.Open()
+      For Each id As String In customers
+        Dim cmd As New SqlCommand("sp_ARBalance", cn)
+        cmd.CommandType = CommandType.StoredProcedure
+        cmd.Parameters.Add("@CustomerID", SqlDbType.VarChar, 8).Value = id
+        cmd.ExecuteNonQuery()
+      Next
+    End Using
+  End Sub
 
 End Class

@@ -288,6 +288,8 @@ Public Class AdjustOrder
                 cmd.ExecuteNonQuery()
             Next
             IssueNo = strID
+            ' Product stock follows the slip, as it follows a purchase saved in PR110/AD110.
+            Call New Product().UpdateLastQTY()
         Catch ex As Exception
             Return ex.Message
         Finally

@@ -316,10 +316,12 @@ Public Class DeliveryOrder
 
     ''' <summary>Deleted lines go before deleted headers.</summary>
     Protected Overrides Function RunDeleteData(ByRef inDS As DataSet) As Boolean
+        Dim keys As ArrayList() = ChangedKeys(inDS)
         Try
             If sdaDeliveryMaster Is Nothing Or sdaDeliveryDetail Is Nothing Then CreateDataSet()
             sdaDeliveryDetail.Update(inDS.Tables(DetailTableName).Select("", "", DataViewRowState.Deleted))
             sdaDeliveryMaster.Update(inDS.Tables(MasterTableName).Select("", "", DataViewRowState.Deleted))
+            UpdateFollowing(keys)
         Catch ex As SqlException
             SetErrorMsg(ex.Message, ex.Number)
             Return False
@@ -337,10 +339,12 @@ Public Class DeliveryOrder
     ''' <summary>Sends the master changes, then the detail changes.</summary>
     Protected Overrides Function UpdateDataSet(ByRef inDS As DataSet) As Boolean
         If inDS Is Nothing Then Return False
+        Dim keys As ArrayList() = ChangedKeys(inDS)
         Try
             If sdaDeliveryMaster Is Nothing Or sdaDeliveryDetail Is Nothing Then CreateDataSet()
             sdaDeliveryMaster.Update(inDS, MasterTableName)
             sdaDeliveryDetail.Update(inDS, DetailTableName)
+            UpdateFollowing(keys)
         Catch ex As SqlException
             SetErrorMsg(ex.Message, ex.Number)
             Return False
@@ -350,4 +354,48 @@ Public Class DeliveryOrder
         End Try
         Return True
     End Function
+
+    ''' <summary>
+    ''' The sales, customers and products of the changed rows (a deleted row by its original
+    ''' values), taken before the write accepts the changes.
+    ''' </summary>
+    Private Function ChangedKeys(ByVal inDS As DataSet) As ArrayList()
+        Dim keys As ArrayList() = {New ArrayList, New ArrayList, New ArrayList}
+        Dim cols As String() = {"DeliveryID", "CustomerID", "ProductID"}
+        For i As Integer = 0 To 2
+            For Each dr As DataRow In inDS.Tables(IIf(i = 2, DetailTableName, MasterTableName)).Rows
+                For Each ver As DataRowVersion In New DataRowVersion() {DataRowVersion.Original, DataRowVersion.Current}
+                    If dr.RowState <> DataRowState.Unchanged AndAlso dr.HasVersion(ver) AndAlso Not IsDBNull(dr(cols(i), ver)) AndAlso Not keys(i).Contains(dr(cols(i), ver)) Then keys(i).Add(dr(cols(i), ver))
+                Next
+            Next
+        Next
+        Return keys
+    End Function
+
+    ''' <summary>
+    ''' What a sale changes elsewhere: its receivable (a return's is negative), the customer's last
+    ''' sale date and credit balance (receivables less received), the product's last sale date and
+    ''' stock (Product.StockTable).
+    ''' </summary>
+    Private Sub UpdateFollowing(ByVal keys As ArrayList())
+        Dim sql As String() = {"UPDATE DeliveryMaster SET AccountReceivable = CASE WHEN DeliveryProperty = '2' THEN -Amount ELSE Amount END WHERE DeliveryID = @ID", _
+            "UPDATE Customer SET LastDeliveryDate = ISNULL((SELECT MAX(DeliveryDate) FROM DeliveryMaster WHERE CustomerID = @ID AND DeliveryProperty = '1'), '1911/01/01'), " & _
+            "CreditBalance = ISNULL((SELECT SUM(AccountReceivable - Received) FROM DeliveryMaster WHERE CustomerID = @ID), 0) WHERE CustomerID = @ID", _
+            "UPDATE Product SET Quantity = @QTY, LastDeliveryDate = (SELECT MAX(DeliveryMaster.DeliveryDate) FROM DeliveryDetail INNER JOIN DeliveryMaster ON DeliveryDetail.DeliveryID = DeliveryMaster.DeliveryID " & _
+            "WHERE DeliveryDetail.ProductID = @ID AND DeliveryMaster.DeliveryProperty = '1') WHERE ProductID = @ID"}
+        Using cnn As New SqlConnection(ConnectionString)
+            cnn.Open()
+            For i As Integer = 0 To 2
+                For Each id As String In keys(i)
+                    Dim cmd As New SqlCommand(sql(i), cnn)
+                    cmd.Parameters.Add("@ID", SqlDbType.VarChar, 20).Value = id
+                    If i = 2 Then
+                        Dim tbl As DataTable = Product.StockTable(ConnectionString, "9999/12/31", id, id, "", "")
+                        cmd.Parameters.Add("@QTY", SqlDbType.Decimal).Value = IIf(tbl.Rows.Count > 0, tbl.Rows(0)("QTY"), 0)
+                    End If
+                    cmd.ExecuteNonQuery()
+                Next
+            Next
+        End Using
+    End Sub
 End Class

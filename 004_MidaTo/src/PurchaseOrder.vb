@@ -307,6 +307,24 @@ Public Class PurchaseOrder
         Return ds
     End Function
 
+    ''' <summary>
+    ''' After a save: what each purchase (kind 1) or return (kind 2) owes the supplier, the
+    ''' suppliers' and products' last purchase dates from the purchases (kind 1), and every
+    ''' product's stock from the documents, as Product.UpdateLastQTY counts it.
+    ''' </summary>
+    Private Sub UpdateLastData()
+        Dim cnn As New SqlConnection(ConnectionString)
+        Try
+            cnn.Open()
+            Call New SqlCommand("UPDATE PurchaseMaster SET AccountPayable = CASE WHEN PurchaseProperty = '2' THEN -Amount ELSE Amount END WHERE PurchaseProperty IN ('1', '2')", cnn).ExecuteNonQuery()
+            Call New SqlCommand("UPDATE Supplier SET LastPurchaseDate = (SELECT MAX(PurchaseDate) FROM PurchaseMaster WHERE PurchaseMaster.SupplierID = Supplier.SupplierID And PurchaseProperty = '1')", cnn).ExecuteNonQuery()
+            Call New SqlCommand("UPDATE Product SET LastPurchaseDate = (SELECT MAX(PurchaseMaster.PurchaseDate) FROM PurchaseDetail INNER JOIN PurchaseMaster ON PurchaseDetail.PurchaseID = PurchaseMaster.PurchaseID WHERE PurchaseDetail.ProductID = Product.ProductID And PurchaseProperty = '1')", cnn).ExecuteNonQuery()
+        Finally
+            cnn.Close()
+        End Try
+        Call New Product().UpdateLastQTY()
+    End Sub
+
     ''' <summary>Saves the master rows only; True when a row was written.</summary>
     Public Function UpdateMaster(ByRef inDS As DataSet) As Boolean
         Try
@@ -330,6 +348,7 @@ Public Class PurchaseOrder
             If sdaPurchaseMaster Is Nothing Or sdaPurchaseDetail Is Nothing Then CreateDataSet()
             sdaPurchaseDetail.Update(inDS.Tables(DetailTableName).Select("", "", DataViewRowState.Deleted))
             sdaPurchaseMaster.Update(inDS.Tables(MasterTableName).Select("", "", DataViewRowState.Deleted))
+            UpdateLastData()
         Catch ex As SqlException
             SetErrorMsg(ex.Message, ex.Number)
             Return False
@@ -351,6 +370,7 @@ Public Class PurchaseOrder
             If sdaPurchaseMaster Is Nothing Or sdaPurchaseDetail Is Nothing Then CreateDataSet()
             sdaPurchaseMaster.Update(inDS, MasterTableName)
             sdaPurchaseDetail.Update(inDS, DetailTableName)
+            UpdateLastData()
         Catch ex As SqlException
             SetErrorMsg(ex.Message, ex.Number)
             Return False

@@ -154,10 +154,10 @@ Public Class DBBase
         Try
             If TestConnectSQLServer() Then
                 haveBrowerFile = sqlHelper.BackupDataBase(DATABASE, r, useP, dbPwd)
-                frmWait.Hide()
+                HideWait()
             End If
         Catch ex As Exception
-            thShowWaitToBackup.Abort()
+            HideWait()
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End Try
@@ -169,6 +169,19 @@ Public Class DBBase
         thShowWaitToBackup.Abort()
         Me.Focus()
 
+    End Sub
+
+    ''' <summary>
+    ''' Closes the wait window on its own thread once it is up (a Hide from this thread deadlocks
+    ''' under Mono, and a fast backup may end before the window exists); the message boxes after it
+    ''' then have no owner.
+    ''' </summary>
+    Private Sub HideWait()
+        Do While frmWait Is Nothing OrElse Not frmWait.IsHandleCreated
+            Thread.Sleep(20)
+        Loop
+        frmWait.Invoke(New MethodInvoker(AddressOf frmWait.Close))
+        frmWait = Nothing
     End Sub
 
     Private Sub ShowWaitToBackup()
@@ -218,9 +231,9 @@ Public Class DBBase
             If TestConnectSQLServer() Then
                 rtn = sqlHelper.RestoreDataBase(DATABASE, r, useP, dbPwd)
             End If
-            frmWait.Hide()
+            HideWait()
         Catch ex As Exception
-            thShowWaitToBackup.Abort()
+            HideWait()
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End Try

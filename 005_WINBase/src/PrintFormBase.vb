@@ -37,6 +37,15 @@ Public Class PrintFormBase
         Me.Controls.Add(Me.bnCancel)
     End Sub
 
+    Private Sub PrintFormBase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' A dialog whose designer sets a smaller ClientSize but not the buttons (frmSY110Dlg) gets
+        ' them back inside, at the bottom.
+        If bnOK.Bottom > ClientSize.Height Then
+            bnOK.Top = ClientSize.Height - bnOK.Height - 8
+            bnCancel.Top = bnOK.Top
+        End If
+    End Sub
+
     Private Sub bnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click
         RaiseEvent PrintOK_Click(Me, e)
     End Sub

@@ -282,8 +282,14 @@ Partial Public Class SingleFormBase
     Private Sub bnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnAdd.Click
         Try
             BMaster.EndCurrentEdit()
+            ' Mono's DataGrid focuses its cell editor when the position moves and commits the
+            ' half-filled new row when the focus leaves it, so grids are off while it is added.
+            Dim grids As List(Of Control) = DisableGrids(Me, New List(Of Control))
             BMaster.AddNew()
             RunAfterAdd()
+            For Each grid As Control In grids
+                grid.Enabled = True
+            Next
             SetStatusBarText("資料新增中...")
             actionMode = FormActionMode.Adding
             controlMode = FormControlMode.Open
@@ -308,7 +314,9 @@ Partial Public Class SingleFormBase
                 ' The position is kept so that after a failed save, RejectChanges restores the
                 ' removed row and the cursor returns to it.
                 Dim PositionNumber As Integer = BMaster.Position
+                ResetGrids(Me, True)
                 BMaster.RemoveAt(BMaster.Position)
+                ResetGrids(Me, False)
                 If UpdateToDataBase() Then
                     SetStatusBarText("刪除資料完成")
                     actionMode = FormActionMode.Brows
@@ -335,8 +343,10 @@ Partial Public Class SingleFormBase
             DataObject.UpdateData(CurrDataSet)
         Else
             actionMode = FormActionMode.Cancel
+            ResetGrids(Me, True)
             BMaster.CancelCurrentEdit()
             CurrDataSet.RejectChanges()
+            ResetGrids(Me, False)
         End If
         controlMode = FormControlMode.Close
         RunControlEnabled()
@@ -488,6 +498,10 @@ Partial Public Class SingleFormBase
         ' BMaster is WithEvents, so this assignment also hooks PositionChanged on the new manager.
         ' Until this runs, BMaster is Nothing and most button handlers cannot be used.
         BMaster = Me.BindingContext.Item(CurrDataSet, MasterTable)
+        For Each b As Binding In MasterBindings(Me, New List(Of Binding))
+            RemoveHandler b.Parse, AddressOf Binding_Parse
+            AddHandler b.Parse, AddressOf Binding_Parse
+        Next
         actionMode = FormActionMode.Brows
     End Sub
 #End Region
@@ -522,6 +536,40 @@ Partial Public Class SingleFormBase
 #End Region
 
 #Region " * Grid Format "
+    ''' <summary>Disables the enabled DataGrids under parent and adds them to changed.</summary>
+    Private Function DisableGrids(ByVal parent As Control, ByVal changed As List(Of Control)) As List(Of Control)
+        For Each ctl As Control In parent.Controls
+            If Not TypeOf ctl Is DataGrid Then
+                DisableGrids(ctl, changed)
+            ElseIf ctl.Enabled Then
+                ctl.Enabled = False
+                changed.Add(ctl)
+            End If
+        Next
+        Return changed
+    End Function
+
+    ''' <summary>
+    ''' Mono's DataGrid fails on (and then stops following the position) when the row of its
+    ''' current cell goes, so its binding is renewed before a row is removed (rebind) and its
+    ''' current row set from the position afterwards.
+    ''' </summary>
+    Private Sub ResetGrids(ByVal parent As Control, ByVal rebind As Boolean)
+        For Each ctl As Control In parent.Controls
+            If Not TypeOf ctl Is DataGrid Then
+                ResetGrids(ctl, rebind)
+            ElseIf CType(ctl, DataGrid).DataSource IsNot Nothing Then
+                With CType(ctl, DataGrid)
+                    If rebind Then
+                        .SetDataBinding(.DataSource, .DataMember)
+                    ElseIf .BindingContext(.DataSource, .DataMember).Position >= 0 Then
+                        .CurrentRowIndex = .BindingContext(.DataSource, .DataMember).Position
+                    End If
+                End With
+            End If
+        Next
+    End Sub
+
     Protected Sub SetGridUIFormat(ByRef grid As System.Windows.Forms.DataGrid)
         grid.AlternatingBackColor = Color.Lavender
         grid.BackColor = Color.WhiteSmoke
@@ -585,6 +633,7 @@ Partial Public Class SingleFormBase
         Try
             ' EndCurrentEdit commits the bound controls into the row first. A missing required
             ' value surfaces here as NoNullAllowedException.
+            WriteBoundText(Me)
             BMaster.EndCurrentEdit()
             ' Without pending changes nothing is sent to DataObject, and the result counts as
             ' success.
@@ -613,11 +662,57 @@ Partial Public Class SingleFormBase
     End Function
 
     ''' <summary>
+    ''' Mono's Binding writes a box's text to the row only when the box is validated, not on
+    ''' EndCurrentEdit as .NET does, so text the code put into a box would be lost; the master's
+    ''' boxes whose text differs from their row are written here.
+    ''' </summary>
+    Private Sub WriteBoundText(ByVal parent As Control)
+        For Each b As Binding In MasterBindings(parent, New List(Of Binding))
+            If BMaster.Position < 0 OrElse Not TypeOf BMaster.Current Is DataRowView Then Exit Sub
+            Dim v As Object = CType(BMaster.Current, DataRowView)(b.BindingMemberInfo.BindingField)
+            If b.Control.Text <> IIf(IsDBNull(v), "", v.ToString) Then b.WriteValue()
+        Next
+    End Sub
+
+    Private Function MasterBindings(ByVal parent As Control, ByVal found As List(Of Binding)) As List(Of Binding)
+        For Each ctl As Control In parent.Controls
+            MasterBindings(ctl, found)
+            For Each b As Binding In ctl.DataBindings
+                If b.BindingManagerBase Is BMaster AndAlso TypeOf ctl Is TextBoxBase Then found.Add(b)
+            Next
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' Mono's Binding writes an empty box back as "" where .NET leaves an untouched DBNull, so an
+    ''' empty required column would pass; "" over DBNull stays DBNull.
+    ''' </summary>
+    Private Sub Binding_Parse(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        Dim b As Binding = CType(sender, Binding)
+        If "".Equals(e.Value) AndAlso b.BindingManagerBase.Position >= 0 AndAlso TypeOf b.BindingManagerBase.Current Is DataRowView Then
+            If IsDBNull(CType(b.BindingManagerBase.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then e.Value = DBNull.Value
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Returns True only when navigation may go ahead: no changes, a successful save, or a discard.
     ''' Cancel or a failed save returns False and leaves the position alone.
     ''' </summary>
     Private Function ChangeConfirm() As Boolean
         BMaster.EndCurrentEdit()
+        ' Mono's Binding writes a control's value back when it loses focus even if unchanged, which
+        ' marks its row Modified; rows equal to their original values are taken as unchanged.
+        For Each dt As DataTable In CurrDataSet.Tables
+            For Each dr As DataRow In dt.Rows
+                If dr.RowState <> DataRowState.Modified Then Continue For
+                Dim blnSame As Boolean = True
+                For Each dc As DataColumn In dt.Columns
+                    blnSame = blnSame AndAlso dr(dc).Equals(dr(dc, DataRowVersion.Original))
+                Next
+                If blnSame Then dr.AcceptChanges()
+            Next
+        Next
         If Not CurrDataSet.HasChanges() Then Return True
         Select Case MessageBox.Show("目前資料已經改變, 是否先儲存異動資料?", "訊息", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Case DialogResult.Yes

@@ -571,6 +571,7 @@ INSERT INTO Programs (ProgramID, ProgramName) VALUES ('AP220', N'付款對帳單
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('AP230', N'應付帳款統計表')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('AP240', N'廠商預付款統計表')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('AP280', N'應付帳款總表')
+INSERT INTO Programs (ProgramID, ProgramName) VALUES ('DL100', N'報價單維護')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('DL110', N'銷貨單維護')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('DL200', N'列印銷貨單')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('DL210', N'銷貨簿')
@@ -601,6 +602,7 @@ INSERT INTO Programs (ProgramID, ProgramName) VALUES ('TL200', N'資料檢查')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('TL300', N'資料備份')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('TL301', N'資料還原')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('TL400', N'電子商務大師轉檔')
+INSERT INTO Programs (ProgramID, ProgramName) VALUES ('TL500', N'轉開會計傳票')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('SY110', N'使用者資料維護')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('SY118', N'程式模組維護')
 INSERT INTO Programs (ProgramID, ProgramName) VALUES ('SY130', N'使用者權限設定')
@@ -634,4 +636,236 @@ INSERT INTO SetIndustry (IndustryID, IndustryName) VALUES ('05', N'營造業')
 INSERT INTO SetIndustry (IndustryID, IndustryName) VALUES ('06', N'資訊業')
 INSERT INTO SetIndustry (IndustryID, IndustryName) VALUES ('07', N'餐飲業')
 INSERT INTO SetIndustry (IndustryID, IndustryName) VALUES ('99', N'其他')
+GO
+-- ==== Costing (CS100, 002 CostProcess), cost reports (CS210-CS240, AD100) and quotations ====
+-- Every stock movement line: QTY and its stock value signed (+ in, - out). Purchases '1' add
+-- their amount, returns '2' take it off; stock-count slips '4' carry the cost CS100 gave them
+-- (MAvgCost/YAvgCost), or their own amount while not yet costed; sales '1' take off the cost
+-- CS100 wrote to them, sales returns '2' add it back. Amount: the line's money amount.
+CREATE VIEW vwCostMove AS
+SELECT PurchaseDetail.ProductID, PurchaseMaster.PurchaseDate AS MoveDate, 'P' AS DocKind,
+	PurchaseMaster.PurchaseProperty AS Property, PurchaseDetail.PurchaseID AS DocID, PurchaseDetail.SEQ,
+	CASE WHEN PurchaseMaster.PurchaseProperty = '2' THEN -PurchaseDetail.PurchaseQuantity ELSE PurchaseDetail.PurchaseQuantity END AS QTY,
+	PurchaseDetail.PurchaseAmount AS Amount,
+	CASE PurchaseMaster.PurchaseProperty WHEN '2' THEN -PurchaseDetail.PurchaseAmount
+		WHEN '4' THEN CASE WHEN PurchaseDetail.MAvgCost = 0 THEN PurchaseDetail.PurchaseAmount ELSE PurchaseDetail.MAvgCost END
+		ELSE PurchaseDetail.PurchaseAmount END AS MAmt,
+	CASE PurchaseMaster.PurchaseProperty WHEN '2' THEN -PurchaseDetail.PurchaseAmount
+		WHEN '4' THEN CASE WHEN PurchaseDetail.YAvgCost = 0 THEN PurchaseDetail.PurchaseAmount ELSE PurchaseDetail.YAvgCost END
+		ELSE PurchaseDetail.PurchaseAmount END AS YAmt
+FROM PurchaseDetail INNER JOIN PurchaseMaster ON PurchaseDetail.PurchaseID = PurchaseMaster.PurchaseID
+UNION ALL
+SELECT DeliveryDetail.ProductID, DeliveryMaster.DeliveryDate, 'D', DeliveryMaster.DeliveryProperty,
+	DeliveryDetail.DeliveryID, DeliveryDetail.SEQ,
+	CASE WHEN DeliveryMaster.DeliveryProperty = '2' THEN DeliveryDetail.SalesQuantity ELSE -DeliveryDetail.SalesQuantity END,
+	DeliveryDetail.SalesAmount,
+	CASE WHEN DeliveryMaster.DeliveryProperty = '2' THEN DeliveryDetail.MAvgCost ELSE -DeliveryDetail.MAvgCost END,
+	CASE WHEN DeliveryMaster.DeliveryProperty = '2' THEN DeliveryDetail.YAvgCost ELSE -DeliveryDetail.YAvgCost END
+FROM DeliveryDetail INNER JOIN DeliveryMaster ON DeliveryDetail.DeliveryID = DeliveryMaster.DeliveryID
+GO
+-- The products with any movement in the period.
+CREATE PROCEDURE sp_CostAllProduct
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20)
+AS
+SELECT DISTINCT ProductID FROM vwCostMove
+WHERE MoveDate >= @BegDate AND MoveDate <= @EndDate AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+ORDER BY ProductID
+GO
+-- Opening stock: quantity and value (monthly and yearly chain) of everything before @BegDate,
+-- so that the last period's closing value opens this one.
+CREATE PROCEDURE sp_CostBegin
+	@BegDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20)
+AS
+SELECT ProductID, SUM(QTY) AS BegQTY, SUM(MAmt) AS MAvgCost, SUM(YAmt) AS YAvgCost FROM vwCostMove
+WHERE MoveDate < @BegDate AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+GROUP BY ProductID ORDER BY ProductID
+GO
+-- The period's purchases less returns (@IsFirst = 1), or with its costed stock-count slips (0).
+CREATE PROCEDURE sp_CostPurchaseAvg
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20),
+	@IsFirst bit, @CurrAvgCost varchar(10)
+AS
+SELECT ProductID, SUM(QTY) AS PurQTY, SUM(MAmt) AS MAvgCost, SUM(YAmt) AS YAvgCost FROM vwCostMove
+WHERE DocKind = 'P' AND (Property < '4' OR @IsFirst = 0) AND MoveDate >= @BegDate AND MoveDate <= @EndDate
+	AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+GROUP BY ProductID ORDER BY ProductID
+GO
+-- The period's stock-count slip lines, quantity signed.
+CREATE PROCEDURE sp_CostAdjust
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20)
+AS
+SELECT ProductID, DocID AS PurchaseID, SEQ, QTY AS PurchaseQuantity FROM vwCostMove
+WHERE DocKind = 'P' AND Property = '4' AND MoveDate >= @BegDate AND MoveDate <= @EndDate
+	AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+ORDER BY ProductID, DocID, SEQ
+GO
+-- Costs a stock-count slip line at the period average, then totals its slip again.
+CREATE PROCEDURE sp_CostUpDateAdjustCost
+	@PurchaseID varchar(10), @SEQ int, @PurchaseAmount decimal(18,6), @PurchaseUnitPrice decimal(18,6), @CurrAvgCost varchar(10)
+AS
+IF @CurrAvgCost = 'YAvgCost'
+	UPDATE PurchaseDetail SET YAvgCost = ROUND(@PurchaseAmount, 2), PurchaseAmount = ROUND(@PurchaseAmount, 0),
+		PurchaseUnitPrice = ROUND(@PurchaseUnitPrice, 2) WHERE PurchaseID = @PurchaseID AND SEQ = @SEQ
+ELSE
+	UPDATE PurchaseDetail SET MAvgCost = ROUND(@PurchaseAmount, 2), PurchaseAmount = ROUND(@PurchaseAmount, 0),
+		PurchaseUnitPrice = ROUND(@PurchaseUnitPrice, 2) WHERE PurchaseID = @PurchaseID AND SEQ = @SEQ
+UPDATE PurchaseMaster SET SubTotal = (SELECT SUM(PurchaseAmount) FROM PurchaseDetail WHERE PurchaseID = @PurchaseID),
+	Amount = (SELECT SUM(PurchaseAmount) FROM PurchaseDetail WHERE PurchaseID = @PurchaseID) WHERE PurchaseID = @PurchaseID
+GO
+-- The period's average unit cost per product: opening stock, purchases and costed slips.
+CREATE PROCEDURE sp_CostRecAvg
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20), @CurrAvgCost varchar(10)
+AS
+SELECT ProductID, SUM(QTY) AS QTY, CASE WHEN SUM(QTY) = 0 THEN 0
+	ELSE ROUND(SUM(CASE WHEN @CurrAvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END) / SUM(QTY), 2) END AS AvgCost
+FROM vwCostMove WHERE (MoveDate < @BegDate OR (DocKind = 'P' AND MoveDate <= @EndDate))
+	AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+GROUP BY ProductID ORDER BY ProductID
+GO
+-- Net quantity sold in the period (sales less sales returns).
+CREATE PROCEDURE sp_CostDeliveryQTY
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20)
+AS
+SELECT ProductID, -SUM(QTY) AS dDelQTY FROM vwCostMove
+WHERE DocKind = 'D' AND MoveDate >= @BegDate AND MoveDate <= @EndDate AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+GROUP BY ProductID ORDER BY ProductID
+GO
+-- The period's sales lines; returns with a negative quantity.
+CREATE PROCEDURE sp_CostDelivery
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20)
+AS
+SELECT ProductID, DocID AS DeliveryID, SEQ, -QTY AS SalesQuantity FROM vwCostMove
+WHERE DocKind = 'D' AND MoveDate >= @BegDate AND MoveDate <= @EndDate AND ProductID >= @BegProductID AND ProductID <= @EndProductID
+ORDER BY ProductID, MoveDate, DocID, SEQ
+GO
+-- Writes a sales line's cost; the caller takes 0 rows as failure.
+CREATE PROCEDURE sp_CostUpDateDelivery
+	@DeliveryID varchar(10), @SEQ int, @CostAMT decimal(18,2), @CurrAvgCost varchar(10)
+AS
+IF @CurrAvgCost = 'YAvgCost'
+	UPDATE DeliveryDetail SET YAvgCost = @CostAMT WHERE DeliveryID = @DeliveryID AND SEQ = @SEQ
+ELSE
+	UPDATE DeliveryDetail SET MAvgCost = @CostAMT WHERE DeliveryID = @DeliveryID AND SEQ = @SEQ
+GO
+-- CS210 期末存貨明細表 / AD100: each product's stock at @EndDate, its value and unit cost.
+CREATE PROCEDURE sp_CostData
+	@EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20), @AvgCost varchar(10)
+AS
+SELECT Product.ProductID, Product.ProductName, Product.Unit, ISNULL(s.QTY, 0) AS QTY,
+	CASE WHEN ISNULL(s.QTY, 0) = 0 THEN 0 ELSE ROUND(s.Amount / s.QTY, 2) END AS AvgCost, ISNULL(s.Amount, 0) AS Amount
+FROM Product LEFT JOIN (SELECT ProductID, SUM(QTY) AS QTY, SUM(CASE WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END) AS Amount
+	FROM vwCostMove WHERE MoveDate <= @EndDate GROUP BY ProductID) s ON Product.ProductID = s.ProductID
+WHERE Product.ProductID >= @BegProductID AND Product.ProductID <= @EndProductID
+ORDER BY Product.ProductID
+GO
+-- CS220 成本明細帳: per product its opening line, then each movement of the period with the
+-- quantity and stock value it moved (+ in, - out).
+CREATE PROCEDURE sp_CostLedger
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20), @AvgCost varchar(10)
+AS
+SELECT ProductID, ProductName, MoveDate, BillNo, SEQ, BillType, QTY, Amount FROM (
+SELECT vwCostMove.ProductID, Product.ProductName, CONVERT(varchar, @BegDate, 111) AS MoveDate, '' AS BillNo, 0 AS SEQ,
+	N'期初' AS BillType, SUM(CASE WHEN MoveDate < @BegDate THEN QTY ELSE 0 END) AS QTY,
+	SUM(CASE WHEN MoveDate >= @BegDate THEN 0 WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END) AS Amount, 0 AS SortNo
+FROM vwCostMove LEFT JOIN Product ON vwCostMove.ProductID = Product.ProductID
+WHERE MoveDate <= @EndDate AND vwCostMove.ProductID >= @BegProductID AND vwCostMove.ProductID <= @EndProductID
+GROUP BY vwCostMove.ProductID, Product.ProductName
+UNION ALL
+SELECT vwCostMove.ProductID, Product.ProductName, CONVERT(varchar, MoveDate, 111), DocID, SEQ,
+	CASE WHEN DocKind = 'D' THEN CASE WHEN Property = '2' THEN N'銷退' ELSE N'銷貨' END
+		WHEN Property = '2' THEN N'進退' WHEN Property = '4' THEN N'盤點' ELSE N'進貨' END,
+	QTY, CASE WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END, 1
+FROM vwCostMove LEFT JOIN Product ON vwCostMove.ProductID = Product.ProductID
+WHERE MoveDate >= @BegDate AND MoveDate <= @EndDate AND vwCostMove.ProductID >= @BegProductID AND vwCostMove.ProductID <= @EndProductID
+) AS Ledger
+ORDER BY ProductID, SortNo, MoveDate, BillNo, SEQ
+GO
+-- CS230 品名銷貨利潤分析表: per product the net quantity and amount sold, its cost, the profit
+-- and the margin in per cent of the sales amount.
+CREATE PROCEDURE sp_CostProfit
+	@BegDate smalldatetime, @EndDate smalldatetime, @BegProductID varchar(20), @EndProductID varchar(20), @AvgCost varchar(10)
+AS
+SELECT s.ProductID, Product.ProductName, Product.Unit, s.QTY, s.SalesAMT, s.CostAMT, s.SalesAMT - s.CostAMT AS Profit,
+	CASE WHEN s.SalesAMT = 0 THEN 0 ELSE ROUND((s.SalesAMT - s.CostAMT) * 100 / s.SalesAMT, 2) END AS Rate
+FROM (SELECT ProductID, -SUM(QTY) AS QTY, SUM(CASE WHEN Property = '2' THEN -Amount ELSE Amount END) AS SalesAMT,
+	-SUM(CASE WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END) AS CostAMT
+	FROM vwCostMove WHERE DocKind = 'D' AND MoveDate >= @BegDate AND MoveDate <= @EndDate
+		AND ProductID >= @BegProductID AND ProductID <= @EndProductID GROUP BY ProductID) AS s
+	LEFT JOIN Product ON s.ProductID = Product.ProductID
+ORDER BY s.ProductID
+GO
+-- CS240 銷貨毛利計算表: sales, the cost of sales from opening stock + purchases - returns
+-- + stock-count slips - closing stock, the gross profit and its rate (one row).
+CREATE PROCEDURE sp_CostCalProfit
+	@BegDate smalldatetime, @EndDate smalldatetime, @AvgCost varchar(10)
+AS
+SELECT SalesAMT, SalesReturnAMT, SalesAMT - SalesReturnAMT AS NetSalesAMT, BegAMT, PurAMT, PurReturnAMT, AdjustAMT, EndAMT,
+	BegAMT + PurAMT - PurReturnAMT + AdjustAMT - EndAMT AS CostAMT,
+	SalesAMT - SalesReturnAMT - (BegAMT + PurAMT - PurReturnAMT + AdjustAMT - EndAMT) AS GrossProfit,
+	CASE WHEN SalesAMT - SalesReturnAMT = 0 THEN 0 ELSE ROUND((SalesAMT - SalesReturnAMT - (BegAMT + PurAMT - PurReturnAMT + AdjustAMT - EndAMT)) * 100 / (SalesAMT - SalesReturnAMT), 2) END AS Rate
+FROM (SELECT
+	ISNULL(SUM(CASE WHEN DocKind = 'D' AND Property <> '2' AND MoveDate >= @BegDate THEN Amount ELSE 0 END), 0) AS SalesAMT,
+	ISNULL(SUM(CASE WHEN DocKind = 'D' AND Property = '2' AND MoveDate >= @BegDate THEN Amount ELSE 0 END), 0) AS SalesReturnAMT,
+	ISNULL(SUM(CASE WHEN MoveDate >= @BegDate THEN 0 WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END), 0) AS BegAMT,
+	ISNULL(SUM(CASE WHEN DocKind = 'P' AND Property NOT IN ('2', '4') AND MoveDate >= @BegDate THEN Amount ELSE 0 END), 0) AS PurAMT,
+	ISNULL(SUM(CASE WHEN DocKind = 'P' AND Property = '2' AND MoveDate >= @BegDate THEN Amount ELSE 0 END), 0) AS PurReturnAMT,
+	ISNULL(SUM(CASE WHEN DocKind = 'P' AND Property = '4' AND MoveDate >= @BegDate THEN CASE WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END ELSE 0 END), 0) AS AdjustAMT,
+	ISNULL(SUM(CASE WHEN @AvgCost = 'YAvgCost' THEN YAmt ELSE MAmt END), 0) AS EndAMT
+	FROM vwCostMove WHERE MoveDate <= @EndDate) AS t
+GO
+-- A quotation's lines, for copying into another quotation.
+CREATE PROCEDURE sp_SelectQuotationDetail
+	@QuotationNo varchar(12)
+AS
+SELECT SEQ, ProductID, QTY, Price, DiscountRate, SaleAMT, Notes FROM QuotationDetail
+WHERE QuotationNo = @QuotationNo ORDER BY SEQ
+GO
+-- Turns a quotation not yet converted into the sales document @DeliveryID (dated on the
+-- quotation's delivery date, else today) and marks the quotation with it. Nothing is counted
+-- (the caller's failure) when the quotation is missing or already converted.
+CREATE PROCEDURE sp_ShiftDelivery
+	@QuotationNo varchar(12), @DeliveryID varchar(10), @UserNo varchar(10)
+AS
+DECLARE @DeliveryDate datetime
+IF NOT EXISTS (SELECT QuotationNo FROM QuotationMaster WHERE QuotationNo = @QuotationNo AND ISNULL(DeliveryID, '') = '')
+	RETURN
+SELECT @DeliveryDate = ISNULL(DeliveryDate, CONVERT(varchar, GETDATE(), 111)) FROM QuotationMaster WHERE QuotationNo = @QuotationNo
+INSERT INTO DeliveryMaster (DeliveryID, DeliveryDate, CustomerID, SalesManID, DeliveryProperty, DeliveryAddress, InvoiceDate,
+	SubTotal, ValueAddTax, Amount, AccountReceivable, Received, LimitDate, TaxType, InvType, UserNo, ModUser, Notes)
+SELECT @DeliveryID, @DeliveryDate, QuotationMaster.CustomerID, QuotationMaster.SalesManID, '1', QuotationMaster.DeliveryAddress, @DeliveryDate,
+	SumSaleAMT, SumTax, SumAMT, SumAMT, 0, DATEADD(day, ISNULL(Customer.PayDays, 0), @DeliveryDate), QuotationMaster.TaxType,
+	QuotationMaster.InvType, @UserNo, @UserNo, LEFT(QuotationMaster.Notes, 100)
+FROM QuotationMaster LEFT JOIN Customer ON QuotationMaster.CustomerID = Customer.CustomerID
+WHERE QuotationNo = @QuotationNo
+INSERT INTO DeliveryDetail (DeliveryID, SEQ, ProductID, SalesQuantity, SalesUnitPrice, DiscountRate, SalesAmount, Notes, UserNo, ModUser)
+SELECT @DeliveryID, SEQ, ProductID, QTY, Price, DiscountRate, SaleAMT, LEFT(Notes, 100), @UserNo, @UserNo
+FROM QuotationDetail WHERE QuotationNo = @QuotationNo
+UPDATE QuotationMaster SET DeliveryID = @DeliveryID WHERE QuotationNo = @QuotationNo
+GO
+-- ---- Payables and receivables (AP110, AR110) ----
+-- The balances a payment or receipt moves, recomputed for one supplier / customer after each
+-- write of AccountPayable / AccountReceiveable: the purchases' Paid and the sales' Received are
+-- the offsets written against them; Supplier.Prepaid and Customer.Advance are the prepayments
+-- made ('0') less those drawn ('1'); Customer.CreditBalance is what the customer still owes.
+CREATE PROCEDURE sp_APBalance
+	@SupplierID varchar(8)
+AS
+UPDATE PurchaseMaster SET Paid = ISNULL((SELECT SUM(Balance) FROM AccountPayableDetail
+	WHERE AccountPayableDetail.PurchaseID = PurchaseMaster.PurchaseID), 0)
+WHERE SupplierID = @SupplierID
+UPDATE Supplier SET Prepaid = ISNULL((SELECT SUM(CASE WHEN PrepaidType = '1' THEN -Prepaid ELSE Prepaid END)
+	FROM AccountPayableMaster WHERE AccountPayableMaster.SupplierID = @SupplierID), 0)
+WHERE SupplierID = @SupplierID
+GO
+CREATE PROCEDURE sp_ARBalance
+	@CustomerID varchar(8)
+AS
+UPDATE DeliveryMaster SET Received = ISNULL((SELECT SUM(Balance) FROM AccountReceivableDetail
+	WHERE AccountReceivableDetail.DeliveryID = DeliveryMaster.DeliveryID), 0)
+WHERE CustomerID = @CustomerID
+UPDATE Customer SET Advance = ISNULL((SELECT SUM(CASE WHEN ReceiveType = '1' THEN -Advance ELSE Advance END)
+	FROM AccountReceivableMaster WHERE AccountReceivableMaster.CustomerID = @CustomerID), 0),
+	CreditBalance = ISNULL((SELECT SUM(AccountReceivable - Received) FROM DeliveryMaster
+	WHERE DeliveryMaster.CustomerID = @CustomerID), 0)
+WHERE CustomerID = @CustomerID
 GO

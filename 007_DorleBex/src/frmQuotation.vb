@@ -540,6 +540,10 @@ Public Class frmQuotation
     ''' changes.
     ''' </summary>
     Private Sub SaveMasterData()
+        ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
+        For Each b As Binding In bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         Me.bmMaster.EndCurrentEdit()
 
         '資料儲存錯誤，顯示錯誤資料
@@ -761,6 +765,10 @@ Public Class frmQuotation
                 End If
             Next
         Next
+        ' Mono's picker reads its Text in its own display format, so it shows the dates as stored.
+        For Each dt As DateTimePicker In New DateTimePicker() {dtQuotationDate, dtDeliveryDate, dtValidPeriod}
+            dt.Format = DateTimePickerFormat.Custom : dt.CustomFormat = "yyyy/MM/dd"
+        Next
         dtQuotationDate.DataBindings.Clear()
         dtQuotationDate.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.dsQuotationOrder, "QuotationMaster.QuotationDate"))
         dtDeliveryDate.DataBindings.Clear()
@@ -776,6 +784,10 @@ Public Class frmQuotation
         cboID.ValueMember = "QuotationMaster.DeliveryID"
 
         '單身資料庫資料繫結
+        ' Mono cannot bind the grid through the relation while QuotationMaster is empty, so an
+        ' empty list gets a passing row until the detail binding exists.
+        Dim drPass As DataRow = Nothing
+        If dsQuotationOrder.Tables("QuotationMaster").Rows.Count = 0 Then drPass = dsQuotationOrder.Tables("QuotationMaster").Rows.Add(New Object() {})
         Me.DataGrid1.DataSource = Me.dsQuotationOrder
         Me.DataGrid1.DataMember = "QuotationMaster.QuotationOrder"
         With Me.dsQuotationOrder.Tables("QuotationMaster")
@@ -806,6 +818,7 @@ Public Class frmQuotation
         'Set BindingManagerBase, Get BindingContext
         Me.bmMaster = Me.BindingContext(Me.dsQuotationOrder, "QuotationMaster")
         Me.bmDetail = Me.BindingContext(Me.dsQuotationOrder, "QuotationMaster.QuotationOrder")
+        If drPass IsNot Nothing Then drPass.Delete()
         ' Assigning the WithEvents fields hooks ColumnChanged and RowDeleted to the new
         ' tables. Without this, edits would not work out amounts again.
         Me.dtQuotationDetail = Me.dsQuotationOrder.Tables("QuotationDetail")

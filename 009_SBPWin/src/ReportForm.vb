@@ -162,7 +162,8 @@ Public Class ReportForm
                     rptDoc.PrintToPrinter(1, True, 0, 0)
                 End If
             End If
-            If strReportName.StartsWith("DeliveryReport2") Then
+            ' The paper is chosen only where a printer is installed; without one there is nothing to set.
+            If strReportName.StartsWith("DeliveryReport2") AndAlso printdoc.PrinterSettings.IsValid Then
                 ' If the printer lists no paper with this name, one is built at 846 x 551
                 ' hundredths of an inch, that is 8.46 x 5.51 inches, portrait.
                 If Not ChoosePrintPagesize("中一刀") Then

@@ -71,7 +71,11 @@ Public Class frmAccountPayable
             txPaymentID.Text = objAccountPayable.AddPaymentID(txPayDate.Text)
         End If
         ' The master row is saved as soon as its ID is accepted. The detail grid is enabled only
-        ' after that write succeeds.
+        ' after that write succeeds. Mono's EndCurrentEdit does not take the boxes' text into the
+        ' row, so it is written first.
+        For Each b As Binding In bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         bmMaster.EndCurrentEdit()
         If objAccountPayable.UpdateMaster(dsAccountPayable) Then
             dsAccountPayable.AcceptChanges()
@@ -108,6 +112,8 @@ Public Class frmAccountPayable
                         If strResult <> "" Then
                             txSupplierID.Text = strTextBoxValue
                             lblSupplierName.Text = strResult
+                            ' Kept in the row too: the label is bound to it and refreshed from it.
+                            CType(bmMaster.Current, DataRowView)("SupplierAttribName") = strResult
                         Else
                             ShowErrorMessage("無此廠商編號，請重新輸入！")
                             txSupplierID.Text = ""
@@ -262,6 +268,13 @@ Public Class frmAccountPayable
     '建立dataset之後初始化各個TABLE，進行資料連接
     Protected Overrides Sub RunLoadData()
         dsAccountPayable = objAccountPayable.CreateDataSet()
+        ' Mono cannot bind the grid through the relation while the master is empty, so an empty
+        ' list gets a passing row, with what the pickers and the combo need, until the bindings exist.
+        Dim drPass As DataRow = Nothing
+        If dsAccountPayable.Tables(MasterTableName).Rows.Count = 0 Then
+            drPass = dsAccountPayable.Tables(MasterTableName).Rows.Add(New Object() {Nothing, Format(Today, "yyyy/MM/dd"), Nothing, Nothing, Nothing, Nothing, Format(Today, "yyyy/MM/dd")})
+            drPass("PrepaidType") = 0
+        End If
 
         '進行檔頭的資料連接
         Dim I As Integer = 1
@@ -290,6 +303,9 @@ Public Class frmAccountPayable
                 End If
             Next
         Next
+        ' Mono's picker reads its Text in its own display format, so it shows the dates as stored.
+        dtPayDate.Format = DateTimePickerFormat.Custom : dtPayDate.CustomFormat = "yyyy/MM/dd"
+        dtDueDate.Format = DateTimePickerFormat.Custom : dtDueDate.CustomFormat = "yyyy/MM/dd"
         dtPayDate.DataBindings.Clear()
         dtPayDate.DataBindings.Add(New System.Windows.Forms.Binding("Text", dsAccountPayable, "AccountPayableMaster.PayDate"))
         dtDueDate.DataBindings.Clear()
@@ -339,6 +355,7 @@ Public Class frmAccountPayable
         ' ColumnChanged and RowDeleted handlers to them, so this must follow CreateDataSet.
         bmMaster = Me.BindingContext(dsAccountPayable, MasterTableName)
         bmDetail = Me.BindingContext(dsAccountPayable, "AccountPayableMaster.AccountPayable")
+        If drPass IsNot Nothing Then drPass.Delete()
         dtAccountPayableMaster = dsAccountPayable.Tables(MasterTableName)
         dtAccountPayableDetail = dsAccountPayable.Tables(DetailTableName)
 

@@ -37,8 +37,9 @@ Partial Public Class frmAccountReceivable
     End Sub
     Private Sub txCustomerID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txReceiveDate.Validating, txCustomerID.Validating
         ' Validation applies only while data is being entered; query, edit-ready and view modes
-        ' skip it.
-        If Me.CurrActionMode = FormActionMode.QueryData Or _
+        ' skip it, and so does None: the date pickers' bindings raise this while the data is first
+        ' loaded.
+        If Me.CurrActionMode = FormActionMode.None Or Me.CurrActionMode = FormActionMode.QueryData Or _
            Me.CurrActionMode = FormActionMode.EditReady Or _
            Me.CurrActionMode = FormActionMode.ViewData Then
             Exit Sub
@@ -62,6 +63,8 @@ Partial Public Class frmAccountReceivable
                     If strCustomerName <> "" Then
                         Me.txCustomerID.Text = InputData
                         Me.lblCustomerName.Text = strCustomerName
+                        ' Kept in the row too: the label is bound to it and refreshed from it.
+                        CType(Me.bmMaster.Current, DataRowView)("CustomerAttribName") = strCustomerName
                     Else
                         Me.ShowErrorMessage("無此客戶編號，請重新輸入！")
                         Me.txCustomerID.Text = ""
@@ -87,7 +90,7 @@ Partial Public Class frmAccountReceivable
     Private Sub txReceiveID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txReceiveID.Validating
         Dim InputData As String
         Dim CurRowPos As Integer
-        If Me.CurrActionMode = FormActionMode.QueryData Or _
+        If Me.CurrActionMode = FormActionMode.None Or Me.CurrActionMode = FormActionMode.QueryData Or _
            Me.CurrActionMode = FormActionMode.EditReady Or _
            Me.CurrActionMode = FormActionMode.ViewData Then
             Exit Sub
@@ -119,7 +122,11 @@ Partial Public Class frmAccountReceivable
             ' An empty number is regenerated from the receive date.
             Me.txReceiveID.Text = objAccountReceive.AddReceiveID(Me.txReceiveDate.Text)
         End If
-        ' Push pending control values into the row before UpdateMaster reads the dataset.
+        ' Push pending control values into the row before UpdateMaster reads the dataset. Mono's
+        ' EndCurrentEdit does not take the boxes' text into the row, so it is written first.
+        For Each b As Binding In Me.bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         Me.bmMaster.EndCurrentEdit()
         If Me.objAccountReceive.UpdateMaster(Me.dsAccountReceive) Then
             ' After a successful save the rows are marked unchanged. The detail grid is enabled
@@ -221,6 +228,13 @@ Partial Public Class frmAccountReceivable
         Dim objTextBox As TextBox
 
         Me.dsAccountReceive = Me.objAccountReceive.CreateDataSet
+        ' Mono cannot bind the grid through the relation while the master is empty, so an empty
+        ' list gets a passing row, with what the pickers and the combo need, until the bindings exist.
+        Dim drPass As DataRow = Nothing
+        If Me.dsAccountReceive.Tables(MasterTableName).Rows.Count = 0 Then
+            drPass = Me.dsAccountReceive.Tables(MasterTableName).Rows.Add(New Object() {Nothing, Format(Today, "yyyy/MM/dd"), Nothing, Nothing, Nothing, Nothing, Format(Today, "yyyy/MM/dd")})
+            drPass("ReceiveType") = 0
+        End If
         For intIndex = 1 To 3
             If intIndex = 1 Then
                 objControl = Me.GroupBox1
@@ -242,6 +256,9 @@ Partial Public Class frmAccountReceivable
                 End If
             Next
         Next
+        ' Mono's picker reads its Text in its own display format, so it shows the dates as stored.
+        Me.dtReceiveDate.Format = DateTimePickerFormat.Custom : Me.dtReceiveDate.CustomFormat = "yyyy/MM/dd"
+        Me.dtDueDate.Format = DateTimePickerFormat.Custom : Me.dtDueDate.CustomFormat = "yyyy/MM/dd"
         Me.dtReceiveDate.DataBindings.Clear()
         Me.dtReceiveDate.DataBindings.Add(New Binding("Text", Me.dsAccountReceive, "AccountReceivableMaster.ReceiveDate"))
         Me.dtDueDate.DataBindings.Clear()
@@ -277,6 +294,7 @@ Partial Public Class frmAccountReceivable
         Me.bmMaster = Me.BindingContext(Me.dsAccountReceive, MasterTableName)
         ' The relation path makes the detail manager follow the current master row.
         Me.bmDetail = Me.BindingContext(Me.dsAccountReceive, "AccountReceivableMaster.AccountReceive")
+        If drPass IsNot Nothing Then drPass.Delete()
 
         ' Assigning the WithEvents fields hooks ColumnChanged/RowDeleted to the freshly created
         ' tables. This must follow CreateDataSet on every reload, or the totals stop updating.

@@ -31,6 +31,10 @@ Public Class frmAdjustProcess
     Private Sub SaveMasterData()
         ' Pending text box edits are pushed into the row before saving. Changes are accepted only
         ' when UpdateMaster succeeds, so a failed save keeps them.
+        ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
+        For Each b As Binding In bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         Me.bmMaster.EndCurrentEdit()
         If objAdjustOrder.UpdateMaster(dsAdjustOrder) Then
             dsAdjustOrder.AcceptChanges()
@@ -108,6 +112,10 @@ Public Class frmAdjustProcess
 
     Protected Overrides Sub RunLoadData()
         dsAdjustOrder = CType(objAdjustOrder.CreateDataSet(), MidaTo.dsAdjustOrder)
+        ' Mono cannot bind the grid through the relation while AdjustMaster is empty, so an empty
+        ' list gets a passing row, with the date the date picker needs, until the bindings exist.
+        Dim drPass As DataRow = Nothing
+        If dsAdjustOrder.Tables("AdjustMaster").Rows.Count = 0 Then drPass = dsAdjustOrder.Tables("AdjustMaster").Rows.Add(New Object() {"", Format(Date.Today, "yyyy/MM/dd")})
 
         Dim box As TextBox
         Dim ctl As Object
@@ -127,12 +135,14 @@ Public Class frmAdjustProcess
         Me.cboID.DataSource = dsAdjustOrder
         Me.cboID.DisplayMember = "AdjustMaster.AdjustNo"
         Me.cboID.ValueMember = "AdjustMaster.AdjustNo"
+        ' Mono's picker reads its Text in its own display format, so it shows the dates as stored.
+        dtAdjustDate.Format = DateTimePickerFormat.Custom : dtAdjustDate.CustomFormat = "yyyy/MM/dd"
         dtAdjustDate.DataBindings.Clear()
         dtAdjustDate.DataBindings.Add(New Binding("Text", dsAdjustOrder, "AdjustMaster.AdjustDate"))
 
-        DataGrid1.DataSource = dsAdjustOrder
-        ' The relation path makes the grid show only the detail rows of the current master row.
-        DataGrid1.DataMember = "AdjustMaster.AdjustOrder"
+        ' The relation path makes the grid show only the detail rows of the current master row. One
+        ' call sets both: Mono's grid given a new source alone clears the column styles.
+        DataGrid1.SetDataBinding(dsAdjustOrder, "AdjustMaster.AdjustOrder")
 
         With dsAdjustOrder.Tables("AdjustMaster")
             .Columns("AdjustNo").DefaultValue = ""
@@ -143,6 +153,7 @@ Public Class frmAdjustProcess
         ' RunLoadData builds a new DataSet each time, so the binding manager must be fetched again
         ' here or it would still point at the old one.
         Me.bmMaster = Me.BindingContext(dsAdjustOrder, "AdjustMaster")
+        If drPass IsNot Nothing Then drPass.Delete()
         Me.InitDataAccessObject(dsAdjustOrder, "AdjustMaster", objAdjustOrder)
 
         Me.txAdjustNo.Focus()

@@ -79,11 +79,15 @@ Public Class frmCS300Dlg
     End Sub
 
     Private Sub frmCS300Dlg_Invalidated(ByVal sender As Object, ByVal e As System.Windows.Forms.InvalidateEventArgs) Handles MyBase.Invalidated
+        ' Invalidated fires on every repaint, the message box's own included, so the check runs
+        ' once; otherwise each answered box raised the next one and the form never closed.
+        Static blnChecked As Boolean
+        If blnChecked Then Return
+        blnChecked = True
         Dim da As New SBPDAL.DataObject
         Dim svr As String = da.ServerName()
 
-        ' Invalidated fires on every repaint, so this check runs repeatedly. Only "(local)" or "."
-        ' pass.
+        ' Only "(local)" or "." pass.
         If svr <> "(local)" And svr <> "." Then
             MessageBox.Show("年底結轉作業，必須在主機才能執行，請至主機執行年底結轉！！", "訊息", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()

@@ -40,15 +40,18 @@ Partial Class frmDRDlg
         '
         'bnCancel
         '
+        Me.bnCancel.Location = New System.Drawing.Point(328, 256)
         Me.bnCancel.Name = "bnCancel"
         '
         'bnOK
         '
+        Me.bnOK.Location = New System.Drawing.Point(240, 256)
         Me.bnOK.Name = "bnOK"
         '
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.chkIsShosLimitDate)
+        Me.GroupBox1.Size = New System.Drawing.Size(384, 232)
         Me.GroupBox1.Controls.Add(Me.cboPageSize)
         Me.GroupBox1.Controls.Add(Me.Label8)
         Me.GroupBox1.Controls.Add(Me.txCustomerName)

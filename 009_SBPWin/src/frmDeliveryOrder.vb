@@ -98,7 +98,7 @@ Public Class frmDeliveryOrder
     Private Sub txDeliveryDate_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txDeliveryDate.Validating, _
                         txInvoiceNo.Validating, txDeliveryProperty.Validating, txCustomerID.Validating, txSalesManID.Validating, txInvoiceDate.Validating, txInvType.Validating, txTaxType.Validating
         Select Case CurrActionMode
-            Case FormActionMode.Read, FormActionMode.Query  '未動作時
+            Case FormActionMode.NoRecord, FormActionMode.Read, FormActionMode.Query  '未動作時
             Case Else
                 Dim strNewVal As String
                 Dim strOriVal As String
@@ -584,6 +584,10 @@ Public Class frmDeliveryOrder
     ''' </summary>
     Private Sub SaveMasterData()        '開新檔是要將資料先行寫入dataset中
         Dim bRes As Boolean
+        ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
+        For Each b As Binding In bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         bmMaster.EndCurrentEdit()
         bRes = objDeliveryOrder.UpdateMaster(dsDeliveryOrder)
         If bRes Then
@@ -763,6 +767,9 @@ Public Class frmDeliveryOrder
             Next
         Next
         '日期值顯示設定
+        ' Mono's picker reads its Text in its own display format, so it shows the dates as stored.
+        dtDeliveryDate.Format = DateTimePickerFormat.Custom : dtDeliveryDate.CustomFormat = "yyyy/MM/dd"
+        dtInvoiceDate.Format = DateTimePickerFormat.Custom : dtInvoiceDate.CustomFormat = "yyyy/MM/dd"
         dtDeliveryDate.DataBindings.Clear()
         dtDeliveryDate.DataBindings.Add(New Binding("Text", dsDeliveryOrder, "DeliveryMaster.DeliveryDate"))
         dtInvoiceDate.DataBindings.Clear()
@@ -779,6 +786,10 @@ Public Class frmDeliveryOrder
 
 
         '將主檔、明細檔預設值設好
+        ' Mono cannot bind the grid through the relation while DeliveryMaster is empty, so an empty
+        ' list gets a passing row until the detail binding exists.
+        Dim drPass As DataRow = Nothing
+        If dsDeliveryOrder.Tables("DeliveryMaster").Rows.Count = 0 Then drPass = dsDeliveryOrder.Tables("DeliveryMaster").Rows.Add(New Object() {})
         DataGrid1.DataSource = dsDeliveryOrder
         DataGrid1.DataMember = "DeliveryMaster.DeliveryOrder"
 
@@ -817,6 +828,7 @@ Public Class frmDeliveryOrder
         ' managers those controls move with.
         bmMaster = Me.BindingContext.Item(dsDeliveryOrder, "DeliveryMaster")
         bmDetail = Me.BindingContext.Item(dsDeliveryOrder, "DeliveryMaster.DeliveryOrder")
+        If drPass IsNot Nothing Then drPass.Delete()
         ' Assigning the WithEvents fields to the dataset's tables is what connects the
         ' ColumnChanged and RowDeleted handlers to live data.
         dtDeliveryDetail = dsDeliveryOrder.Tables("DeliveryDetail")
@@ -876,6 +888,12 @@ Public Class frmDeliveryOrder
         CHFieldName = objErrorCatch.GetCHFieldName(ColumnID)
         MyBase.ShowMessageNoNullAllowed(CHFieldName)
     End Sub
+    ' A sale is saved only with its customer.
+    Protected Overrides Function BeforeUpdateToDataBase() As Boolean
+        If txCustomerID.Text.Trim <> "" Then Return True
+        ShowMessageNoNullAllowed("CustomerID")
+        Return False
+    End Function
     Protected Overrides Sub RunBeforeModify()
         ' Commits any grid edit before the totals are recomputed from the child rows.
         bmDetail.EndCurrentEdit()

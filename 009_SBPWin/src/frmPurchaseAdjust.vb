@@ -101,7 +101,7 @@ Public Class frmPurchaseAdjust
     ''' </summary>
     Private Sub txSupplierID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txEmployeeID.Validating, txInvoiceDate.Validating, txSupplierID.Validating, txPurchaseDate.Validating, txInvoiceNo.Validating, txPurchaseProperty.Validating, txTaxType.Validating
         Select Case MyBase.CurrActionMode
-            Case WINBase.FormActionMode.IniAdd, WINBase.FormActionMode.View, WINBase.FormActionMode.Delete
+            Case WINBase.FormActionMode.NoRecord, WINBase.FormActionMode.IniAdd, WINBase.FormActionMode.View, WINBase.FormActionMode.Delete
                 '開始新增資料後，所有輸入均可自動帶出
             Case Else
                 '八位數的廠商編號，不足八位的情況底下，只好以現有輸入值為主(以User輸入的為主)
@@ -555,6 +555,10 @@ Public Class frmPurchaseAdjust
     Private Sub SaveMasterData()
         ' Pending text box values must be pushed into the row before the update. Otherwise the
         ' last edited field would not be saved.
+        ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
+        For Each b As Binding In bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         bmMaster.EndCurrentEdit()
         ' Changes are accepted and the grid enabled only when the update succeeds. A failed save
         ' leaves the row pending.
@@ -704,6 +708,10 @@ Public Class frmPurchaseAdjust
         ' rather than purchases.
         objPurchaseOrder.IsPurchase = False
         dsPurchaseOrder = objPurchaseOrder.CreateDataSet()
+        ' Mono cannot bind the grid through the relation while PurchaseMaster is empty, so an empty
+        ' list gets a passing row, with the dates the date pickers need, until the bindings exist.
+        Dim drPass As DataRow = Nothing
+        If dsPurchaseOrder.Tables("PurchaseMaster").Rows.Count = 0 Then drPass = dsPurchaseOrder.Tables("PurchaseMaster").Rows.Add(New Object() {"", Format(Date.Today, "yyyy/MM/dd"), Nothing, Nothing, Nothing, Nothing, Format(Date.Today, "yyyy/MM/dd")})
 
         '/** CONTROL DATABINDINGS CODE STARTS **/
         Dim i As Integer
@@ -721,6 +729,9 @@ Public Class frmPurchaseAdjust
                 End If
             Next
         Next
+        ' Mono's picker reads its Text in its own display format, so it shows the dates as stored.
+        dtPurchaseDate.Format = DateTimePickerFormat.Custom : dtPurchaseDate.CustomFormat = "yyyy/MM/dd"
+        dtInvoiceDate.Format = DateTimePickerFormat.Custom : dtInvoiceDate.CustomFormat = "yyyy/MM/dd"
         Me.dtPurchaseDate.DataBindings.Clear()
         Me.dtPurchaseDate.DataBindings.Add(New Binding("Text", Me.dsPurchaseOrder, "PurchaseMaster.PurchaseDate"))
 
@@ -733,8 +744,8 @@ Public Class frmPurchaseAdjust
         Me.lblEmployeeName.DataBindings.Clear()
         Me.lblEmployeeName.DataBindings.Add(New Binding("Text", Me.dsPurchaseOrder, "PurchaseMaster.ChineseName"))
 
-        Me.DataGrid1.DataSource = Me.dsPurchaseOrder
-        Me.DataGrid1.DataMember = "PurchaseMaster.PurchaseOrder"
+        ' One call sets both: Mono's grid given a new source alone clears the column styles.
+        Me.DataGrid1.SetDataBinding(Me.dsPurchaseOrder, "PurchaseMaster.PurchaseOrder")
 
         Me.cboPurchaseID.DataSource = Me.dsPurchaseOrder
         Me.cboPurchaseID.DisplayMember = "PurchaseMaster.PurchaseID"
@@ -772,6 +783,7 @@ Public Class frmPurchaseAdjust
         ' above. Otherwise positions would not follow the bound row.
         bmMaster = Me.BindingContext.Item(dsPurchaseOrder, "PurchaseMaster")
         bmDetail = Me.BindingContext.Item(dsPurchaseOrder, "PurchaseMaster.PurchaseOrder")
+        If drPass IsNot Nothing Then drPass.Delete()
 
         dtPurchaseMaster = Me.dsPurchaseOrder.Tables("PurchaseMaster")
         dtPurchaseDetail = Me.dsPurchaseOrder.Tables("PurchaseDetail")

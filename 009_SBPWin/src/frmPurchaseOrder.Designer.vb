@@ -531,6 +531,8 @@ Partial Class frmPurchaseOrder
         '
         'dtInvoiceDate
         '
+        Me.dtInvoiceDate.CustomFormat = "yyyy/MM/dd"
+        Me.dtInvoiceDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtInvoiceDate.Location = New System.Drawing.Point(504, 40)
         Me.dtInvoiceDate.Name = "dtInvoiceDate"
         Me.dtInvoiceDate.Size = New System.Drawing.Size(136, 23)

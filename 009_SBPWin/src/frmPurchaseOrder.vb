@@ -95,8 +95,9 @@ Public Class frmPurchaseOrder
     ''' </summary>
     Private Sub txSupplierID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
     Handles txSupplierID.Validating, txPurchaseProperty.Validating, txTaxType.Validating, txInvoiceNo.Validating, txPurchaseDate.Validating, txInvoiceDate.Validating, txEmployeeID.Validating
+        ' None: the date pickers' bindings raise this while the data is first loaded.
         Select Case CurrActionMode
-            Case FormActionMode.View, FormActionMode.Back, FormActionMode.Query
+            Case FormActionMode.View, FormActionMode.Back, FormActionMode.Query, FormActionMode.None
             Case Else
                 Dim strNewData As String = ""
                 Dim strOldData As String = ""
@@ -502,10 +503,14 @@ Public Class frmPurchaseOrder
     End Sub
 
     ''' <summary>
-    ''' EndCurrentEdit pushes the bound text boxes into the row before the update. AcceptChanges
+    ''' The bound text boxes are written into the row before the update. AcceptChanges
     ''' runs only when the update succeeds, so a failed save keeps the pending changes.
     ''' </summary>
     Private Sub SaveMasterData()
+        ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
+        For Each b As Binding In bmMaster.Bindings
+            If TypeOf b.Control Is TextBox Then b.WriteValue()
+        Next
         bmMaster.EndCurrentEdit()
 
         Dim blnUpdate As Boolean = objPurchaseOrder.UpdateMaster(dsPurchaseOrder)
@@ -555,6 +560,10 @@ Public Class frmPurchaseOrder
         txSubTotal.Text = Format(iSubSaleAMT, "##,##0.00")
         txValueAddTax.Text = Format(decVAT, "##,##0.00")
         txAmount.Text = Format(decTotal, "##,##0.00")
+    End Sub
+
+    Private Sub ParseAmount(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        If IsNumeric(e.Value) Then e.Value = CDec(e.Value)
     End Sub
 
     Private Sub SetComBox(ByVal MyCombo As ComboBox, ByVal txtValue As String)
@@ -656,6 +665,10 @@ Public Class frmPurchaseOrder
 #Region "Abstract Method"
     Protected Overrides Sub RunLoadData()
         dsPurchaseOrder = objPurchaseOrder.CreateDataSet
+        ' Mono cannot bind the grid through the relation while PurchaseMaster is empty, so an empty
+        ' list gets a passing row, with the dates the date pickers need, until the bindings exist.
+        Dim drPass As DataRow = Nothing
+        If dsPurchaseOrder.Tables("PurchaseMaster").Rows.Count = 0 Then drPass = dsPurchaseOrder.Tables("PurchaseMaster").Rows.Add(New Object() {"", CurrDate, Nothing, Nothing, Nothing, Nothing, CurrDate})
         Dim i As Integer = 1
         Dim grb As GroupBox
         Dim txt As TextBox
@@ -673,6 +686,11 @@ Public Class frmPurchaseOrder
             Next
             i += 1
         Loop
+        ' Mono reads a bound number back without its thousands separators, so the totals' text
+        ' (such as "16,000.00") is made a number first.
+        For Each txt In New TextBox() {txSubTotal, txValueAddTax, txAmount}
+            AddHandler txt.DataBindings(0).Parse, AddressOf ParseAmount
+        Next
 
         dtPurchaseDate.DataBindings.Clear()
         dtPurchaseDate.DataBindings.Add(New Binding("Text", dsPurchaseOrder, "PurchaseMaster.PurchaseDate"))
@@ -683,8 +701,9 @@ Public Class frmPurchaseOrder
         lblEmployeeName.DataBindings.Clear()
         lblEmployeeName.DataBindings.Add(New Binding("Text", dsPurchaseOrder, "PurchaseMaster.ChineseName")) '員工姓名
 
-        DataGrid1.DataSource = dsPurchaseOrder
-        DataGrid1.DataMember = "PurchaseMaster.PurchaseOrder"
+        ' Source and member are set together: set one after the other on a reload, Mono's grid
+        ' loses its column styles.
+        DataGrid1.SetDataBinding(dsPurchaseOrder, "PurchaseMaster.PurchaseOrder")
         cboPurchaseID.DataSource = dsPurchaseOrder
         cboPurchaseID.DisplayMember = "PurchaseMaster.PurchaseID"
         cboPurchaseID.ValueMember = "PurchaseMaster.PurchaseID"
@@ -720,6 +739,7 @@ Public Class frmPurchaseOrder
 
         bmMaster = BindingContext.Item(dsPurchaseOrder, "PurchaseMaster")
         bmDetail = BindingContext.Item(dsPurchaseOrder, "PurchaseMaster.PurchaseOrder")
+        If drPass IsNot Nothing Then drPass.Delete()
         ' Assigning the WithEvents fields moves the detail table's ColumnChanged and RowDeleted
         ' handlers onto the new data set's table.
         dtPurchaseMaster = dsPurchaseOrder.Tables("PurchaseMaster")
@@ -782,6 +802,14 @@ Public Class frmPurchaseOrder
         strColumn = ErrorCatch.GetCHFieldName(ColumnID)
         MyBase.ShowMessageNoNullAllowed(strColumn)
     End Sub
+
+    ' A purchase is saved only when every line of it names a product.
+    Protected Overrides Function BeforeUpdateToDataBase() As Boolean
+        For Each drPick As DataRow In dsPurchaseOrder.Tables("PurchaseMaster").Rows(bmMaster.Position).GetChildRows("PurchaseOrder")
+            If drPick.Item("ProductID").ToString.Trim = "" Then ShowMessageNoNullAllowed("ProductID") : Return False
+        Next
+        Return True
+    End Function
 
     Protected Overrides Sub RunBeforeModify()
         bmDetail.EndCurrentEdit()

@@ -113,6 +113,8 @@ Public Class frmSY110
         Me.cboID.DataSource = dsSY110
         Me.cboID.DisplayMember = "Users.UserID"
         Me.cboID.ValueMember = "Users.UserID"
+        ' Mono's DataGrid drops the designer's columns when a new DataSource comes while it is bound.
+        Me.DataGrid1.SetDataBinding(Nothing, Me.DataGrid1.DataMember)
         Me.DataGrid1.DataSource = dsSY110
         Me.DataGrid1.DataMember = "Users"
         With dsSY110.Tables("Users")

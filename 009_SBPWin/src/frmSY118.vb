@@ -77,6 +77,8 @@ Public Class frmSY118
         Me.cboID.DisplayMember = "Modules.ModuleID"
         Me.cboID.ValueMember = "Modules.ModuleID"
 
+        ' Mono's DataGrid drops the designer's columns when a new DataSource comes while it is bound.
+        Me.DataGrid1.SetDataBinding(Nothing, Me.DataGrid1.DataMember)
         Me.DataGrid1.DataSource = Me.dsSY118
         Me.DataGrid1.DataMember = "Modules"
 

@@ -73,6 +73,8 @@ Public Class frmSY130
         cboID.DisplayMember = "Users.UserID"
         cboID.ValueMember = "Users.UserID"
 
+        ' Mono's DataGrid drops the designer's columns when a new DataSource comes while it is bound.
+        DataGrid1.SetDataBinding(Nothing, DataGrid1.DataMember)
         DataGrid1.DataSource = dsSY130
         ' The grid follows the UsersUserAuthority relation, so it lists only the current user's
         ' rows.

@@ -13,6 +13,8 @@ Public Class frmSY140
 
         '此為 Windows Form 設計工具的必要項。
         InitializeComponent()
+        ' Cancel leaves even from an empty box, whose check would otherwise hold the focus.
+        bnCancel.CausesValidation = False
     End Sub
 
 #End Region
@@ -24,7 +26,7 @@ Public Class frmSY140
             MessageBox.Show("密碼更新失敗!", "密碼變更", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             MessageBox.Show("密碼變更完成!", "密碼變更", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Me.Close()
+            CloseUnchecked()
         End If
     End Sub
 
@@ -106,6 +108,17 @@ Public Class frmSY140
     End Function
 
     Private Sub bnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnCancel.Click
+        CloseUnchecked()
+    End Sub
+
+    ''' <summary>
+    ''' Closes without the checks above: Mono validates every box when a form closes, and the old
+    ''' password no longer matches once it is changed.
+    ''' </summary>
+    Private Sub CloseUnchecked()
+        For Each tb As Control In New Control() {txPrevPasswordCode, txNewPasswordCode, txConfirmPasswordCode}
+            tb.CausesValidation = False
+        Next
         Me.Close()
     End Sub
 

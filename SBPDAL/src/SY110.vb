@@ -72,20 +72,25 @@ Public Class SY110
         End With
     End Sub
 
-    ''' <summary>The next free-looking ID after the highest one starting with strCriterial.</summary>
+    ''' <summary>The next ID after the highest one starting with strCriterial that ends in digits.</summary>
     Public Function AddUserID(ByVal strCriterial As String) As String
         Dim sqlStr As New StringBuilder
         Dim strID As String = ""
         strCriterial = strCriterial.Trim
-        sqlStr.Append("SELECT MAX(UserID) AS MaxID FROM Users ")
-        If strCriterial <> "" Then sqlStr.Append("WHERE LEFT(UserID," & strCriterial.Length.ToString & ")=@Criterial")
+        sqlStr.Append("SELECT UserID FROM Users ")
+        If strCriterial <> "" Then sqlStr.Append("WHERE LEFT(UserID," & strCriterial.Length.ToString & ")=@Criterial ")
+        sqlStr.Append("ORDER BY UserID DESC")
         Dim sqlCon As New SqlConnection(ConnectionString)
         Try
             Dim sqlCmd As New SqlCommand(sqlStr.ToString, sqlCon)
             sqlCmd.Parameters.Add("@Criterial", SqlDbType.VarChar, 10).Value = strCriterial
             sqlCon.Open()
-            Dim objMax As Object = sqlCmd.ExecuteScalar()
-            If Not objMax Is Nothing AndAlso Not IsDBNull(objMax) Then strID = IncreaseNo(CStr(objMax).Trim)
+            Dim dr As SqlDataReader = sqlCmd.ExecuteReader()
+            ' IDs with no trailing digits (such as "admin") give no next number and are passed over.
+            While strID = "" AndAlso dr.Read()
+                strID = IncreaseNo(CStr(dr(0)).Trim)
+            End While
+            dr.Close()
         Catch ex As Exception
             SetErrorMsg(ex.Message)
         Finally

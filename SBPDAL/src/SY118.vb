@@ -50,7 +50,8 @@ Public Class SY118
 
     Private Sub SetSqlCommand()
         Dim cmd As SqlCommand
-        cmd = New SqlCommand("INSERT INTO Modules(ModuleID, ModuleName, SequenceNo) VALUES (@ModuleID, @ModuleName, @SequenceNo); SELECT ModuleID, ModuleName, SequenceNo FROM Modules WHERE (ModuleID = @ModuleID)")
+        ' A new module joins the menu group of its name (as 簿冊設定 in group 8); other names get none.
+        cmd = New SqlCommand("INSERT INTO Modules(ModuleID, ModuleName, SequenceNo, GroupCode) SELECT @ModuleID, @ModuleName, @SequenceNo, (SELECT MIN(GroupCode) FROM ModuleGroup WHERE GroupName = @ModuleName); SELECT ModuleID, ModuleName, SequenceNo FROM Modules WHERE (ModuleID = @ModuleID)")
         SetSQL(cmd)
         sdaModules.InsertCommand = cmd
         cmd = New SqlCommand("DELETE FROM Modules WHERE (ModuleID = @oldModuleID)")

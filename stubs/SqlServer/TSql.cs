@@ -124,6 +124,7 @@ public static class TSql
             if (t.Kind == K.Word && next?.Kind == K.Group)
             {
                 var g = new Tok { Kind = K.Group, Text = "(", Sp = next.Sp, Items = Translate(next.Items, stringVars) };
+                if (t.U is "SUM" or "COUNT" or "MAX" or "MIN" or "AVG") g.Sp = false; // T-SQL takes "Sum (x)"; MariaDB a built-in only right before its "("
                 if ((t.Is("CHAR") || t.Is("NCHAR")) && i > 0 && (seq[i - 1].Kind == K.Sym || seq[i - 1].U is "SELECT" or "THEN" or "ELSE" or "WHEN" or "RETURN" or "PRINT"))
                 {   // CHAR(n) the function (not the type): a character, not a binary string
                     g.Items.AddRange(Lex(" USING utf8mb4")); o.Add(Tok.W("CHAR")); o[^1].Sp = t.Sp; o.Add(g); i++; continue;

@@ -4,6 +4,7 @@
 #   DORNEVEX_SQL_DIR   data/log folder       (default /tmp/dornevex-mariadb, or $1)
 #   DORNEVEX_SQL_PORT  TDS port              (default 1433)
 #   DORNEVEX_MYSQL_PORT MariaDB port         (default 3307)
+#   DORNEVEX_SQL_LOGINS the SQL logins accepted, user:pwd,... (default sa:sa; a wrong one fails)
 set -e
 HERE="$(cd "$(dirname "$0")" && pwd)"
 DIR="${1:-${DORNEVEX_SQL_DIR:-/tmp/dornevex-mariadb}}"
@@ -32,7 +33,7 @@ if ! up "$PORT"; then
   if [ ! -f "$BIN" ] || [ -n "$(find "$HERE" -name '*.cs' -newer "$BIN")" ]; then
     dotnet build -c Release "$HERE/SqlServer.csproj" > "$DIR/build.log" 2>&1 || { cat "$DIR/build.log"; exit 1; }
   fi
-  SQLSTANDIN_PORT="$PORT" SQLSTANDIN_MYSQL="Server=127.0.0.1;Port=$MPORT;User ID=root;Password=" \
+  SQLSTANDIN_PORT="$PORT" SQLSTANDIN_LOGINS="${DORNEVEX_SQL_LOGINS:-sa:sa}" SQLSTANDIN_MYSQL="Server=127.0.0.1;Port=$MPORT;User ID=root;Password=" \
     nohup dotnet "$BIN" > "$DIR/sqlserver.log" 2>&1 &
   echo $! > "$DIR/sqlserver.pid"
   for i in $(seq 1 60); do up "$PORT" && break; sleep 0.5; done

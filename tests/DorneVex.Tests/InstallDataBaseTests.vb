@@ -42,7 +42,7 @@ Public Class InstallDataBaseTests
         Using cn As New SqlConnection(connStr)
             cn.Open()
             Assert.AreEqual(1, Scalar(cn, "SELECT COUNT(*) FROM Users WHERE UserID = 'admin' AND PasswordCode = 'admin' AND IsAdmin = 1"))
-            Assert.AreEqual(58, Scalar(cn, "SELECT COUNT(*) FROM UserAuthority WHERE UserID = 'admin' AND Running = 1"))
+            Assert.AreEqual(60, Scalar(cn, "SELECT COUNT(*) FROM UserAuthority WHERE UserID = 'admin' AND Running = 1"))
             Assert.AreEqual(1, Scalar(cn, "SELECT COUNT(*) FROM CompanyData"))
             Assert.AreEqual(0, Scalar(cn, "SELECT COUNT(*) FROM Customer"))
             Dim cmd As New SqlCommand("sp_ParamUpdate", cn)

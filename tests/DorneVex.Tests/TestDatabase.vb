@@ -3,13 +3,14 @@ Imports System.IO
 Imports NUnit.Framework
 
 ''' <summary>
-''' Before any test, a fresh database DorneVexTest is made on the SQL Server stand-in from the
-''' installer's script, through the installer's own SQLHelper, as the installer's OK button does.
+''' Before any test, a fresh database, the one the test config's ConnectSQLString names, is made
+''' on the SQL Server stand-in from the installer's script, through the installer's own SQLHelper,
+''' as the installer's OK button does; the tests then run in the program's folder.
 ''' </summary>
 <SetUpFixture>
 Public Class TestDatabase
 
-    Public Const Name As String = "DorneVexTest"
+    Private ReadOnly Name As String = New SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("ConnectSQLString")).InitialCatalog
 
     <OneTimeSetUp>
     Public Sub CreateDatabase()
@@ -25,6 +26,8 @@ Public Class TestDatabase
         End Using
         InstallDataBase.sqlScript.sqlString = File.ReadAllText(Path.Combine(TestContext.CurrentContext.TestDirectory, "DorneVex.sql"))
         Assert.IsTrue(helper.AppendData(Name, "DorneVex.sql"), "the database script runs")
+        ' The program runs in its own folder, where the shells find their Resources folder.
+        Environment.CurrentDirectory = Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "jalroNexDorneVex")
     End Sub
 
 End Class
