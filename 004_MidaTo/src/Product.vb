@@ -81,15 +81,15 @@ Public Class Product
 
     ''' <summary>
     ''' {new ProductID, name, unit}: the next code after the highest one starting with the prefix,
-    ''' with that product's name and unit to start from; else "0001" (no prefix) or the prefix
-    ''' padded to 8, with no name and the unit 個.
+    ''' else "0001" (no prefix) or the prefix padded to 8; the name and unit are always the new
+    ''' row's own (none, 個), never another product's.
     ''' </summary>
     Public Function AddProductID(ByVal strCriterial As String) As String()
         Dim u As New Utility, strResult() As String = {"", "", "個"}
         Dim cnn As New SqlConnection(ConnectionString), cmd As SqlCommand, rdr As SqlDataReader
         Dim sb As New StringBuilder
         strCriterial = strCriterial.Trim
-        sb.Append("SELECT ProductID, ProductName, Unit FROM Product WHERE ProductID = (SELECT MAX(ProductID) FROM Product ")
+        sb.Append("SELECT ProductID FROM Product WHERE ProductID = (SELECT MAX(ProductID) FROM Product ")
         If strCriterial <> "" Then sb.Append("WHERE LEFT(ProductID," & strCriterial.Length.ToString & ") = @Criterial")
         sb.Append(")")
         Try
@@ -99,8 +99,6 @@ Public Class Product
             rdr = cmd.ExecuteReader(CommandBehavior.SingleRow)
             If rdr.Read Then
                 strResult(0) = u.AutoIncreseNo(rdr.GetString(0).Trim)
-                If Not rdr.IsDBNull(1) Then strResult(1) = rdr.GetString(1)
-                If Not rdr.IsDBNull(2) Then strResult(2) = rdr.GetString(2)
             End If
             rdr.Close()
         Catch ex As SqlException

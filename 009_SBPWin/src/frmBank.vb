@@ -135,8 +135,11 @@ Public Class frmBank
 
     Protected Overrides Sub RunControlEnabled()
         SetControlEnabled(GroupBox1)
-        ' In Add the code is typed, not picked from the list.
+        ' In Add the code is typed, not picked from the list, and the bank list is off: Mono's
+        ' DataGrid fails when the focus enters it on the row being added and commits that row,
+        ' half-filled, when the focus leaves it.
         cboID.Enabled = (CurrActionMode <> FormActionMode.Add)
+        DataGrid1.Enabled = cboID.Enabled
     End Sub
 
 End Class

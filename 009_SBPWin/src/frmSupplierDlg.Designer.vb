@@ -73,10 +73,12 @@ Partial Class frmSupplierDlg
         '
         'bnCancel
         '
+        Me.bnCancel.Location = New System.Drawing.Point(344, 248)
         Me.bnCancel.Name = "bnCancel"
         '
         'bnOK
         '
+        Me.bnOK.Location = New System.Drawing.Point(256, 248)
         Me.bnOK.Name = "bnOK"
         '
         'GroupBox1
