@@ -342,6 +342,7 @@ Public Class DeliveryOrder
         Dim keys As ArrayList() = ChangedKeys(inDS)
         Try
             If sdaDeliveryMaster Is Nothing Or sdaDeliveryDetail Is Nothing Then CreateDataSet()
+            SetLimitDate(inDS)
             sdaDeliveryMaster.Update(inDS, MasterTableName)
             sdaDeliveryDetail.Update(inDS, DetailTableName)
             UpdateFollowing(keys)
@@ -353,6 +354,33 @@ Public Class DeliveryOrder
             Return False
         End Try
         Return True
+    End Function
+
+    ''' <summary>收款期限 of the rows to write: the date + the customer's PayDays, as sp_ShiftDelivery sets it.</summary>
+    Private Sub SetLimitDate(ByVal inDS As DataSet)
+        Using cnn As New SqlConnection(ConnectionString)
+            cnn.Open()
+            For Each dr As DataRow In inDS.Tables(MasterTableName).Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
+                Dim cmd As New SqlCommand("SELECT ISNULL(MAX(PayDays), 0) FROM Customer WHERE CustomerID = @ID", cnn)
+                cmd.Parameters.Add("@ID", SqlDbType.VarChar, 8).Value = dr("CustomerID")
+                If IsDate(dr("DeliveryDate")) Then dr("LimitDate") = Format(CDate(dr("DeliveryDate")).AddDays(CDbl(cmd.ExecuteScalar)), "yyyy/MM/dd")
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A sale written elsewhere (a quotation's 結轉, TL400's orders) read back and saved as DL110
+    ''' saves it, so that its due date and what follows it are set the same way.
+    ''' </summary>
+    Public Function SaveAgain(ByVal DeliveryID As String) As Boolean
+        mstrBegID = DeliveryID : mstrEndID = DeliveryID
+        Dim ds As DataSet = CreateDataSet()
+        For Each tbl As DataTable In ds.Tables
+            For Each dr As DataRow In tbl.Rows
+                dr.SetModified()
+            Next
+        Next
+        Return UpdateData(ds)
     End Function
 
     ''' <summary>

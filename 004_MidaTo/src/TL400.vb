@@ -236,6 +236,7 @@ Public Class TL400
                     Exec(cnn, "INSERT INTO DeliveryDetail(DeliveryID, SEQ, ProductID, SalesQuantity, SalesUnitPrice, DiscountRate, SalesAmount, Notes, UserNo, ModUser) VALUES (@p0, @p1, @p2, @p3, @p4, 10, @p5, '', @p6, @p6)", _
                         strID, intSEQ, IIf(IsDBNull(tblProduct.Rows(0)("ProductID")), drLine("ProductID"), tblProduct.Rows(0)("ProductID")), drLine("Quantity"), drLine("Price"), Math.Round(CDec(drLine("Quantity")) * CDec(drLine("Price")), 0), strUser)
                 Next
+                Call New DeliveryOrder().SaveAgain(strID)
                 intCount += 1
             Next
         Catch ex As Exception

@@ -467,6 +467,8 @@ Public Class QuotationOrder
         End Try
 
         cnn.Close()
+        ' The sale is saved again as DL110 saves it: its stock, last sale dates and balance follow.
+        DOrder.SaveAgain(DeliveryID)
         ' True only when at least one row is reported affected. If the procedure sets NOCOUNT ON,
         ' ExecuteNonQuery returns -1 and this gives False. An exception also gives False.
         Return iNo >= 1

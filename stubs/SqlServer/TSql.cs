@@ -135,8 +135,26 @@ public static class TSql
             o.Add(t);
         }
         SelectLists(o);
+        UnionOrder(o);
         Concat(o, stringVars);
         return o;
+    }
+
+    /// <summary>ORDER BY after a UNION: table.column naming a column of the first SELECT → that column's
+    /// position, as SQL Server takes it (MariaDB takes only the result's column names there).</summary>
+    static void UnionOrder(List<Tok> o)
+    {
+        int ob = o.FindLastIndex(t => t.Is("ORDER"));
+        if (o.Count == 0 || !o[0].Is("SELECT") || ob < 0 || !o.Take(ob).Any(t => t.Is("UNION"))) return;
+        var items = new List<List<Tok>> { new() };
+        for (int k = o.Count > 1 && (o[1].Is("DISTINCT") || o[1].Is("ALL")) ? 2 : 1; k < o.Count && !(o[k].Kind == K.Word && ListEnd.Contains(o[k].Text)); k++) { if (o[k].IsSym(",")) items.Add(new()); else items[^1].Add(o[k]); }
+        static bool Same(Tok a, Tok b) => a.Kind is K.Word or K.Ident && b.Kind is K.Word or K.Ident && a.Text.Equals(b.Text, StringComparison.OrdinalIgnoreCase);
+        static bool Column(List<Tok> it) => it.Count == 3 || it.Count == 4 && it[3].Kind is K.Word or K.Ident || it.Count == 5 && it[3].Is("AS");
+        for (int k = ob + 1; k + 2 < o.Count; k++)
+        {
+            int n = o[k + 1].IsSym(".") ? items.FindIndex(it => Column(it) && Same(it[0], o[k]) && it[1].IsSym(".") && Same(it[2], o[k + 2])) : -1;
+            if (n >= 0) { var num = new Tok { Kind = K.Num, Text = (n + 1).ToString(), Sp = o[k].Sp }; o.RemoveRange(k, 3); o.Insert(k, num); }
+        }
     }
 
     static Tok W2(string w, bool sp) { var t = Tok.W(w); t.Sp = sp; return t; }

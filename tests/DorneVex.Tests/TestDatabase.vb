@@ -15,7 +15,7 @@ Public Class TestDatabase
     <OneTimeSetUp>
     Public Sub CreateDatabase()
         Dim helper As New InstallDataBase.SQLHelper
-        helper.AuthMode = "2" : helper.LoginUser = "sa" : helper.Password = "sa" : helper.Server = "(local)"
+        helper.AuthMode = "2" : helper.LoginUser = "sa" : helper.Password = "sa" : helper.Server = New SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("ConnectSQLString")).DataSource
         Using cn As New SqlConnection(helper.GetConnectionString("master"))
             cn.Open()
             Try
