@@ -369,6 +369,8 @@ Public Class MainForm
         Dim ua As New jalroNex.Common.UserAuth
 
         Dim groups As jalroNex.Common.ModuleGroupInfo() = ua.GetAuthModuleList(currentUserNo)
+        ' The labels copy the sample's size, narrowed so that all of them fit in PanelGroup.
+        lbGroupSample.Width = Math.Min(lbGroupSample.Width, PanelGroup.Width \ Math.Max(groups.Length, 1))
         Dim i As Integer
         Dim groupLabel As Label
         For i = 0 To groups.Length - 1

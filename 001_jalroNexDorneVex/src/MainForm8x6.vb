@@ -393,6 +393,8 @@ Public Class MainForm8x6
         Dim userAuth As New UserAuth
         ' One group label is created for each module group the user may use.
         Dim Mglist As ModuleGroupInfo() = userAuth.GetAuthModuleList(currentUserNo)
+        ' The labels copy the sample's size, narrowed so that all of them fit in PanelGroup.
+        Me.lbGroupSample.Width = Math.Min(Me.lbGroupSample.Width, Me.PanelGroup.Width \ Math.Max(Mglist.Length, 1))
         Dim GroupLabel As Label
         For i As Integer = 0 To Mglist.Length - 1
             GroupLabel = GenerateGroupLabel(Mglist(i).Code, Mglist(i).Name)

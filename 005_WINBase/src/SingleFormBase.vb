@@ -198,7 +198,10 @@ Partial Public Class SingleFormBase
 #Region " * MenuItem"
     Private Sub mAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mAdd.Click, mCancel.Click, mDelete.Click, mEdit.Click, mPrint.Click, mUpdate.Click
         ' Dispatch is by MenuItem.Index, 0 to 5 in designer order (Add, Edit, Delete, Cancel,
-        ' Update, Print). Reordering the menu changes which handler runs.
+        ' Update, Print). Reordering the menu changes which handler runs. A shortcut acts only
+        ' where its button may be pressed: not hidden (SY130's Add) nor disabled (the add limit).
+        Dim bn As Button = CType(Choose(CType(sender, MenuItem).Index + 1, bnAdd, bnEdit, bnDelete, bnCancel, bnUpdate, bnPrint), Button)
+        If Not (bn.Visible AndAlso bn.Enabled) Then Exit Sub
         Select Case CType(sender, MenuItem).Index
             Case 0 : bnAdd.Focus() : bnAdd_Click(sender, e)
             Case 1 : bnEdit.Focus() : bnEdit_Click(sender, e)
@@ -502,7 +505,29 @@ Partial Public Class SingleFormBase
             RemoveHandler b.Parse, AddressOf Binding_Parse
             AddHandler b.Parse, AddressOf Binding_Parse
         Next
+        ConnectCombos(Me)
         actionMode = FormActionMode.Brows
+    End Sub
+
+    ''' <summary>
+    ''' Mono's ComboBox takes BindingContext(DataSource) as its list and looks its members up whole,
+    ''' where .NET takes "Table.Column" as the table's list, shared with the screen, and its column;
+    ''' a combo on a DataSet is given that table's list, registered as the shared manager's, and the
+    ''' column, so that picking a number moves the screen.
+    ''' </summary>
+    Private Sub ConnectCombos(ByVal parent As Control)
+        For Each ctl As Control In parent.Controls
+            ConnectCombos(ctl)
+            If Not TypeOf ctl Is ComboBox OrElse Not TypeOf CType(ctl, ComboBox).DataSource Is DataSet Then Continue For
+            With CType(ctl, ComboBox)
+                Dim display As New BindingMemberInfo(.DisplayMember), value As New BindingMemberInfo(.ValueMember)
+                Dim cm As CurrencyManager = CType(BindingContext(.DataSource, display.BindingPath), CurrencyManager)
+                GetType(BindingContext).GetMethod("Add", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(BindingContext, New Object() {cm.List, cm})
+                .DataSource = cm.List
+                .DisplayMember = display.BindingField
+                .ValueMember = value.BindingField
+            End With
+        Next
     End Sub
 #End Region
 

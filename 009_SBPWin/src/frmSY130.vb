@@ -75,10 +75,16 @@ Public Class frmSY130
 
         ' Mono's DataGrid drops the designer's columns when a new DataSource comes while it is bound.
         DataGrid1.SetDataBinding(Nothing, DataGrid1.DataMember)
+        ' Hooked before the grid, so that it runs first; see bmDetail_PositionChanged.
+        bmDetail = BindingContext(dsSY130, "Users.UsersUserAuthority")
+        AddHandler bmDetail.PositionChanged, AddressOf bmDetail_PositionChanged
         DataGrid1.DataSource = dsSY130
         ' The grid follows the UsersUserAuthority relation, so it lists only the current user's
         ' rows.
         DataGrid1.DataMember = "Users.UsersUserAuthority"
+        ' Mono's DataGridBoolColumn starts as if row 0 were being edited and paints that row from
+        ' its empty edit state, unticked; aborting that edit makes it paint the stored value.
+        DataGrid1.EndEdit(dRunning, 0, True)
 
         ' Set the CurrencyManager to the current form's BindingContext.
         ' Keeping reference to bmMaster for later use.
@@ -88,6 +94,17 @@ Public Class frmSY130
 
         InitDataAccessObject(dsSY130, "Users", CType(objSY130, IDAL))
         txUserID.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Mono's read-only DataGrid has no rows while a user without rights is shown, and on moving
+    ''' to a user with rights it goes to the first of them before making their rows, and fails; it
+    ''' is bound anew here, which makes the rows first.
+    ''' </summary>
+    Private Sub bmDetail_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If DataGrid1.VisibleRowCount > 0 OrElse bmDetail.Count = 0 Then Exit Sub
+        DataGrid1.SetDataBinding(Nothing, DataGrid1.DataMember)
+        DataGrid1.SetDataBinding(dsSY130, DataGrid1.DataMember)
     End Sub
 
     Protected Overrides Sub ShowMessageNoNullAllowed(ByVal ColumnID As String)
