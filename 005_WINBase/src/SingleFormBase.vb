@@ -621,7 +621,31 @@ Partial Public Class SingleFormBase
             TS.HeaderBackColor = Color.LightSteelBlue
             TS.HeaderForeColor = Color.DimGray
             TS.SelectionBackColor = Color.CadetBlue
+            For Each col As DataGridColumnStyle In TS.GridColumnStyles
+                If TypeOf col Is DataGridTextBoxColumn Then AddHandler CType(col, DataGridTextBoxColumn).TextBox.KeyPress, AddressOf GridEditor_KeyPress
+            Next
         Next
+        AddHandler grid.Enter, AddressOf Grid_Enter
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid entered on its new-row line opens its cell editor there without adding the
+    ''' row, so the first value typed has no row to go to and is lost; the row is added here, as a
+    ''' click on that line adds it (and is dropped again if nothing is typed).
+    ''' </summary>
+    Private Sub Grid_Enter(ByVal sender As Object, ByVal e As EventArgs)
+        With CType(sender, DataGrid)
+            If Not .ReadOnly AndAlso .CurrentRowIndex = .BindingContext(.DataSource, .DataMember).Count Then .CurrentCell = .CurrentCell
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Mono hands the Tab that leaves a cell to that cell's editor once it is hidden, which marks
+    ''' the editor as typed in again; its text would then be written into the row the grid moves to
+    ''' next, such as the first line copied into another document. A hidden editor is left untyped.
+    ''' </summary>
+    Private Sub GridEditor_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        If Not CType(sender, Control).Visible Then CType(sender, DataGridTextBox).IsInEditOrNavigateMode = True
     End Sub
 #End Region
 

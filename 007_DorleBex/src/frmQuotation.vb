@@ -788,8 +788,8 @@ Public Class frmQuotation
         ' empty list gets a passing row until the detail binding exists.
         Dim drPass As DataRow = Nothing
         If dsQuotationOrder.Tables("QuotationMaster").Rows.Count = 0 Then drPass = dsQuotationOrder.Tables("QuotationMaster").Rows.Add(New Object() {})
-        Me.DataGrid1.DataSource = Me.dsQuotationOrder
-        Me.DataGrid1.DataMember = "QuotationMaster.QuotationOrder"
+        ' One call sets both: Mono's grid given a new source alone clears the column styles.
+        Me.DataGrid1.SetDataBinding(Me.dsQuotationOrder, "QuotationMaster.QuotationOrder")
         With Me.dsQuotationOrder.Tables("QuotationMaster")
             .Columns("QuotationDate").DefaultValue = Format(Date.Today.Date, "yyyy/MM/dd")
             .Columns("ProjectName").DefaultValue = ""

@@ -315,9 +315,9 @@ Public Class frmAccountPayable
         lblSupplierName.DataBindings.Add(New System.Windows.Forms.Binding("Text", dsAccountPayable, "AccountPayableMaster.SupplierAttribName"))
 
         '進行DataGrid的資料連接
+        ' One call sets both: Mono's grid given a new source alone clears the column styles.
         With gdDetail
-            .DataSource = dsAccountPayable
-            .DataMember = "AccountPayableMaster.AccountPayable"
+            .SetDataBinding(dsAccountPayable, "AccountPayableMaster.AccountPayable")
         End With
 
         cboPrepaidType.DataBindings.Clear()

@@ -265,8 +265,8 @@ Partial Public Class frmAccountReceivable
         Me.dtDueDate.DataBindings.Add(New Binding("Text", Me.dsAccountReceive, "AccountReceivableMaster.DueDate"))
         Me.lblCustomerName.DataBindings.Clear()
         Me.lblCustomerName.DataBindings.Add(New Binding("Text", Me.dsAccountReceive, "AccountReceivableMaster.CustomerAttribName"))
-        Me.gdDetail.DataSource = Me.dsAccountReceive
-        Me.gdDetail.DataMember = "AccountReceivableMaster.AccountReceive"
+        ' One call sets both: Mono's grid given a new source alone clears the column styles.
+        Me.gdDetail.SetDataBinding(Me.dsAccountReceive, "AccountReceivableMaster.AccountReceive")
         Me.cboReceiveType.DataBindings.Clear()
         ' ReceiveType stores the combo index; the default 0 selects the first entry.
         Me.cboReceiveType.DataBindings.Add(New Binding("SelectedIndex", Me.dsAccountReceive, "AccountReceivableMaster.ReceiveType"))

@@ -790,8 +790,8 @@ Public Class frmDeliveryOrder
         ' list gets a passing row until the detail binding exists.
         Dim drPass As DataRow = Nothing
         If dsDeliveryOrder.Tables("DeliveryMaster").Rows.Count = 0 Then drPass = dsDeliveryOrder.Tables("DeliveryMaster").Rows.Add(New Object() {})
-        DataGrid1.DataSource = dsDeliveryOrder
-        DataGrid1.DataMember = "DeliveryMaster.DeliveryOrder"
+        ' One call sets both: Mono's grid given a new source alone clears the column styles.
+        DataGrid1.SetDataBinding(dsDeliveryOrder, "DeliveryMaster.DeliveryOrder")
 
         With dsDeliveryOrder.Tables("DeliveryMaster")
             .Columns("DeliveryProperty").DefaultValue = "1"
