@@ -21,7 +21,7 @@ xvfb-run -a -s "-screen 0 1024x768x24" mono "$runner" bin/DorneVex.Tests/DorneVe
   --noresult --inprocess --workers=1 > "$log" 2>&1
 rc=$?
 set -e
-sed -n "/^Errors, Failures/,/^Run Settings/p" "$log" | head -60
+sed -n "/^Errors, Failures/,/^Run Settings/p" "$log" | head -60 || true
 summary=$(grep -m1 "Test Count:" "$log" || true)
 passed=$(echo "$summary" | sed -n 's/.*Passed: \([0-9]*\).*/\1/p')
 failed=$(echo "$summary" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p')
