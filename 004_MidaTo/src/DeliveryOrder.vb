@@ -342,7 +342,8 @@ Public Class DeliveryOrder
         Dim keys As ArrayList() = ChangedKeys(inDS)
         Try
             If sdaDeliveryMaster Is Nothing Or sdaDeliveryDetail Is Nothing Then CreateDataSet()
-            SetLimitDate(inDS)
+            ' 收款期限: the date + the customer's PayDays, as sp_ShiftDelivery sets it.
+            SetLimitDate(ConnectionString, inDS.Tables(MasterTableName).Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent), "DeliveryDate", "Customer")
             sdaDeliveryMaster.Update(inDS, MasterTableName)
             sdaDeliveryDetail.Update(inDS, DetailTableName)
             UpdateFollowing(keys)
@@ -355,18 +356,6 @@ Public Class DeliveryOrder
         End Try
         Return True
     End Function
-
-    ''' <summary>收款期限 of the rows to write: the date + the customer's PayDays, as sp_ShiftDelivery sets it.</summary>
-    Private Sub SetLimitDate(ByVal inDS As DataSet)
-        Using cnn As New SqlConnection(ConnectionString)
-            cnn.Open()
-            For Each dr As DataRow In inDS.Tables(MasterTableName).Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
-                Dim cmd As New SqlCommand("SELECT ISNULL(MAX(PayDays), 0) FROM Customer WHERE CustomerID = @ID", cnn)
-                cmd.Parameters.Add("@ID", SqlDbType.VarChar, 8).Value = dr("CustomerID")
-                If IsDate(dr("DeliveryDate")) Then dr("LimitDate") = Format(CDate(dr("DeliveryDate")).AddDays(CDbl(cmd.ExecuteScalar)), "yyyy/MM/dd")
-            Next
-        End Using
-    End Sub
 
     ''' <summary>
     ''' A sale written elsewhere (a quotation's 結轉, TL400's orders) read back and saved as DL110

@@ -325,18 +325,6 @@ Public Class PurchaseOrder
         Call New Product().UpdateLastQTY()
     End Sub
 
-    ''' <summary>付款期限 of the purchases and returns to write: the date + the supplier's PayDays.</summary>
-    Private Sub SetLimitDate(ByVal inDS As DataSet)
-        Using cnn As New SqlConnection(ConnectionString)
-            cnn.Open()
-            For Each dr As DataRow In inDS.Tables(MasterTableName).Select("PurchaseProperty < '4'", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
-                Dim cmd As New SqlCommand("SELECT ISNULL(MAX(PayDays), 0) FROM Supplier WHERE SupplierID = @ID", cnn)
-                cmd.Parameters.Add("@ID", SqlDbType.VarChar, 8).Value = dr("SupplierID")
-                If IsDate(dr("PurchaseDate")) Then dr("LimitDate") = Format(CDate(dr("PurchaseDate")).AddDays(CDbl(cmd.ExecuteScalar)), "yyyy/MM/dd")
-            Next
-        End Using
-    End Sub
-
     ''' <summary>Saves the master rows only; True when a row was written.</summary>
     Public Function UpdateMaster(ByRef inDS As DataSet) As Boolean
         Try
@@ -380,7 +368,8 @@ Public Class PurchaseOrder
         If inDS Is Nothing Then Return False
         Try
             If sdaPurchaseMaster Is Nothing Or sdaPurchaseDetail Is Nothing Then CreateDataSet()
-            SetLimitDate(inDS)
+            ' 付款期限 of the purchases and returns: the date + the supplier's PayDays.
+            SetLimitDate(ConnectionString, inDS.Tables(MasterTableName).Select("PurchaseProperty < '4'", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent), "PurchaseDate", "Supplier")
             sdaPurchaseMaster.Update(inDS, MasterTableName)
             sdaPurchaseDetail.Update(inDS, DetailTableName)
             UpdateLastData()
