@@ -28,18 +28,23 @@ Public Class frmAutoVouc
             .EndID = txEndID.Text
         End With
 
+        ' Each grid is first unbound with its table named: Mono's DataGrid given a new DataSource without
+        ' it (as after 重新篩選) drops the designer's columns.
         ' The fourth tab loads no grid, yet the buttons below still switch state.
         Select Case TabControl1.SelectedIndex
             Case 0
                 dsVouPurchase = objAutoVouc.CreateDataSet_Purchase
+                DataGrid1.SetDataBinding(Nothing, "PurchaseMaster")
                 DataGrid1.DataSource = dsVouPurchase
                 DataGrid1.DataMember = "PurchaseMaster"
             Case 1
                 dsVouDelivery = objAutoVouc.CreateDataSet_Delivery
+                DataGrid2.SetDataBinding(Nothing, "DeliveryMaster")
                 DataGrid2.DataSource = dsVouDelivery
                 DataGrid2.DataMember = "DeliveryMaster"
             Case 2
                 dsPayablePurchase = objAutoVouc.CreateDataSet_PayablePurchase
+                DataGrid3.SetDataBinding(Nothing, "AccountPayableMaster")
                 DataGrid3.DataSource = dsPayablePurchase
                 DataGrid3.DataMember = "AccountPayableMaster"
         End Select

@@ -91,6 +91,8 @@ Public Class frmBank
         cboID.DataSource = dsBank
         cboID.DisplayMember = "Bank.BankID"
         cboID.ValueMember = "Bank.BankID"
+        ' Mono's DataGrid drops the designer's columns when a new DataSource comes while it is bound.
+        DataGrid1.SetDataBinding(Nothing, DataGrid1.DataMember)
         DataGrid1.DataSource = dsBank
         DataGrid1.DataMember = "Bank"
         With dsBank.Tables("Bank")

@@ -76,6 +76,20 @@ Public Class MasterFileScreenTests
         Assert.AreEqual(2, Scalar("SELECT COUNT(*) FROM Bank"))
     End Sub
 
+    ''' <summary>After 載入 the bank list still shows its three columns.</summary>
+    <Test>
+    Public Sub BA150BankListKeepsItsColumnsAfterLoad()
+        Dim frm As New SBPWin.frmBank
+        frm.Show()
+        Try
+            Handle(frm, "bnLoad_Click")
+            Dim grid As DataGrid = CType(Member(frm, "DataGrid1"), DataGrid)
+            Assert.AreEqual({"銀行編號", "銀行簡稱", "銀行名稱"}, grid.TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle)().Select(Function(c) c.HeaderText).ToArray())
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
     ''' <summary>A click at the middle of 確定 reaches it, and the report lists the range.</summary>
     <Test>
     Public Sub BA230OKCanBeClickedAndPrintsTheRange()

@@ -73,6 +73,10 @@ Public Class TLJobsTests
         Return CType(dg.DataSource, DataSet).Tables(dg.DataMember)
     End Function
 
+    Private Shared Function Headers(ByVal frm As Form, ByVal name As String) As String()
+        Return CType(Member(frm, name), DataGrid).TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle)().Select(Function(c) c.HeaderText).ToArray()
+    End Function
+
     <Test>
     Public Sub TL100KeepsTheCompanyParameters()
         Dim frm As New SBPWin.frmTL100
@@ -225,7 +229,10 @@ Public Class TLJobsTests
         Exec("DROP DATABASE " & hyperWeb)
     End Sub
 
-    ''' <summary>TL500 lists the purchases, sales and payments of April 2061 without a voucher and writes theirs.</summary>
+    ''' <summary>
+    ''' TL500 lists the purchases, sales and payments of April 2061 without a voucher and writes theirs;
+    ''' after 重新篩選 each list keeps the columns it had.
+    ''' </summary>
     <Test>
     Public Sub TL500GivesEachListedDocumentItsVoucher()
         AddPurchase("2061040101", "2061/04/01", "1", "TL61X", 10, 10)
@@ -242,6 +249,7 @@ Public Class TLJobsTests
             SetText(frm, "txBegDate", "2061/04/01", "txEndDate", "2061/04/30")
             Click(frm, "buSelect")
             Assert.AreEqual({docs(i)(2)}, Grid(frm, "DataGrid" & (i + 1)).Rows.Cast(Of DataRow)().Select(Function(r) r(docs(i)(1)).ToString).ToArray())
+            Dim firstColumns As String() = Headers(frm, "DataGrid" & (i + 1))
             Assert.AreEqual({"傳票轉開成功！！"}, Click(frm, "buOK"))
             Dim voucID As Object = Scalar(String.Format("SELECT VoucID FROM {0} WHERE {1} = '{2}'", docs(i)(0), docs(i)(1), docs(i)(2)))
             Assert.AreEqual(0D, Scalar("SELECT SUM(Debit - Credit) FROM Voucher WHERE VoucID = '" & CStr(voucID) & "'"), "balanced")
@@ -249,6 +257,7 @@ Public Class TLJobsTests
             SetText(frm, "txBegDate", "2061/04/01", "txEndDate", "2061/04/30")
             Click(frm, "buSelect")
             Assert.AreEqual(0, Grid(frm, "DataGrid" & (i + 1)).Rows.Count, "no longer listed")
+            Assert.AreEqual(firstColumns, Headers(frm, "DataGrid" & (i + 1)), "the designer's columns after 重新篩選")
         Next
         Assert.AreEqual(20D, Scalar("SELECT v.Debit FROM Voucher v JOIN DeliveryMaster d ON d.VoucID = v.VoucID WHERE d.DeliveryID = '2061040201' AND v.AccItemName = N'銷貨退回'"))
         frm.Close()
