@@ -530,17 +530,9 @@ Public Class AccountPayable
         Return blnResult
     End Function
 
-    ''' <summary>
-    ''' The suppliers of the payments held in inDS (a deleted row by its original value), taken
-    ''' before a write removes deleted rows.
-    ''' </summary>
+    ''' <summary>The suppliers of the payments held in inDS, taken before a write removes deleted rows.</summary>
     Private Function ChangedSuppliers(ByVal inDS As DataSet) As ArrayList
-        Dim al As New ArrayList, v As Object
-        For Each dr As DataRow In inDS.Tables(MasterTableName).Rows
-            v = dr("SupplierID", If(dr.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current))
-            If Not IsDBNull(v) AndAlso Not al.Contains(v) Then al.Add(v)
-        Next
-        Return al
+        Return ChangedParties(inDS.Tables(MasterTableName), "Supplier")
     End Function
 
     ''' <summary>
@@ -548,15 +540,7 @@ Public Class AccountPayable
     ''' (sp_APBalance).
     ''' </summary>
     Private Sub UpdateBalances(ByVal suppliers As ArrayList)
-        Using cn As New SqlConnection(ConnectionString)
-            cn.Open()
-            For Each id As String In suppliers
-                Dim cmd As New SqlCommand("sp_APBalance", cn)
-                cmd.CommandType = CommandType.StoredProcedure
-                cmd.Parameters.Add("@SupplierID", SqlDbType.VarChar, 8).Value = id
-                cmd.ExecuteNonQuery()
-            Next
-        End Using
+        UpdatePartyBalances(ConnectionString, "sp_APBalance", "Supplier", suppliers)
     End Sub
 
 End Class

@@ -480,17 +480,9 @@ Public Class AccountReceiveable
 
   End Function
 
-  ''' <summary>
-  ''' The customers of the receipts held in inDS (a deleted row by its original value), taken
-  ''' before a write removes deleted rows.
-  ''' </summary>
+  ''' <summary>The customers of the receipts held in inDS, taken before a write removes deleted rows.</summary>
   Private Function ChangedCustomers(ByVal inDS As DataSet) As ArrayList
-    Dim al As New ArrayList, v As Object
-    For Each dr As DataRow In inDS.Tables(MasterTableName).Rows
-      v = dr("CustomerID", If(dr.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current))
-      If Not IsDBNull(v) AndAlso Not al.Contains(v) Then al.Add(v)
-    Next
-    Return al
+    Return ChangedParties(inDS.Tables(MasterTableName), "Customer")
   End Function
 
   ''' <summary>
@@ -498,15 +490,7 @@ Public Class AccountReceiveable
   ''' receipts (sp_ARBalance).
   ''' </summary>
   Private Sub UpdateBalances(ByVal customers As ArrayList)
-    Using cn As New SqlConnection(ConnectionString)
-      cn.Open()
-      For Each id As String In customers
-        Dim cmd As New SqlCommand("sp_ARBalance", cn)
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Parameters.Add("@CustomerID", SqlDbType.VarChar, 8).Value = id
-        cmd.ExecuteNonQuery()
-      Next
-    End Using
+    UpdatePartyBalances(ConnectionString, "sp_ARBalance", "Customer", customers)
   End Sub
 
 End Class
