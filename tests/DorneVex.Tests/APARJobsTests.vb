@@ -37,11 +37,7 @@ Public Class APARJobsTests
             main = New jalroNex.DorneVex.MainForm
             main.Show()
         End If
-        Dim tree As New TreeView
-        tree.Nodes.Add(node)
-        tree.SelectedNode = tree.Nodes(0)
-        main.SelectedNode(tree, EventArgs.Empty)
-        Return main.ActiveMdiChild
+        Return OpenMenu(main, node)
     End Function
 
     <OneTimeTearDown>
@@ -76,23 +72,11 @@ Public Class APARJobsTests
     ''' </summary>
     Private Shared Function AnswerYes(ByVal action As Action) As List(Of String)
         Dim shown As New List(Of String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.Modal Then
-                                           shown.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                                           Dim yes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Contains("Yes"))
-                                           If yes IsNot Nothing AndAlso shown.Count = 1 Then yes.PerformClick() Else f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
+        AnswerModals(action, Sub(f)
+                                 shown.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                 Dim yes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Contains("Yes"))
+                                 If yes IsNot Nothing AndAlso shown.Count = 1 Then yes.PerformClick() Else f.Close()
+                             End Sub)
         Return shown
     End Function
 

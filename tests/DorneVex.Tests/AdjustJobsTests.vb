@@ -30,21 +30,12 @@ Public Class AdjustJobsTests
 
     Private Shared Function Answer(ByVal action As Action) As List(Of String)
         Dim shown As New List(Of String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each m As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       Dim text As String = m.GetType().Name & " " & If(m.GetType().Name = "MessageBoxForm", CStr(Member(m, "msgbox_text")), String.Join(" ", m.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                                       shown.Add(text)
-                                       Dim yes As Button = m.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Contains("Yes"))
-                                       If yes IsNot Nothing AndAlso text.Contains("確定") Then yes.PerformClick() Else m.Close()
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop() : timer.Dispose()
-        End Try
+        AnswerModals(action, Sub(m)
+                                 Dim text As String = m.GetType().Name & " " & If(m.GetType().Name = "MessageBoxForm", CStr(Member(m, "msgbox_text")), String.Join(" ", m.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                 shown.Add(text)
+                                 Dim yes As Button = m.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Contains("Yes"))
+                                 If yes IsNot Nothing AndAlso text.Contains("確定") Then yes.PerformClick() Else m.Close()
+                             End Sub)
         Return shown
     End Function
 

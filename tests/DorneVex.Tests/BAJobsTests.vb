@@ -52,10 +52,7 @@ Public Class BAJobsTests
             AddHandler timer.Tick, Sub() Answer()
             timer.Start()
         End If
-        Dim tree As New TreeView
-        tree.SelectedNode = tree.Nodes.Add(node)
-        main.SelectedNode(tree, EventArgs.Empty)
-        Return main.ActiveMdiChild
+        Return OpenMenu(main, node)
     End Function
 
     ''' <summary>

@@ -105,22 +105,13 @@ Public Class DLJobsTests
     ''' <summary>Runs an action that opens a report window as a dialog: its rows and heading; message boxes are closed.</summary>
     Private Shared Function Preview(ByVal action As Action, ByRef heading As String) As DataTable
         Dim rows As DataTable = Nothing, h As String = ""
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       If f.GetType().Name <> "ReportForm" Then
-                                           f.Close()
-                                       ElseIf f.Visible Then
-                                           rows = ReportRows(f, h)
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        AnswerModals(action, Sub(f)
+                                 If f.GetType().Name <> "ReportForm" Then
+                                     f.Close()
+                                 ElseIf f.Visible Then
+                                     rows = ReportRows(f, h)
+                                 End If
+                             End Sub)
         heading = h
         Return rows
     End Function
@@ -141,18 +132,11 @@ Public Class DLJobsTests
 
     ''' <summary>Runs an action, pressing Yes on the question it asks.</summary>
     Private Shared Sub AnswerYes(ByVal action As Action)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each b As Button In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).SelectMany(Function(x) x.Controls.OfType(Of Button)()).Where(Function(x) x.Text = "Yes").ToList()
-                                       b.PerformClick()
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        AnswerModals(action, Sub(f)
+                                 For Each b As Button In f.Controls.OfType(Of Button)().Where(Function(x) x.Text = "Yes").ToList()
+                                     b.PerformClick()
+                                 Next
+                             End Sub)
     End Sub
 
     <Test>

@@ -44,13 +44,8 @@ Public Class DetailGridTests
         main.Dispose()
     End Sub
 
-    ''' <summary>Double-clicks the menu node of a code and returns the screen it opened.</summary>
     Private Function Open(ByVal code As String) As Form
-        Dim tree As New TreeView
-        tree.Nodes.Add(code)
-        tree.SelectedNode = tree.Nodes(0)
-        main.SelectedNode(tree, EventArgs.Empty)
-        Return main.ActiveMdiChild
+        Return OpenMenu(main, code)
     End Function
 
     ''' <summary>A new purchase of supplier DG01 on the date typed, its number made from the date.</summary>

@@ -40,19 +40,11 @@ Public Class DocumentFollowUpTests
     ''' <summary>Runs an action, answering each message box with Yes; returns their texts.</summary>
     Private Shared Function AnswerYes(ByVal action As Action) As List(Of String)
         Dim shown As New List(Of String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.DialogResult = DialogResult.None).ToList()
-                                       shown.Add(CStr(Member(f, "msgbox_text")))
-                                       f.DialogResult = DialogResult.Yes
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        AnswerModals(action, Sub(f)
+                                 If f.DialogResult <> DialogResult.None Then Exit Sub
+                                 shown.Add(CStr(Member(f, "msgbox_text")))
+                                 f.DialogResult = DialogResult.Yes
+                             End Sub)
         Return shown
     End Function
 

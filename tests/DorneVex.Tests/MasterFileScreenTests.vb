@@ -102,17 +102,13 @@ Public Class MasterFileScreenTests
             Dim hit As Control = dlg.GetChildAtPoint(New Point(bnOK.Left + bnOK.Width \ 2, bnOK.Top + bnOK.Height \ 2))
             Assert.AreSame(bnOK, hit)
             Dim ids As String() = Nothing
-            Dim timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick, Sub()
-                                       For Each f As SBPWin.ReportForm In Application.OpenForms.OfType(Of SBPWin.ReportForm)().ToList()
-                                           Dim ds As DataSet = CType(Member(CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, "Data"), DataSet)
-                                           ids = ds.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray()
-                                           f.Close()
-                                       Next
-                                   End Sub
-            timer.Start()
-            CType(hit, Button).PerformClick()
-            timer.Dispose()
+            AnswerModals(Sub() CType(hit, Button).PerformClick(),
+                         Sub(f)
+                             If Not TypeOf f Is SBPWin.ReportForm Then Exit Sub
+                             Dim ds As DataSet = CType(Member(CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, "Data"), DataSet)
+                             ids = ds.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray()
+                             f.Close()
+                         End Sub)
             Assert.AreEqual({"BS000001"}, ids)
         Finally
             dlg.Close()

@@ -42,10 +42,7 @@ Public Class PurchaseJobsTests
 
     ''' <summary>Double-clicks the menu node of a code and returns the screen it opened.</summary>
     Private Function Open(Of T As Form)(ByVal code As String) As T
-        Dim tree As New TreeView
-        tree.Nodes.Add(code)
-        tree.SelectedNode = tree.Nodes(0)
-        main.SelectedNode(tree, EventArgs.Empty)
+        OpenMenu(main, code)
         Return main.MdiChildren.OfType(Of T)().First()
     End Function
 

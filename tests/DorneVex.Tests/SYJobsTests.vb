@@ -35,10 +35,7 @@ Public Class SYJobsTests
             main.Show()
             Environment.CurrentDirectory = strDir
         End If
-        Dim tree As New TreeView
-        tree.SelectedNode = tree.Nodes.Add(node)
-        main.SelectedNode(tree, EventArgs.Empty)
-        Return main.ActiveMdiChild
+        Return OpenMenu(main, node)
     End Function
 
     ''' <summary>
@@ -52,38 +49,29 @@ Public Class SYJobsTests
             m = t.GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
             t = t.BaseType
         Loop
-        Dim shown As New List(Of String), seen As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If seen.Contains(f) OrElse Not f.Modal Then Continue For
-                                       seen.Add(f)
-                                       If TypeOf f Is SBPWin.ReportForm Then
-                                           report = CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
-                                           f.Close()
-                                       ElseIf TypeOf f Is WINBase.FormBase Then
-                                           Try
-                                               fill(f)
-                                           Catch ex As Exception
-                                               shown.Add(f.Name & ": " & ex.Message)
-                                               f.Close()
-                                           End Try
-                                       Else
-                                           shown.Add(CStr(Member(f, "msgbox_text")))
-                                           Dim answer As String = If(shown.Last().Contains("繼續新增"), "No", "Yes")
-                                           Dim bn As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = answer)
-                                           If bn Is Nothing Then bn = f.Controls.OfType(Of Button)().First()
-                                           bn.PerformClick()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            m.Invoke(frm, New Object() {frm, EventArgs.Empty})
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
+        Dim shown As New List(Of String), seen As New List(Of Form)
+        AnswerModals(Sub() m.Invoke(frm, New Object() {frm, EventArgs.Empty}),
+                     Sub(f)
+                         If seen.Contains(f) Then Exit Sub
+                         seen.Add(f)
+                         If TypeOf f Is SBPWin.ReportForm Then
+                             report = CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
+                             f.Close()
+                         ElseIf TypeOf f Is WINBase.FormBase Then
+                             Try
+                                 fill(f)
+                             Catch ex As Exception
+                                 shown.Add(f.Name & ": " & ex.Message)
+                                 f.Close()
+                             End Try
+                         Else
+                             shown.Add(CStr(Member(f, "msgbox_text")))
+                             Dim answer As String = If(shown.Last().Contains("繼續新增"), "No", "Yes")
+                             Dim bn As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = answer)
+                             If bn Is Nothing Then bn = f.Controls.OfType(Of Button)().First()
+                             bn.PerformClick()
+                         End If
+                     End Sub)
         Return shown
     End Function
 

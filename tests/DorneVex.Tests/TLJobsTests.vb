@@ -16,33 +16,22 @@ Public Class TLJobsTests
     ''' box with Yes (or OK). Returns the texts shown. The wait window closes itself.
     ''' </summary>
     Private Shared Function Answer(ByVal action As Action, Optional ByVal pw As String = "") As List(Of String)
-        Dim shown As New List(Of String)
-        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If before.Contains(f) OrElse Not f.Modal OrElse TypeOf f Is WINBase.frmWait2 Then Continue For
-                                       before.Add(f)
-                                       If TypeOf f Is WINBase.frmDbPassword Then
-                                           CType(Member(f, "chkPassword"), CheckBox).Checked = pw <> ""
-                                           CType(Member(f, "txtPassword"), TextBox).Text = pw
-                                           CType(Member(f, "butOK"), Button).PerformClick()
-                                       ElseIf TypeOf f Is SBPWin.frmTL300 Then
-                                           shown.Add(CType(Member(f, "txtFilePath1"), TextBox).Text)
-                                           f.Close()
-                                       Else
-                                           shown.Add(CStr(Member(f, "msgbox_text")))
-                                           f.DialogResult = DialogResult.Yes
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
+        Dim shown As New List(Of String), seen As New List(Of Form)
+        AnswerModals(action, Sub(f)
+                                 If seen.Contains(f) OrElse TypeOf f Is WINBase.frmWait2 Then Exit Sub
+                                 seen.Add(f)
+                                 If TypeOf f Is WINBase.frmDbPassword Then
+                                     CType(Member(f, "chkPassword"), CheckBox).Checked = pw <> ""
+                                     CType(Member(f, "txtPassword"), TextBox).Text = pw
+                                     CType(Member(f, "butOK"), Button).PerformClick()
+                                 ElseIf TypeOf f Is SBPWin.frmTL300 Then
+                                     shown.Add(CType(Member(f, "txtFilePath1"), TextBox).Text)
+                                     f.Close()
+                                 Else
+                                     shown.Add(CStr(Member(f, "msgbox_text")))
+                                     f.DialogResult = DialogResult.Yes
+                                 End If
+                             End Sub)
         Return shown
     End Function
 

@@ -1,9 +1,9 @@
 Imports System.Reflection
 
 ''' <summary>
-''' What the tests need to drive forms as a user would: a form's Friend controls and Private
-''' handlers, and the modal message boxes its handlers show, which are answered with their default
-''' button so that a test never waits on a screen.
+''' What the tests need to drive forms as a user would: a screen opened from the main window's
+''' menu, a form's Friend controls and Private handlers, and the modal forms its handlers show,
+''' which are closed or answered so that a test never waits on a screen.
 ''' </summary>
 Public Module Ui
 
@@ -33,17 +33,34 @@ Public Module Ui
         Return AnswerMessages(Sub() m.Invoke(target, New Object() {target, EventArgs.Empty}))
     End Function
 
+    ''' <summary>Double-clicks the menu node of a code in the main window and returns the screen it opened.</summary>
+    Public Function OpenMenu(ByVal main As jalroNex.DorneVex.MainForm, ByVal code As String) As Form
+        Dim tree As New TreeView
+        tree.SelectedNode = tree.Nodes.Add(code)
+        main.SelectedNode(tree, EventArgs.Empty)
+        Return main.ActiveMdiChild
+    End Function
+
     ''' <summary>Runs an action; every modal form it opens is closed after its text is noted.</summary>
     Public Function AnswerMessages(ByVal action As Action) As List(Of String)
         Dim shown As New List(Of String)
+        AnswerModals(action, Sub(f)
+                                 shown.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & f.Text)
+                                 f.Close()
+                             End Sub)
+        Return shown
+    End Function
+
+    ''' <summary>
+    ''' Runs an action as the user at the screen: a timer hands answer each modal form that was not
+    ''' open before, at every tick while that form stays open.
+    ''' </summary>
+    Public Sub AnswerModals(ByVal action As Action, ByVal answer As Action(Of Form))
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If Not before.Contains(f) AndAlso f.Modal Then
-                                           shown.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & f.Text)
-                                           f.Close()
-                                       End If
+                                       If Not before.Contains(f) AndAlso f.Modal Then answer(f)
                                    Next
                                End Sub
         timer.Start()
@@ -53,7 +70,6 @@ Public Module Ui
             timer.Stop()
             timer.Dispose()
         End Try
-        Return shown
-    End Function
+    End Sub
 
 End Module
