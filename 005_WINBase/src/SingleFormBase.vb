@@ -682,7 +682,7 @@ Partial Public Class SingleFormBase
         Try
             ' EndCurrentEdit commits the bound controls into the row first. A missing required
             ' value surfaces here as NoNullAllowedException.
-            WriteBoundText(Me)
+            WriteBoundText()
             BMaster.EndCurrentEdit()
             ' Without pending changes nothing is sent to DataObject, and the result counts as
             ' success.
@@ -715,8 +715,8 @@ Partial Public Class SingleFormBase
     ''' EndCurrentEdit as .NET does, so text the code put into a box would be lost; the master's
     ''' boxes whose text differs from their row are written here.
     ''' </summary>
-    Private Sub WriteBoundText(ByVal parent As Control)
-        For Each b As Binding In MasterBindings(parent, New List(Of Binding))
+    Protected Sub WriteBoundText()
+        For Each b As Binding In MasterBindings(Me, New List(Of Binding))
             If BMaster.Position < 0 OrElse Not TypeOf BMaster.Current Is DataRowView Then Exit Sub
             Dim v As Object = CType(BMaster.Current, DataRowView)(b.BindingMemberInfo.BindingField)
             If b.Control.Text <> IIf(IsDBNull(v), "", v.ToString) Then b.WriteValue()

@@ -585,9 +585,7 @@ Public Class frmDeliveryOrder
     Private Sub SaveMasterData()        '開新檔是要將資料先行寫入dataset中
         Dim bRes As Boolean
         ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
-        For Each b As Binding In bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         bmMaster.EndCurrentEdit()
         bRes = objDeliveryOrder.UpdateMaster(dsDeliveryOrder)
         If bRes Then

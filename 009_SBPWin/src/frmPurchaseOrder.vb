@@ -508,9 +508,7 @@ Public Class frmPurchaseOrder
     ''' </summary>
     Private Sub SaveMasterData()
         ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
-        For Each b As Binding In bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         bmMaster.EndCurrentEdit()
 
         Dim blnUpdate As Boolean = objPurchaseOrder.UpdateMaster(dsPurchaseOrder)
