@@ -541,9 +541,7 @@ Public Class frmQuotation
     ''' </summary>
     Private Sub SaveMasterData()
         ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
-        For Each b As Binding In bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         Me.bmMaster.EndCurrentEdit()
 
         '資料儲存錯誤，顯示錯誤資料

@@ -73,9 +73,7 @@ Public Class frmAccountPayable
         ' The master row is saved as soon as its ID is accepted. The detail grid is enabled only
         ' after that write succeeds. Mono's EndCurrentEdit does not take the boxes' text into the
         ' row, so it is written first.
-        For Each b As Binding In bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         bmMaster.EndCurrentEdit()
         If objAccountPayable.UpdateMaster(dsAccountPayable) Then
             dsAccountPayable.AcceptChanges()

@@ -124,9 +124,7 @@ Partial Public Class frmAccountReceivable
         End If
         ' Push pending control values into the row before UpdateMaster reads the dataset. Mono's
         ' EndCurrentEdit does not take the boxes' text into the row, so it is written first.
-        For Each b As Binding In Me.bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         Me.bmMaster.EndCurrentEdit()
         If Me.objAccountReceive.UpdateMaster(Me.dsAccountReceive) Then
             ' After a successful save the rows are marked unchanged. The detail grid is enabled

@@ -32,9 +32,7 @@ Public Class frmAdjustProcess
         ' Pending text box edits are pushed into the row before saving. Changes are accepted only
         ' when UpdateMaster succeeds, so a failed save keeps them.
         ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
-        For Each b As Binding In bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         Me.bmMaster.EndCurrentEdit()
         If objAdjustOrder.UpdateMaster(dsAdjustOrder) Then
             dsAdjustOrder.AcceptChanges()

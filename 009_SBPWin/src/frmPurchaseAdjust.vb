@@ -556,9 +556,7 @@ Public Class frmPurchaseAdjust
         ' Pending text box values must be pushed into the row before the update. Otherwise the
         ' last edited field would not be saved.
         ' Mono's EndCurrentEdit does not take the boxes' text into the row, so it is written first.
-        For Each b As Binding In bmMaster.Bindings
-            If TypeOf b.Control Is TextBox Then b.WriteValue()
-        Next
+        WriteBoundText()
         bmMaster.EndCurrentEdit()
         ' Changes are accepted and the grid enabled only when the update succeeds. A failed save
         ' leaves the row pending.
