@@ -388,6 +388,7 @@ Public Class MainForm8x6
     Private Sub InitApplication()
         If currentUserNo Is Nothing Then
             MessageBox.Show("尚未登入系統", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End If
         isAuthenticated = True
         Dim userAuth As New UserAuth
@@ -546,6 +547,9 @@ Public Class MainForm8x6
         ' below to pick the right modules.
         Dim currentGroupNo As String = CurrentGroup.Name.Substring(CurrentGroup.Name.Length - 1)
         '清除 panel 內的所有控件
+        For i As Integer = Me.PanelMenu.Controls.Count - 1 To 0 Step -1
+            Me.PanelMenu.Controls(i).Dispose()
+        Next
         Me.PanelMenu.Controls.Clear()
 
         Dim userAuth As New UserAuth
