@@ -157,7 +157,7 @@ Partial Public Class frmProductNews
         End If
 
         SaveFileDialog1.FileName = strFilename
-        SaveFileDialog1.Filter = extpath.ToUpper + " 檔案|*." + extpath.ToLower
+        SaveFileDialog1.Filter = extpath.TrimStart("."c).ToUpper + " 檔案|*" + extpath.ToLower
         If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then
             Exit Sub
         End If
