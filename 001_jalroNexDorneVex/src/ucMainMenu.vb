@@ -14,8 +14,8 @@ Partial Public Class ucMainMenu
     End Sub
 
     Private Sub ucMainMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim rm As System.Resources.ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("HyperWebMenu", "Resources", Nothing)
         Try
-            Dim rm As System.Resources.ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("HyperWebMenu", "Resources", Nothing)
             ' MenuItemCount must be set before Load. A count of zero leaves both arrays empty and
             ' adds no items.
             ReDim Preserve Pics(_iMenuItemCount - 1)
@@ -52,6 +52,8 @@ Partial Public Class ucMainMenu
             Next
         Catch ex As Exception
 
+        Finally
+            rm.ReleaseAllResources()
         End Try
     End Sub
     ''' <summary>取得或設定選單的數目</summary>
