@@ -65,9 +65,10 @@ Public Class frmCostProcess
         Dim sTempCostType As String = setParameter.GetCompanyData("comCostType")
         ' An empty saved value falls back to index 0, monthly.
         sTempCostType = CStr(IIf(sTempCostType = "", 0, sTempCostType))
-        ' Setting SelectedIndex in code does not raise SelectionChangeCommitted, so the month
-        ' boxes keep their current state here.
+        ' Setting SelectedIndex in code does not raise SelectionChangeCommitted, so the handler
+        ' is called here to set the month boxes for the saved cost type.
         cboCostType.SelectedIndex = CInt(sTempCostType)
+        cboCostType_SelectionChangeCommitted(cboCostType, EventArgs.Empty)
     End Sub
 
     Private Sub cboCostType_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboCostType.SelectionChangeCommitted
