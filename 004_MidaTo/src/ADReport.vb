@@ -65,7 +65,7 @@ Public Class ADReport
     End Property
 
     ''' <summary>
-    ''' Failures from Open reach the caller; failures from the query leave the result Nothing.
+    ''' Failures from Open reach the caller; failures from the query leave the result empty.
     ''' </summary>
     Private Function RunStoreProcedure(ByVal strMinMax As String) As String
         Dim myCommand As New SqlCommand
@@ -78,8 +78,9 @@ Public Class ADReport
             .CommandType = CommandType.StoredProcedure
             .Parameters.Add(New SqlParameter("@MinMax", SqlDbType.NVarChar, 10))
             .Parameters("@MinMax").Value = strMinMax
+            RunStoreProcedure = ""
             Try
-                RunStoreProcedure = CStr(.ExecuteScalar())
+                RunStoreProcedure = Convert.ToString(.ExecuteScalar())
             Catch ex As Exception
             End Try
         End With
@@ -97,8 +98,8 @@ Public Class ADReport
         Dim sbSQL As New StringBuilder
         Dim dstName As String
 
-        ' Only SQL errors are swallowed, giving an empty or partial DataSet; other exceptions
-        ' reach the caller. An unknown report name returns an empty DataSet.
+        ' SQL errors and other exceptions reach the caller. An unknown report name returns
+        ' an empty DataSet.
         Try
             sbSQL.Remove(0, sbSQL.Length)
             Select Case strReportName
@@ -141,7 +142,7 @@ Public Class ADReport
                     sdaAdjust.Fill(ds, dstName)
             End Select
         Catch ex As System.Data.SqlClient.SqlException
-            Dim sError As String = ex.Message
+            Throw
         End Try
 
         Return ds
