@@ -361,6 +361,7 @@ Public Class ARReport
 		If mStrCustomerName <> "" Then strSQL.Append("And Customer.CustomerAttribName LIKE @CustomerAttribName ")
 		cmdSQL1.CommandText = strSQL.ToString
 		cmdSQL1.Connection = cnKS
+		cmdSQL1.Parameters.Clear()
 		cmdSQL1.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "DeliveryDate"))
 		cmdSQL1.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 20, "CustomerAttribName"))
 
@@ -374,6 +375,7 @@ Public Class ARReport
 		If mStrCustomerName <> "" Then strSQL.Append("And Customer.CustomerAttribName LIKE @CustomerAttribName ")
 		cmdSQL2.CommandText = strSQL.ToString
 		cmdSQL2.Connection = cnKS
+		cmdSQL2.Parameters.Clear()
 		cmdSQL2.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "ReceiveDate"))
 		cmdSQL2.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 20, "CustomerAttribName"))
 
@@ -394,73 +396,77 @@ Public Class ARReport
 		' reference it, so "%%" has no effect.
 		cmdSQL1.Parameters("@CustomerAttribName").Value = "%" & mStrCustomerName & "%"
 		'執行查詢動作
-		cnKS.Open()
-		' CloseConnection closes cnKS when the reader closes. That is why cnKS can be opened
-		' again for the receipt query.
-		drtDelivery = cmdSQL1.ExecuteReader(CommandBehavior.CloseConnection)
+		Try
+			cnKS.Open()
+			' CloseConnection closes cnKS when the reader closes. That is why cnKS can be opened
+			' again for the receipt query.
+			drtDelivery = cmdSQL1.ExecuteReader(CommandBehavior.CloseConnection)
 
-		While drtDelivery.Read()
-			drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
-			If drCustomerIndex = -1 Then
-				drCustomer = dtAR.NewRow
-				drCustomer("CustomerID") = drtDelivery.GetString(1)
-				drCustomer("CustomerAttribName") = drtDelivery.GetString(2)
-				drCustomer("ARBeginning") = 0
-				drCustomer("ARPeriod") = 0
-				drCustomer("ARReceive") = 0
-				drCustomer("ARBalance") = 0
-				dtAR.Rows.Add(drCustomer)
-			End If
-			' Find runs again after the Add because a new row can shift positions in the
-			' sorted view. The index from the first Find is no longer valid.
-			drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
-			If drCustomerIndex <> -1 Then
-				dvAR(drCustomerIndex).BeginEdit()
-				' The query already limits rows to the end date. Rows before BegDate go to the
-				' opening balance and the rest go to the period.
-				If drtDelivery.GetDateTime(0) < dateBegin Then
-					dvAR(drCustomerIndex)("ARBeginning") = CType(dvAR(drCustomerIndex)("ARBeginning"), Decimal) + drtDelivery.GetDecimal(3)
-				Else
-					dvAR(drCustomerIndex)("ARPeriod") = CType(dvAR(drCustomerIndex)("ARPeriod"), Decimal) + drtDelivery.GetDecimal(3)
+			While drtDelivery.Read()
+				drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
+				If drCustomerIndex = -1 Then
+					drCustomer = dtAR.NewRow
+					drCustomer("CustomerID") = drtDelivery.GetString(1)
+					drCustomer("CustomerAttribName") = drtDelivery.GetString(2)
+					drCustomer("ARBeginning") = 0
+					drCustomer("ARPeriod") = 0
+					drCustomer("ARReceive") = 0
+					drCustomer("ARBalance") = 0
+					dtAR.Rows.Add(drCustomer)
 				End If
-				dvAR(drCustomerIndex).EndEdit()
-			End If
-		End While
-		drtDelivery.Close()
-
-		'帶入參數
-		cmdSQL2.Parameters("@sDate").Value = dateEnd
-		cmdSQL2.Parameters("@CustomerAttribName").Value = "%" & mStrCustomerName & "%"
-		'執行查詢動作
-		cnKS.Open()
-		drtReceive = cmdSQL2.ExecuteReader(CommandBehavior.CloseConnection)
-		While drtReceive.Read()
-			drCustomerIndex = dvAR.Find(drtReceive.GetString(1)) '找出Dataview的index編號。
-			If drCustomerIndex = -1 Then
-				drCustomer = dtAR.NewRow
-				drCustomer("CustomerID") = drtReceive.GetString(1)
-				drCustomer("CustomerAttribName") = drtReceive.GetString(2)
-				drCustomer("ARBeginning") = 0
-				drCustomer("ARPeriod") = 0
-				drCustomer("ARReceive") = 0
-				drCustomer("ARBalance") = 0
-				dtAR.Rows.Add(drCustomer)
-			End If
-
-			drCustomerIndex = dvAR.Find(drtReceive.GetString(1)) '找出Dataview的index編號。
-			If drCustomerIndex <> -1 Then
-				dvAR(drCustomerIndex).BeginEdit()
-				If drtReceive.GetDateTime(0) < dateBegin Then
-					' Receipts before the period reduce the opening balance rather than
-					' counting as period receipts.
-					dvAR(drCustomerIndex)("ARBeginning") = CType(dvAR(drCustomerIndex)("ARBeginning"), Decimal) - drtReceive.GetDecimal(3)
-				Else
-					dvAR(drCustomerIndex)("ARReceive") = CType(dvAR(drCustomerIndex)("ARReceive"), Decimal) + drtReceive.GetDecimal(3)
+				' Find runs again after the Add because a new row can shift positions in the
+				' sorted view. The index from the first Find is no longer valid.
+				drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
+				If drCustomerIndex <> -1 Then
+					dvAR(drCustomerIndex).BeginEdit()
+					' The query already limits rows to the end date. Rows before BegDate go to the
+					' opening balance and the rest go to the period.
+					If drtDelivery.GetDateTime(0) < dateBegin Then
+						dvAR(drCustomerIndex)("ARBeginning") = CType(dvAR(drCustomerIndex)("ARBeginning"), Decimal) + drtDelivery.GetDecimal(3)
+					Else
+						dvAR(drCustomerIndex)("ARPeriod") = CType(dvAR(drCustomerIndex)("ARPeriod"), Decimal) + drtDelivery.GetDecimal(3)
+					End If
+					dvAR(drCustomerIndex).EndEdit()
 				End If
-				dvAR(drCustomerIndex).EndEdit()
-			End If
-		End While
-		drtReceive.Close()
+			End While
+			drtDelivery.Close()
+
+			'帶入參數
+			cmdSQL2.Parameters("@sDate").Value = dateEnd
+			cmdSQL2.Parameters("@CustomerAttribName").Value = "%" & mStrCustomerName & "%"
+			'執行查詢動作
+			cnKS.Open()
+			drtReceive = cmdSQL2.ExecuteReader(CommandBehavior.CloseConnection)
+			While drtReceive.Read()
+				drCustomerIndex = dvAR.Find(drtReceive.GetString(1)) '找出Dataview的index編號。
+				If drCustomerIndex = -1 Then
+					drCustomer = dtAR.NewRow
+					drCustomer("CustomerID") = drtReceive.GetString(1)
+					drCustomer("CustomerAttribName") = drtReceive.GetString(2)
+					drCustomer("ARBeginning") = 0
+					drCustomer("ARPeriod") = 0
+					drCustomer("ARReceive") = 0
+					drCustomer("ARBalance") = 0
+					dtAR.Rows.Add(drCustomer)
+				End If
+
+				drCustomerIndex = dvAR.Find(drtReceive.GetString(1)) '找出Dataview的index編號。
+				If drCustomerIndex <> -1 Then
+					dvAR(drCustomerIndex).BeginEdit()
+					If drtReceive.GetDateTime(0) < dateBegin Then
+						' Receipts before the period reduce the opening balance rather than
+						' counting as period receipts.
+						dvAR(drCustomerIndex)("ARBeginning") = CType(dvAR(drCustomerIndex)("ARBeginning"), Decimal) - drtReceive.GetDecimal(3)
+					Else
+						dvAR(drCustomerIndex)("ARReceive") = CType(dvAR(drCustomerIndex)("ARReceive"), Decimal) + drtReceive.GetDecimal(3)
+					End If
+					dvAR(drCustomerIndex).EndEdit()
+				End If
+			End While
+			drtReceive.Close()
+		Finally
+			cnKS.Close()
+		End Try
 
 		For Each drCustomer In dtAR.Rows
 			drCustomer.BeginEdit()
@@ -505,6 +511,7 @@ Public Class ARReport
 
 		cmdSQL.CommandText = strSQL.ToString
 		cmdSQL.Connection = cnKS
+		cmdSQL.Parameters.Clear()
 		cmdSQL.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "DeliveryDate"))
 		cmdSQL.Parameters.Add(New SqlParameter("@BegID", SqlDbType.VarChar, 10, "CustomerID"))
 		cmdSQL.Parameters.Add(New SqlParameter("@EndID", SqlDbType.VarChar, 10, "CustomerID"))
@@ -540,47 +547,51 @@ Public Class ARReport
 		cmdSQL.Parameters("@CustomerAttribName").Value = "%" & mStrCustomerName & "%"
 
 		'執行查詢動作
-		cnKS.Open()
-		drtDelivery = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
+		Try
+			cnKS.Open()
+			drtDelivery = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
 
-		While drtDelivery.Read()
-			drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
-			If drCustomerIndex = -1 Then
-				drCustomer = dtAR.NewRow
-				drCustomer("CustomerID") = drtDelivery.GetString(1)
-				drCustomer("CustomerAttribName") = drtDelivery.GetString(2)
-				drCustomer("AR0030") = 0
-				drCustomer("AR3160") = 0
-				drCustomer("AR6190") = 0
-				drCustomer("AR9120") = 0
-				drCustomer("AR1200") = 0
-				drCustomer("ARBalance") = 0
-				dtAR.Rows.Add(drCustomer)
-			End If
-			drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
-			If drCustomerIndex <> -1 Then
-				dvAR(drCustomerIndex).BeginEdit()
-				' The bucket tests use half-open ranges, so each row lands in exactly one
-				' bucket.
-				If drtDelivery.GetDateTime(0) >= dat0 Then
-					dvAR(drCustomerIndex)("AR0030") = CType(dvAR(drCustomerIndex)("AR0030"), Decimal) + drtDelivery.GetDecimal(3)
+			While drtDelivery.Read()
+				drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
+				If drCustomerIndex = -1 Then
+					drCustomer = dtAR.NewRow
+					drCustomer("CustomerID") = drtDelivery.GetString(1)
+					drCustomer("CustomerAttribName") = drtDelivery.GetString(2)
+					drCustomer("AR0030") = 0
+					drCustomer("AR3160") = 0
+					drCustomer("AR6190") = 0
+					drCustomer("AR9120") = 0
+					drCustomer("AR1200") = 0
+					drCustomer("ARBalance") = 0
+					dtAR.Rows.Add(drCustomer)
 				End If
-				If drtDelivery.GetDateTime(0) >= dat30 And drtDelivery.GetDateTime(0) < dat0 Then
-					dvAR(drCustomerIndex)("AR3160") = CType(dvAR(drCustomerIndex)("AR3160"), Decimal) + drtDelivery.GetDecimal(3)
+				drCustomerIndex = dvAR.Find(drtDelivery.GetString(1)) '找出Dataview的index編號。
+				If drCustomerIndex <> -1 Then
+					dvAR(drCustomerIndex).BeginEdit()
+					' The bucket tests use half-open ranges, so each row lands in exactly one
+					' bucket.
+					If drtDelivery.GetDateTime(0) >= dat0 Then
+						dvAR(drCustomerIndex)("AR0030") = CType(dvAR(drCustomerIndex)("AR0030"), Decimal) + drtDelivery.GetDecimal(3)
+					End If
+					If drtDelivery.GetDateTime(0) >= dat30 And drtDelivery.GetDateTime(0) < dat0 Then
+						dvAR(drCustomerIndex)("AR3160") = CType(dvAR(drCustomerIndex)("AR3160"), Decimal) + drtDelivery.GetDecimal(3)
+					End If
+					If drtDelivery.GetDateTime(0) >= dat60 And drtDelivery.GetDateTime(0) < dat30 Then
+						dvAR(drCustomerIndex)("AR6190") = CType(dvAR(drCustomerIndex)("AR6190"), Decimal) + drtDelivery.GetDecimal(3)
+					End If
+					If drtDelivery.GetDateTime(0) >= dat90 And drtDelivery.GetDateTime(0) < dat60 Then
+						dvAR(drCustomerIndex)("AR9120") = CType(dvAR(drCustomerIndex)("AR9120"), Decimal) + drtDelivery.GetDecimal(3)
+					End If
+					If drtDelivery.GetDateTime(0) < dat90 Then
+						dvAR(drCustomerIndex)("AR1200") = CType(dvAR(drCustomerIndex)("AR1200"), Decimal) + drtDelivery.GetDecimal(3)
+					End If
+					dvAR(drCustomerIndex).EndEdit()
 				End If
-				If drtDelivery.GetDateTime(0) >= dat60 And drtDelivery.GetDateTime(0) < dat30 Then
-					dvAR(drCustomerIndex)("AR6190") = CType(dvAR(drCustomerIndex)("AR6190"), Decimal) + drtDelivery.GetDecimal(3)
-				End If
-				If drtDelivery.GetDateTime(0) >= dat90 And drtDelivery.GetDateTime(0) < dat60 Then
-					dvAR(drCustomerIndex)("AR9120") = CType(dvAR(drCustomerIndex)("AR9120"), Decimal) + drtDelivery.GetDecimal(3)
-				End If
-				If drtDelivery.GetDateTime(0) < dat90 Then
-					dvAR(drCustomerIndex)("AR1200") = CType(dvAR(drCustomerIndex)("AR1200"), Decimal) + drtDelivery.GetDecimal(3)
-				End If
-				dvAR(drCustomerIndex).EndEdit()
-			End If
-		End While
-		drtDelivery.Close()
+			End While
+			drtDelivery.Close()
+		Finally
+			cnKS.Close()
+		End Try
 		For Each drCustomer In dtAR.Rows
 			drCustomer.BeginEdit()
 			' ARBalance is the sum of the five buckets, which equals the customer's total
@@ -677,7 +688,9 @@ Public Class ARReport
 
 			drtCustomer.Close()
 		Catch ex As Exception
-
+			Throw
+		Finally
+			If cnSQL IsNot Nothing Then cnSQL.Close()
 		End Try
 		Return MyDataSet
 	End Function
@@ -733,7 +746,7 @@ Public Class ARReport
 			End With
 			sdaAR.Fill(MyDataSet, "AR290")
 		Catch ex As Exception
-
+			Throw
 		End Try
 		Return MyDataSet
 	End Function
