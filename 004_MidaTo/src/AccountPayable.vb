@@ -144,6 +144,7 @@ Public Class AccountPayable
             sdaPayableDetail.Fill(dts, MasterTableName & "." & strRelationName)
         Catch ex As Exception
             Dim strErr As String = ex.Message
+            SetErrorMsg(strErr)
         End Try
 
         '設定Command's connection,Add its Parameters
@@ -342,7 +343,7 @@ Public Class AccountPayable
     Public Function AddPaymentID(ByVal strCriterial As String) As String
         Dim strConString As String = ConnectionString, intLen As Integer
         Dim strID As String = ""
-        Dim sqlConToNowXT2 As SqlConnection, sqlCmd As SqlCommand, sbSql As New StringBuilder
+        Dim sqlConToNowXT2 As SqlConnection = Nothing, sqlCmd As SqlCommand, sbSql As New StringBuilder
         Dim sdrData As SqlDataReader, u As New Utility
 
         If strCriterial = "" Then
@@ -380,8 +381,10 @@ Public Class AccountPayable
             sdrData.Close()
             sqlConToNowXT2.Close()
         Catch ex As Exception
+            If Not sqlConToNowXT2 Is Nothing Then sqlConToNowXT2.Close()
+            SetErrorMsg(ex.Message)
         End Try
-        ' If the query fails, the exception is dropped and the caller receives prefix & "01".
+        ' If the query fails, the error is recorded and the caller receives prefix & "01".
         Return strID
     End Function
 
@@ -393,9 +396,12 @@ Public Class AccountPayable
         cmdsql.Parameters.Add("@PaymentID", SqlDbType.VarChar, 10)
         cmdsql.Parameters("@PaymentID").Value = CurrentID
         Dim blnResult As Boolean
-        ' CInt of Nothing is 0, so an empty result from the procedure also yields True.
-        If CInt(cmdsql.ExecuteScalar) = 0 Then blnResult = True Else blnResult = False
-        sqlconMIS.Close()
+        Try
+            ' CInt of Nothing is 0, so an empty result from the procedure also yields True.
+            If CInt(cmdsql.ExecuteScalar) = 0 Then blnResult = True Else blnResult = False
+        Finally
+            sqlconMIS.Close()
+        End Try
         Return blnResult
     End Function
 
