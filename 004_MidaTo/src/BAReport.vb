@@ -354,9 +354,8 @@ Public Class BAReport
             sdaBA.Fill(objDataSet, strItem)
 
         Catch ex As SqlException
-            ' The message is read but not passed on, so on a SqlException the caller gets back a
-            ' data set without the report table.
-            Dim strMessage As String = ex.Message
+            ' The SqlException is passed on to the caller.
+            Throw
         End Try
 
         Return objDataSet
