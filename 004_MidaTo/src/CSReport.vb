@@ -38,7 +38,7 @@ Public Class CSReport
       Set(ByVal Value As String)
          ' IIf evaluates both arguments, so sp_GetCost2Date runs on every assignment, even when
          ' Value is already a date.
-         mSTrBegDate = IIf(IsDate(Value), Value, RunStoreProcedure("Min")).ToString
+         mSTrBegDate = Convert.ToString(IIf(IsDate(Value), Value, RunStoreProcedure("Min")))
          ' The fallbacks here and in EndDate stay inside the smalldatetime range (1900-01-01 to
          ' 2079-06-06) of the procedure parameters below.
          If Not IsDate(mstrBegDate) Then mstrBegDate = "1911/01/01"
@@ -51,7 +51,7 @@ Public Class CSReport
          Return mstrEndDate
       End Get
       Set(ByVal Value As String)
-         mSTrEndDate = IIf(IsDate(Value), Value, RunStoreProcedure("Max")).ToString
+         mSTrEndDate = Convert.ToString(IIf(IsDate(Value), Value, RunStoreProcedure("Max")))
          If Not IsDate(mstrEndDate) Then mstrEndDate = "2070/12/31"
          mstrEndDate = objUti.FormatDateString(mstrEndDate)
       End Set
@@ -88,7 +88,6 @@ Public Class CSReport
       Dim strResult As String
       Dim Cmd1 As New SqlClient.SqlCommand
       Dim Conn1 As New SqlClient.SqlConnection(ConnectionString)
-      Conn1.Open()
       With Cmd1
          .Connection = Conn1
          .CommandText = "sp_GetCost2Date"
@@ -96,6 +95,7 @@ Public Class CSReport
          .Parameters.Add(New SqlClient.SqlParameter("@MinMax", SqlDbType.NVarChar, 10))
          .Parameters("@MinMax").Value = strMinMax
          Try
+            Conn1.Open()
             strResult = .ExecuteScalar
          Catch eSql As Exception
          End Try
@@ -167,8 +167,9 @@ Public Class CSReport
                sdaCS.SelectCommand = cmd
                sdaCS.Fill(ds, "CostCalProfit")
          End Select
-         cncn.Close()
       Catch e As Exception
+      Finally
+         cncn.Close()
       End Try
       Return ds
    End Function
