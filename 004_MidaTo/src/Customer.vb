@@ -124,10 +124,10 @@ Public Class Customer
             .Parameters.Add("@BegID", SqlDbType.VarChar, 8)
             .Parameters.Add("@EndID", SqlDbType.VarChar, 8)
             .Parameters.Add("@UnifyNo", SqlDbType.VarChar, 8)
-            .Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 20)
+            .Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 22)
             .Parameters.Add("@ContactPhone1", SqlDbType.VarChar, 20)
             .Parameters.Add("@ContactPhone2", SqlDbType.VarChar, 20)
-            .Parameters.Add("@CustomerAddress", SqlDbType.NVarChar, 60)
+            .Parameters.Add("@CustomerAddress", SqlDbType.NVarChar, 62)
             .Parameters.Add("@BegDelDate", SqlDbType.DateTime, 10)
             .Parameters.Add("@EndDelDate", SqlDbType.DateTime, 10)
 
@@ -256,6 +256,8 @@ Public Class Customer
             SetErrorMsg(sqlEx.Message, sqlEx.Number)
         Catch ex As Exception
             SetErrorMsg(ex.Message)
+        Finally
+            cnn.Close()
         End Try
         ' Reached when no ID matches or the query failed, since errors are only recorded. A
         ' number is still returned.
@@ -280,8 +282,12 @@ Public Class Customer
         cmd.Parameters("@CustomerID").Value = CurrentID
         ' With no row returned, ExecuteScalar gives Nothing and CType yields 0, so the result
         ' is True. A NULL value throws instead. Exceptions are not caught here.
-        Dim iResult As Integer = CType(cmd.ExecuteScalar(), Integer)
-        cnn.Close()
+        Dim iResult As Integer
+        Try
+            iResult = CType(cmd.ExecuteScalar(), Integer)
+        Finally
+            cnn.Close()
+        End Try
         ' True only when the procedure returns 0.
         Return iResult = 0
     End Function
@@ -294,8 +300,12 @@ Public Class Customer
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Parameters.Add("@UnifyNo", SqlDbType.VarChar, 8)
         cmd.Parameters("@UnifyNo").Value = CurrentUnifyNo
-        Dim iResult As Integer = CType(cmd.ExecuteScalar(), Integer)
-        cnn.Close()
+        Dim iResult As Integer
+        Try
+            iResult = CType(cmd.ExecuteScalar(), Integer)
+        Finally
+            cnn.Close()
+        End Try
         ' Same rule as CheckCustomerID: True only for a scalar of 0 or no row.
         Return iResult = 0
     End Function
