@@ -16,8 +16,8 @@ Public Class DeliveryReport
    Private mstrDeliveryProperty As String = ""
    Private mstrBegInv As String = ""
    Private mstrEndInv As String = ""
-   Private mstrBegInvDate As String = "1911/1/1"
-   Private mstrEndInvDate As String = "9999/12/31"
+   Private mstrBegInvDate As String = ""
+   Private mstrEndInvDate As String = ""
    Private mstrCustomerName As String = ""
    Private mstrNotes As String = ""
    Private mstrBegProductID As String = ""
@@ -44,7 +44,7 @@ Public Class DeliveryReport
       Set(ByVal Value As String)
          ' IIf evaluates both arguments, so sp_GetDeliveryDate runs on every assignment, even for
          ' a valid date.
-         mstrBegDate = IIf(IsDate(Value), Value, RunStoreProcedure("Min")).ToString
+         mstrBegDate = Convert.ToString(IIf(IsDate(Value), Value, RunStoreProcedure("Min")))
          If Not IsDate(mstrBegDate) Then mstrBegDate = "1911/01/01"
          mstrBegDate = objUti.FormatDateString(mstrBegDate)
       End Set
@@ -54,7 +54,7 @@ Public Class DeliveryReport
          Return mstrEndDate
       End Get
       Set(ByVal Value As String)
-         mstrEndDate = IIf(IsDate(Value), Value, RunStoreProcedure("Max")).ToString
+         mstrEndDate = Convert.ToString(IIf(IsDate(Value), Value, RunStoreProcedure("Max")))
          ' 9999/12/31 fits the DateTime parameter range used in AddSelectCommand_parm, unlike the
          ' smalldatetime parameters in CSReport.
          If Not IsDate(mstrEndDate) Then mstrEndDate = "9999/12/31"
@@ -81,16 +81,16 @@ Public Class DeliveryReport
 
    Public WriteOnly Property BegInvDate() As String
       Set(ByVal Value As String)
-         ' The invoice dates fall back to fixed bounds rather than asking the database.
-         mstrBegInvDate = IIf(IsDate(Value), Value, "1911/1/1").ToString
-         mstrBegInvDate = Format(mstrBegInvDate, "Short Date")
+         ' An invoice date that is not a date leaves that bound unset.
+         mstrBegInvDate = IIf(IsDate(Value), Value, "").ToString
+         If mstrBegInvDate <> "" Then mstrBegInvDate = Format(mstrBegInvDate, "Short Date")
       End Set
    End Property
 
    Public WriteOnly Property EndInvDate() As String
       Set(ByVal Value As String)
-         mstrEndInvDate = IIf(IsDate(Value), Value, "9999/12/31").ToString
-         mstrEndInvDate = Format(mstrEndInvDate, "Short Date")
+         mstrEndInvDate = IIf(IsDate(Value), Value, "").ToString
+         If mstrEndInvDate <> "" Then mstrEndInvDate = Format(mstrEndInvDate, "Short Date")
       End Set
    End Property
 
@@ -131,8 +131,8 @@ Public Class DeliveryReport
          Conn1 = New SqlClient.SqlConnection(ConnectionString)
          Conn1.Open()
 
-         ' An unknown code leaves the SQL empty and strTable unset. Fill then fails, the error is
-         ' swallowed, and an empty DataSet is returned.
+         ' An unknown code leaves the SQL empty and strTable unset. Fill then fails and the error is
+         ' passed on to the caller.
          Select Case strReportName
 
             Case "DeliveryReport", "DL210", "DL250", "DL350"      '出貨單列印, 外銷出貨單列印
@@ -156,8 +156,8 @@ Public Class DeliveryReport
                If mstrCustomerName <> "" Then sbSql.Append("And Customer.CustomerAttribName LIKE @CustomerName ")
                If mstrBegInv <> "" Then sbSql.Append("And DeliveryMaster.InvoiceNo>=@BegInv ")
                If mstrEndInv <> "" Then sbSql.Append("And DeliveryMaster.InvoiceNo<=@EndInv ")
-               ' The invoice date defaults are non-empty, so this range is applied even when the
-               ' caller never sets it. Deliveries whose InvoiceDate is NULL then drop out.
+               ' The invoice date defaults are empty, so this range is applied only when the
+               ' caller sets it. Deliveries whose InvoiceDate is NULL otherwise stay in.
                If mstrBegInvDate <> "" Then sbSql.Append("And DeliveryMaster.InvoiceDate >=@BegInvDate ")
                If mstrEndInvDate <> "" Then sbSql.Append("And DeliveryMaster.InvoiceDate<=@EndInvDate ")
                If mstrBegProductID <> "" Then sbSql.Append("And DeliveryDetail.ProductID>=@BegProductID ")
@@ -218,6 +218,8 @@ Public Class DeliveryReport
          sdaDeliveryReport.Fill(dsDeliveryReport, strTable)
 
       Catch eSql As Exception
+         If Not Conn1 Is Nothing Then Conn1.Close()
+         Throw
       End Try
       Conn1.Close()
       Return dsDeliveryReport
@@ -230,7 +232,7 @@ Public Class DeliveryReport
          .Parameters.Add("@BegID", SqlDbType.VarChar, 10)
          .Parameters.Add("@EndID", SqlDbType.VarChar, 10)
          .Parameters.Add("@DeliveryProperty", SqlDbType.VarChar, 1)
-         .Parameters.Add("@CustomerName", SqlDbType.NVarChar, 10)
+         .Parameters.Add("@CustomerName", SqlDbType.NVarChar)
          .Parameters.Add("@BegInv", SqlDbType.VarChar, 10)
          .Parameters.Add("@EndInv", SqlDbType.VarChar, 10)
          .Parameters.Add("@BegInvDate", SqlDbType.DateTime, 10)
@@ -243,13 +245,13 @@ Public Class DeliveryReport
          .Parameters("@BegID").Value = mstrBegID
          .Parameters("@EndID").Value = mstrEndID
          .Parameters("@DeliveryProperty").Value = mstrDeliveryProperty
-         ' The name is wrapped for a contains match: ABC becomes %ABC%. The size of 10 counts both
-         ' wildcards, leaving eight characters of name.
+         ' The name is wrapped for a contains match: ABC becomes %ABC%. The size follows the
+         ' value, so both wildcards are kept.
          .Parameters("@CustomerName").Value = "%" & mstrCustomerName & "%"
          .Parameters("@BegInv").Value = mstrBegInv
          .Parameters("@EndInv").Value = mstrEndInv
-         .Parameters("@BegInvDate").Value = mstrBegInvDate
-         .Parameters("@EndInvDate").Value = mstrEndInvDate
+         .Parameters("@BegInvDate").Value = IIf(mstrBegInvDate = "", DBNull.Value, mstrBegInvDate)
+         .Parameters("@EndInvDate").Value = IIf(mstrEndInvDate = "", DBNull.Value, mstrEndInvDate)
          .Parameters("@BegProductID").Value = mstrBegProductID
          .Parameters("@EndProductID").Value = mstrEndProductID
          ' The same contains match applies to notes, within a size of 100 including both

@@ -222,11 +222,12 @@ Public Class DLJobsTests
         Assert.AreEqual("1050 -4.00", Exec("SELECT CONVERT(varchar, c.CreditBalance) + ' ' + CONVERT(varchar, p.Quantity) FROM Customer c, Product p WHERE c.CustomerID = 'TDL3' AND p.ProductID = 'TDLP4'"))
     End Sub
 
-    ' A range of notes in both paper sizes, with and without the due date; the choices are kept.
+    ' A range of notes, one not yet invoiced, in both paper sizes, with and without the due date;
+    ' the choices are kept.
     <Test>
     Public Sub DL200PrintsNotesInBothSizes()
         Exec("INSERT INTO DeliveryMaster (DeliveryID, DeliveryDate, CustomerID, DeliveryProperty, SubTotal, ValueAddTax, Amount, AccountReceivable, Received, TaxType, InvType, LimitDate, InvoiceDate) VALUES ('2025081001', '2025/08/10', 'TDL2', '1', 500, 25, 525, 525, 0, '1', '31', '2025/09/10', '2025/08/10')")
-        Exec("INSERT INTO DeliveryMaster (DeliveryID, DeliveryDate, CustomerID, DeliveryProperty, SubTotal, ValueAddTax, Amount, AccountReceivable, Received, TaxType, InvType, InvoiceDate) VALUES ('2025081002', '2025/08/10', 'TDL2', '1', 250, 13, 263, 263, 0, '1', '31', '2025/08/10')")
+        Exec("INSERT INTO DeliveryMaster (DeliveryID, DeliveryDate, CustomerID, DeliveryProperty, SubTotal, ValueAddTax, Amount, AccountReceivable, Received, TaxType, InvType) VALUES ('2025081002', '2025/08/10', 'TDL2', '1', 250, 13, 263, 263, 0, '1', '31')")
         Exec("INSERT INTO DeliveryDetail (DeliveryID, SEQ, ProductID, SalesQuantity, SalesUnitPrice, DiscountRate, SalesAmount) VALUES ('2025081001', 1, 'TDLP3', 10, 50, 10, 500)")
         Exec("INSERT INTO DeliveryDetail (DeliveryID, SEQ, ProductID, SalesQuantity, SalesUnitPrice, DiscountRate, SalesAmount) VALUES ('2025081002', 1, 'TDLP3', 5, 50, 10, 250)")
         Exec("UPDATE SysParameter SET ParValue = '0' WHERE ParName = 'comPrintSize'")
