@@ -146,7 +146,7 @@ Public Class IV100
         End Try
 
         ''設定能update、insert 的datacommand
-        Call SetSqlCommand()
+        If Not sdaInvoiceMaster Is Nothing And Not sdaInvoiceDetail Is Nothing Then Call SetSqlCommand()
 
         Return ds
     End Function
@@ -256,6 +256,8 @@ Public Class IV100
             ''Where子句
             .Add("@oldInvoiceBill", SqlDbType.VarChar, 12, "InvoiceBill")
             .Add("@oldSEQ", SqlDbType.Int, 4, "SEQ")
+            .Item("@oldInvoiceBill").SourceVersion = DataRowVersion.Original
+            .Item("@oldSEQ").SourceVersion = DataRowVersion.Original
         End With
         sdaInvoiceDetail.UpdateCommand = cmd
     End Sub
@@ -330,7 +332,7 @@ Public Class IV100
                 Select Case mstrDBType
                     Case "0"
                         strSQL.Append(SQLString_Delivery2)
-                        strSQL.Append("UNION ")
+                        strSQL.Append("UNION ALL ")
                         strSQL.Append(SQLString_Purchase2)
                     Case "2"
                         strSQL.Append(SQLString_Purchase2)
@@ -489,6 +491,9 @@ Public Class IV100
         Catch ex As Exception
             Dim strEx As String
             strEx = ex.Message
+        Finally
+            If Not dataReader Is Nothing Then dataReader.Close()
+            If Not cnn Is Nothing Then cnn.Close()
         End Try
 
         Return strInvoiceBill
@@ -538,6 +543,9 @@ Public Class IV100
             SetErrorMsg(eX.Message, eX.Number)
         Catch ex As Exception
             SetErrorMsg(ex.Message)
+        Finally
+            If Not dataReader Is Nothing Then dataReader.Close()
+            cnn.Close()
         End Try
 
         ''如果到目前為止都沒有資料
@@ -571,6 +579,7 @@ Public Class IV100
 
         cnn.Open()
 
+        Try
         With sqlCmd
             .CommandType = CommandType.StoredProcedure
 
@@ -579,8 +588,9 @@ Public Class IV100
             .Parameters("@InvoiceNo").Value = CurrentID
             iCount = CInt(sqlCmd.ExecuteScalar)
         End With
-
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
 
         ' True means the number is not yet in use, that is, the procedure returned 0.
         Return (iCount = 0)
