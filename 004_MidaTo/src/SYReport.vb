@@ -99,10 +99,9 @@ Public Class SYReport
                         ' Chr(255), so IDs that extend it fall outside the range.
                         .Parameters.Add("@BegID", SqlDbType.VarChar, 10)
                         .Parameters.Add("@EndID", SqlDbType.VarChar, 10)
-                        ' The pattern carries two "%" characters, so names up to 18 characters
-                        ' keep both wildcards. A 20-character name becomes a 22-character pattern
-                        ' that is cut to 20.
-                        .Parameters.Add("@UserName", SqlDbType.VarChar, 20)
+                        ' The pattern carries two "%" characters, so a 20-character name becomes
+                        ' a 22-character pattern, which the size keeps whole.
+                        .Parameters.Add("@UserName", SqlDbType.VarChar, 22)
 
                         .Parameters("@BegID").Value = mStrBegID
                         .Parameters("@EndID").Value = mStrEndID
@@ -155,8 +154,8 @@ Public Class SYReport
             '作業名稱=strReportName
             sdaSY.Fill(dts, strDtmName)
         Catch sqlEx As SqlException
-            ' SQL errors are dropped, and the caller gets the data set as filled so far.
-            Dim strErr As String = sqlEx.Message
+            ' SQL errors are passed on to the caller.
+            Throw
         End Try
 
         Return dts
