@@ -53,8 +53,8 @@ Public Class SalesMan
         sdaSalesMan = New SqlDataAdapter(sqlSELECT.ToString, StrConnectionString)
 
         With sdaSalesMan.SelectCommand
-            .Parameters.Add("@BegID", SqlDbType.VarChar, 4)
-            .Parameters.Add("@EndID", SqlDbType.VarChar, 4)
+            .Parameters.Add("@BegID", SqlDbType.VarChar, 8)
+            .Parameters.Add("@EndID", SqlDbType.VarChar, 8)
             .Parameters.Add("@ChineseName", SqlDbType.VarChar, 8)
 
             .Parameters("@BegID").Value = mstrBegID
@@ -161,6 +161,8 @@ Public Class SalesMan
             sqlCon.Close()
         Catch ex As Exception
             SetErrorMsg(ex.Message)
+            If sqlReader IsNot Nothing Then sqlReader.Close()
+            sqlCon.Close()
         End Try
         If nReturnID = "" Then
             If strCriterial = "" Then
@@ -183,11 +185,15 @@ Public Class SalesMan
         Dim sqlCon As New SqlConnection(ConnectionString)
         sqlCmd = New SqlCommand(strSpName, sqlCon)
         sqlCon.Open()
-        sqlCmd.CommandType = CommandType.StoredProcedure
-        sqlCmd.Parameters.Add("@SalesManID", SqlDbType.VarChar, 8)
-        sqlCmd.Parameters("@SalesManID").Value = CurrentID
-        Dim bolResult As Boolean = CInt(sqlCmd.ExecuteScalar) = 0
-        sqlCon.Close()
+        Dim bolResult As Boolean
+        Try
+            sqlCmd.CommandType = CommandType.StoredProcedure
+            sqlCmd.Parameters.Add("@SalesManID", SqlDbType.VarChar, 8)
+            sqlCmd.Parameters("@SalesManID").Value = CurrentID
+            bolResult = CInt(sqlCmd.ExecuteScalar) = 0
+        Finally
+            sqlCon.Close()
+        End Try
         Return bolResult
     End Function
 
