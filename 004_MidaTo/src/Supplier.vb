@@ -244,6 +244,8 @@ Public Class Supplier
             ' A query failure is only recorded here. The code then falls through to the default
             ' suggestion below.
             SetErrorMsg(ex.Message)
+        Finally
+            sqlCon.Close()
         End Try
         ' Nothing was found, or the query failed. With no prefix the suggestion is "0001".
         ' Otherwise the prefix is filled out to 8 characters.
@@ -267,12 +269,16 @@ Public Class Supplier
         Dim strSpName As String = "sp_INVCheckSupplierID"
         Dim sqlCon As New SqlConnection(ConnectionString)
         sqlCmd = New SqlCommand(strSpName, sqlCon)
-        sqlCon.Open()
-        sqlCmd.CommandType = CommandType.StoredProcedure
-        sqlCmd.Parameters.Add("@SupplierID", SqlDbType.VarChar, 8)
-        sqlCmd.Parameters("@SupplierID").Value = CurrentID
-        Dim bolResult As Boolean = CInt(sqlCmd.ExecuteScalar) = 0
-        sqlCon.Close()
+        Dim bolResult As Boolean
+        Try
+            sqlCon.Open()
+            sqlCmd.CommandType = CommandType.StoredProcedure
+            sqlCmd.Parameters.Add("@SupplierID", SqlDbType.VarChar, 8)
+            sqlCmd.Parameters("@SupplierID").Value = CurrentID
+            bolResult = CInt(sqlCmd.ExecuteScalar) = 0
+        Finally
+            sqlCon.Close()
+        End Try
         Return bolResult
     End Function
     ''' <summary>
@@ -284,12 +290,16 @@ Public Class Supplier
         Dim strSpName As String = "sp_INVCheckSupplierUnifyNo"
         Dim sqlCon As New SqlConnection(ConnectionString)
         sqlCmd = New SqlCommand(strSpName, sqlCon)
-        sqlCon.Open()
-        sqlCmd.CommandType = CommandType.StoredProcedure
-        sqlCmd.Parameters.Add("@UnifyNo", SqlDbType.VarChar, 8)
-        sqlCmd.Parameters("@UnifyNo").Value = CurrentUnifyNo
-        Dim bolResult As Boolean = CInt(sqlCmd.ExecuteScalar) = 0
-        sqlCon.Close()
+        Dim bolResult As Boolean
+        Try
+            sqlCon.Open()
+            sqlCmd.CommandType = CommandType.StoredProcedure
+            sqlCmd.Parameters.Add("@UnifyNo", SqlDbType.VarChar, 8)
+            sqlCmd.Parameters("@UnifyNo").Value = CurrentUnifyNo
+            bolResult = CInt(sqlCmd.ExecuteScalar) = 0
+        Finally
+            sqlCon.Close()
+        End Try
         Return bolResult
     End Function
     ''' <summary>
