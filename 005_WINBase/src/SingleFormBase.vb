@@ -766,6 +766,7 @@ Partial Public Class SingleFormBase
         Select Case MessageBox.Show("目前資料已經改變, 是否先儲存異動資料?", "訊息", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Case DialogResult.Yes
                 RunBeforeModify()
+                If Not BeforeUpdateToDataBase() Then Return False
                 If UpdateToDataBase() Then
                     BMaster.EndCurrentEdit()
                     Return True
