@@ -67,6 +67,7 @@ Partial Public Class ucMenu
 #Region "Menu Click"
     Private Sub bnLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnLookup.Click
         actionMode = FormActionMode.Brows
+        SetMenuState()
     End Sub
 
     Private Sub bnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnLoad.Click
