@@ -94,14 +94,17 @@ Public Class fmSetupDataBase2
 			sqlScript.sqlString = sqlFileReader.ReadToEnd()
 			sqlFileReader.Close()
 		Catch eSqlReader As Exception
+			MessageBox.Show(eSqlReader.Message, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			butTest.Enabled = False
+			Exit Sub
 		End Try
 
 
 		' 清空檔案
 		Try
 			' The script was read into sqlScript.sqlString just above, so it is truncated only
-			' afterwards. A failed read is swallowed, and the file is still emptied or
-			' created.
+			' afterwards. A failed read is reported, leaves the file untouched and keeps the
+			' connection test disabled.
 			SqlFileWriter = New StreamWriter(tmpFileName)
 			SqlFileWriter.Write("")
 			SqlFileWriter.Close()
@@ -146,15 +149,21 @@ Public Class fmSetupDataBase2
 			Select Case sourceData_Type
 				Case "script"
 					' Only "script" is accepted. Any other DataSourceType shows a message and
-					' skips the import, but the configuration file is still written below.
-					success = helper.AppendData(DATABASE, sourceData_FILE)
+					' skips the import, and the configuration file is then not written.
+					success = helper.AppendData(txtDataBase.Text, sourceData_FILE)
 				Case Else
 					MessageBox.Show("應用程式組態檔指定的DataSourceFileName錯誤," & vbNewLine & "請設定 dmp 或 script ", "訊息")
 					success = False
 			End Select
 			If success Then
-				result.Append("資料更新: " & DATABASE & " 成功" & vbNewLine)
+				result.Append("資料更新: " & txtDataBase.Text & " 成功" & vbNewLine)
 			End If
+		End If
+
+		If Not success Then
+			Log.Write("資料更新: " & txtDataBase.Text & " 失敗")
+			MessageBox.Show("資料更新: " & txtDataBase.Text & " 失敗", "訊息", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			Exit Sub
 		End If
 
 		' 清空 script 檔案內容
