@@ -22,10 +22,10 @@ Public Class QUReport
             .Add("@BegID", SqlDbType.VarChar, 12).Value = mstrBegID
             .Add("@EndID", SqlDbType.VarChar, 12).Value = mstrEndID
             .Add("@CustomerID", SqlDbType.VarChar, 10).Value = mstrCustomerID
-            ' The size includes the wildcards. A name of 9 or more characters is cut and loses its
-            ' trailing %. For @ChineseName, with size 8, this happens at 7 characters.
-            .Add("@CustomerAttribName", SqlDbType.VarChar, 10).Value = "%" & mstrCustomerAttribName & "%"
-            .Add("@ChineseName", SqlDbType.VarChar, 8).Value = "%" & mstrChineseName & "%"
+            ' The size is taken from the value, wildcards included, so the trailing % is kept.
+            ' This applies to @ChineseName as well.
+            .Add("@CustomerAttribName", SqlDbType.VarChar).Value = "%" & mstrCustomerAttribName & "%"
+            .Add("@ChineseName", SqlDbType.VarChar).Value = "%" & mstrChineseName & "%"
         End With
     End Sub
 
@@ -124,7 +124,7 @@ Public Class QUReport
             sdaQuotationReport.Fill(ds, strTable)
         Catch ex As Exception
         End Try
-        conDB.Close()
+        If conDB IsNot Nothing Then conDB.Close()
         Return ds
     End Function
 #End Region
