@@ -67,8 +67,21 @@ Public Class ReportForm
 
         Catch ex As Exception
             Dim strError As String = ex.Message
+            If CRV.ReportSource IsNot rpt Then
+                rpt.Close()
+                rpt.Dispose()
+            End If
             MessageBox.Show(strError, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
+    End Sub
+
+    Private Sub ReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Dim rpt As ReportDocument = TryCast(CRV.ReportSource, ReportDocument)
+        If rpt IsNot Nothing Then
+            CRV.ReportSource = Nothing
+            rpt.Close()
+            rpt.Dispose()
+        End If
     End Sub
 
     ''' <summary>

@@ -30,6 +30,14 @@ namespace CrystalDecisions.CrystalReports.Engine
 
         public void SetDataSource(DataSet dataSet) { Data = dataSet; }
 
+        // Unloads the report: its file, formulas and data are dropped.
+        public void Close()
+        {
+            fileName = null;
+            dataDefinition.FormulaFields.Clear();
+            Data = null;
+        }
+
         internal string Title
         {
             get
