@@ -28,7 +28,8 @@ Public Class SelectData
         Dim strTable As String
         Dim myBuf As New StringBuilder()
 
-        ' All errors are swallowed, so a failed query looks the same as a query with no rows.
+        ' Database errors are passed to the caller. Other errors are swallowed, so an unknown
+        ' DataValue returns an empty DataSet.
         Try
             myBuf.Remove(0, myBuf.Length)
             Select Case DataValue
@@ -147,6 +148,8 @@ Public Class SelectData
             ' empty.
             sda.SelectCommand.Parameters.AddWithValue("@CustomerID", If(_mStrDataID, ""))
             sda.Fill(ds, strTable)
+        Catch ex As SqlException
+            Throw
         Catch ex As Exception
         End Try
         Return ds

@@ -115,7 +115,13 @@ Public Class frmSelectData
         Dim kind As String = QueryKind(strKind)
         Dim objSelect As New SelectData
         objSelect.DataID = strOriDataID
-        Dim ds As DataSet = objSelect.CreateDataSet(kind)
+        Dim ds As DataSet
+        Try
+            ds = objSelect.CreateDataSet(kind)
+        Catch ex As System.Data.SqlClient.SqlException
+            MessageBox.Show(ex.Message, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ds = New DataSet
+        End Try
         dtData = If(ds.Tables.Count > 0, ds.Tables(0), New DataTable(kind))
         If kind = "DeliveryAddress" Then dtData = AddressList(dtData)
         dgvData.DataSource = dtData
