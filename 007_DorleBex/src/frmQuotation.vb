@@ -303,7 +303,7 @@ Public Class frmQuotation
         End Select
     End Sub
 
-    Private Sub cboTaxType_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInvType.SelectedValueChanged, cboID.SelectionChangeCommitted, cboTaxType.SelectionChangeCommitted
+    Private Sub cboTaxType_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInvType.SelectionChangeCommitted, cboID.SelectionChangeCommitted, cboTaxType.SelectionChangeCommitted
         Dim sName As String
         sName = sender.name
         Select Case sName
@@ -520,8 +520,8 @@ Public Class frmQuotation
             NewForm.SetParentForm = Me
 
             '有原值則設定之
-            If Not IsDBNull(Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1)) Then
-                NewForm.OriDataID = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1)
+            If Not IsDBNull(Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0)) Then
+                NewForm.OriDataID = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0)
             End If
 
             '顯示 .
