@@ -154,10 +154,10 @@ Public Class ReportFormCS
                 .DataDefinition.FormulaFields.Item("BegDate").Text = "Date('" & strPrintBegDate & "')"
                 .DataDefinition.FormulaFields.Item("EndDate").Text = "Date('" & strPrintEndDate & "')"
 
-                ' The name is wrapped as a quoted formula string, so a single quote in it breaks
-                ' the formula.
+                ' The name is wrapped as a quoted formula string, so any single quote in it is
+                ' doubled.
                 .DataDefinition.FormulaFields.Item("CompanyName").Text = "'" & _
-                    GetCompanyName & "'"
+                    Replace(GetCompanyName, "'", "''") & "'"
 
                 .SetDataSource(myDataSet)
 
@@ -170,7 +170,21 @@ Public Class ReportFormCS
             ' Any failure while preparing the report ends here, and the viewer stays without a
             ' report.
             MessageBox.Show(Err.ToString & vbCrLf & ex.Message, "報表準備錯誤", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If Not CRV.ReportSource Is myReport Then
+                myReport.Close()
+                myReport.Dispose()
+            End If
         End Try
 
+    End Sub
+
+    Private Sub ReportFormCS_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        If TypeOf CRV.ReportSource Is CrystalDecisions.CrystalReports.Engine.ReportDocument Then
+            Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
+                CType(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            CRV.ReportSource = Nothing
+            shownReport.Close()
+            shownReport.Dispose()
+        End If
     End Sub
 End Class

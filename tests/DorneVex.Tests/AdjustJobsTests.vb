@@ -59,8 +59,9 @@ Public Class AdjustJobsTests
     Private Shared Function Shown(ByVal viewer As String) As DataTable
         Dim rf As Form = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().Name = viewer)
         Dim rpt As Object = CType(Member(rf, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
+        Dim data As DataTable = CType(Member(rpt, "Data"), DataSet).Tables(0)
         rf.Close()
-        Return CType(Member(rpt, "Data"), DataSet).Tables(0)
+        Return data
     End Function
 
     ' AD100: the count sheet holds each product's book quantity at the date (the sale before it

@@ -89,8 +89,9 @@ Public Class CSJobsTests
             Assert.IsEmpty(AnswerMessages(Sub() CType(Member(dlg, "bnOK"), Button).PerformClick()), "no report error")
             Dim rf As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) TypeOf f Is GalbeFen.ReportFormCS)
             Dim rpt As Object = CType(Member(rf, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
+            Dim data As DataTable = CType(Member(rpt, "Data"), DataSet).Tables(0)
             rf.Close()
-            Return CType(Member(rpt, "Data"), DataSet).Tables(0)
+            Return data
         Finally
             dlg.Close()
         End Try
