@@ -75,6 +75,7 @@ Public Class frmAD100Dlg
                 End If
             End If
         End If
+        fm.Dispose()
     End Sub
     Private Sub frmAD100Dlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
         Dim strAdjustNo As String
