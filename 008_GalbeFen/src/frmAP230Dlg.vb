@@ -58,6 +58,7 @@ Public Class frmAP230Dlg
                     txSupplierName.Focus()
                 End If
         End Select
+        Form2.Dispose()
     End Sub
 #End Region
 
