@@ -83,6 +83,7 @@ Public Class frmAP240Dlg
                     End If
                 End If
         End Select
+        W_frmSelectData.Dispose()
     End Sub
 
     Private Sub frmAP240Dlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
