@@ -67,6 +67,7 @@ Public Class frmAP280Dlg
                     End If
                 End If
         End Select
+        chfrmSelectData.Dispose()
     End Sub
 #End Region
 
