@@ -102,6 +102,7 @@ Public Class frmAR210Dlg
                     End If
                 End If
         End Select
+        fSelData.Dispose()
     End Sub
 
     ''' <summary>
