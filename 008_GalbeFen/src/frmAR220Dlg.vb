@@ -103,6 +103,7 @@ Public Class frmAR220Dlg
                     txEndID.Focus()
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
     Private Sub frmAR220Dlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PrintOK_Click
