@@ -74,6 +74,7 @@ Public Class frmAR230Dlg
                     End If
                 End If
         End Select
+        showSelect.Dispose()
     End Sub
 #End Region
 
