@@ -77,6 +77,7 @@ Public Class frmAR250Dlg
                     txEndID.Focus()
                 End If
         End Select
+        aForm.Dispose()
 
     End Sub
 
