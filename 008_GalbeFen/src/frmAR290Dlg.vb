@@ -130,6 +130,7 @@ Public Class frmAR290Dlg
                     End If
                 End If
         End Select
+        frmSelect.Dispose()
 
     End Sub
 
