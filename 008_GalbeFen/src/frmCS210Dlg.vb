@@ -72,6 +72,7 @@ Public Class frmCS210Dlg
                     End If
                 End If
         End Select
+        selectDialog.Dispose()
     End Sub
 
     Private Sub frmCS210Dlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
