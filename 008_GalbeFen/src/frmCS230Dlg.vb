@@ -89,6 +89,7 @@ Public Class frmCS230Dlg
                     End If
                 End If
         End Select
+        FrmSel.Dispose()
     End Sub
 #End Region
 
