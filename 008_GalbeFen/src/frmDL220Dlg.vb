@@ -97,6 +97,7 @@ Partial Public Class frmDL220Dlg
                     End If
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
     ''' <summary>
