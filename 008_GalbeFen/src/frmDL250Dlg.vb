@@ -95,46 +95,50 @@ Public Class frmDL250Dlg
         End If
 
         oFrm.SetParentForm = Me
-        objName = sender.name
-        If objName = "cboCustomerName" Then
-            oFrm.OriDataID = ""
-            If oFrm.ShowDialog() = DialogResult.OK Then
-                ' An empty ID leaves the field unchanged.
-                If oFrm.DataID = "" Then Exit Sub
-                ' The customer field takes the returned name, not the ID, and its lookup starts
-                ' with no preselected ID.
-                txCustomerName.Text = oFrm.DataName
-                txCustomerName.Focus()
+        Try
+            objName = sender.name
+            If objName = "cboCustomerName" Then
+                oFrm.OriDataID = ""
+                If oFrm.ShowDialog() = DialogResult.OK Then
+                    ' An empty ID leaves the field unchanged.
+                    If oFrm.DataID = "" Then Exit Sub
+                    ' The customer field takes the returned name, not the ID, and its lookup starts
+                    ' with no preselected ID.
+                    txCustomerName.Text = oFrm.DataName
+                    txCustomerName.Focus()
+                End If
+            ElseIf objName = "cboBegProductID" Then
+                oFrm.OriDataID = txBegProductID.Text
+                If oFrm.ShowDialog() = DialogResult.OK Then
+                    If oFrm.DataID = "" Then Exit Sub
+                    txBegProductID.Text = oFrm.DataID
+                    txBegProductID.Focus()
+                End If
+            ElseIf objName = "cboEndProductID" Then
+                oFrm.OriDataID = txEndProductID.Text.Trim
+                If oFrm.ShowDialog() = DialogResult.OK Then
+                    If oFrm.DataID = "" Then Exit Sub
+                    txEndProductID.Text = oFrm.DataID
+                    txEndProductID.Focus()
+                End If
+            ElseIf objName = "cboBegDeliveryID" Then
+                oFrm.OriDataID = txBegDeliveryID.Text.Trim
+                If oFrm.ShowDialog() = DialogResult.OK Then
+                    If oFrm.DataID = "" Then Exit Sub
+                    txBegDeliveryID.Text = oFrm.DataID
+                    txBegDeliveryID.Focus()
+                End If
+            ElseIf objName = "cboEndDeliveryID" Then
+                oFrm.OriDataID = txEndDeliveryID.Text.Trim
+                If oFrm.ShowDialog() = DialogResult.OK Then
+                    If oFrm.DataID = "" Then Exit Sub
+                    txEndDeliveryID.Text = oFrm.DataID
+                    txEndDeliveryID.Focus()
+                End If
             End If
-        ElseIf objName = "cboBegProductID" Then
-            oFrm.OriDataID = txBegProductID.Text
-            If oFrm.ShowDialog() = DialogResult.OK Then
-                If oFrm.DataID = "" Then Exit Sub
-                txBegProductID.Text = oFrm.DataID
-                txBegProductID.Focus()
-            End If
-        ElseIf objName = "cboEndProductID" Then
-            oFrm.OriDataID = txEndProductID.Text.Trim
-            If oFrm.ShowDialog() = DialogResult.OK Then
-                If oFrm.DataID = "" Then Exit Sub
-                txEndProductID.Text = oFrm.DataID
-                txEndProductID.Focus()
-            End If
-        ElseIf objName = "cboBegDeliveryID" Then
-            oFrm.OriDataID = txBegDeliveryID.Text.Trim
-            If oFrm.ShowDialog() = DialogResult.OK Then
-                If oFrm.DataID = "" Then Exit Sub
-                txBegDeliveryID.Text = oFrm.DataID
-                txBegDeliveryID.Focus()
-            End If
-        ElseIf objName = "cboEndDeliveryID" Then
-            oFrm.OriDataID = txEndDeliveryID.Text.Trim
-            If oFrm.ShowDialog() = DialogResult.OK Then
-                If oFrm.DataID = "" Then Exit Sub
-                txEndDeliveryID.Text = oFrm.DataID
-                txEndDeliveryID.Focus()
-            End If
-        End If
+        Finally
+            oFrm.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
