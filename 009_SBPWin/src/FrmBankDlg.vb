@@ -64,10 +64,12 @@ Public Class frmBankDlg
                     Me.txEndID.Focus()
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
     Private Sub frmBankDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
         Dim frm As New ReportForm(Me)
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 End Class
