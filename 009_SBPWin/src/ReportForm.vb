@@ -89,9 +89,9 @@ Public Class ReportForm
                         Case 2
                             strReceiver = "{Customer.ContactMan2}"
                         Case 3
-                            ' The typed name becomes a single-quoted literal, so it must not
-                            ' itself contain a single quote.
-                            strReceiver = "'" & CType(dialogForm, frmCustLabel).ReceiverName & "'"
+                            ' The typed name becomes a single-quoted literal, so any single
+                            ' quote in it is doubled.
+                            strReceiver = "'" & Replace(CType(dialogForm, frmCustLabel).ReceiverName, "'", "''") & "'"
                     End Select
                     ' Loaded here because formula fields can only be set once the .rpt is loaded;
                     ' that .rpt must define Address and Receiver formulas.
@@ -148,7 +148,9 @@ Public Class ReportForm
                     dsReport = ReportTL(strFormName, strReportName)
             End Select
             ' The file name is the report name, e.g. BA220 loads GetReportPath & "BA220.rpt".
-            rptDoc.Load(GetReportPath & strReportName & ".rpt")   '載入Rpt報表物件名
+            If (strFormName <> "frmCustLabel") And (strFormName <> "frmDRDlg") Then
+                rptDoc.Load(GetReportPath & strReportName & ".rpt")   '載入Rpt報表物件名
+            End If
             ' Every .rpt loaded here must define a CompanyName formula, or the lookup fails into
             ' the Catch.
             rptDoc.DataDefinition.FormulaFields.Item("CompanyName").Text = "'" & GetCompanyName & "'"
@@ -248,7 +250,7 @@ Public Class ReportForm
                     .Name = CType(dialogForm, frmSupplierDlg).SupplierAttribName
                     .UnifyNo = CType(dialogForm, frmSupplierDlg).UnifyNo
                     .BegPurDate = CType(dialogForm, frmSupplierDlg).BegPurDate
-                    .EndDelDate = CType(dialogForm, frmSupplierDlg).EndPurDate
+                    .EndPurDate = CType(dialogForm, frmSupplierDlg).EndPurDate
                     .ContactPhone1 = CType(dialogForm, frmSupplierDlg).ContactPhone1
                     .ContactPhone2 = CType(dialogForm, frmSupplierDlg).ContactPhone2
                     .CompanyAddress = CType(dialogForm, frmSupplierDlg).CompanyAddress
