@@ -92,6 +92,7 @@ Inherits WINBase.PrintFormBase
         End If
       End If
     End If
+    frmS.Dispose()
   End Sub
 #End Region
 
