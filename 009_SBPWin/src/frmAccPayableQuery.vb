@@ -167,6 +167,7 @@ Public Class frmAccPayableQuery
                     txBankID.Focus()
                 End If
         End Select
+        f.Dispose()
     End Sub
 
 End Class
