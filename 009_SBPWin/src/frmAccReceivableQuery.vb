@@ -170,5 +170,6 @@ Public Class frmAccReceivableQuery
                     End If
                 End If
         End Select
+        sf.Dispose()
     End Sub
 End Class
