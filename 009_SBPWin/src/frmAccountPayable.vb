@@ -76,7 +76,7 @@ Public Class frmAccountPayable
         WriteBoundText()
         bmMaster.EndCurrentEdit()
         If objAccountPayable.UpdateMaster(dsAccountPayable) Then
-            dsAccountPayable.AcceptChanges()
+            dsAccountPayable.Tables(MasterTableName).AcceptChanges()
             ChangeActionMode()
             SetControlEnabled(gdDetail)
         End If
@@ -195,6 +195,7 @@ Public Class frmAccountPayable
             gdDetail.Item(gdDetail.CurrentRowIndex, 0) = dlgSelect.PurchaseID
             gdDetail.Item(gdDetail.CurrentRowIndex, 1) = dlgSelect.BalanceAmount
         End If
+        dlgSelect.Dispose()
 
     End Sub
 
@@ -479,5 +480,6 @@ Public Class frmAccountPayable
                     txBankID.Focus()
                 End If
         End Select
+        frmTemp.Dispose()
     End Sub
 End Class
