@@ -53,8 +53,8 @@ Partial Public Class frmAccountReceivable
         Dim strName As String = sender.name
         If strName = "txCustomerID" Then
             If Me.txCustomerID.Text <> "" Then
-                If Not (Me.dsAccountReceive.Tables(MasterTableName).Rows(CurRowPos).Item("ReceiveID") Is DBNull.Value) Then
-                    strCustomerID = UCase(Me.dsAccountReceive.Tables(MasterTableName).Rows(CurRowPos).Item("ReceiveID").ToString).Trim
+                If Not (CType(Me.bmMaster.Current, DataRowView).Item("CustomerID") Is DBNull.Value) Then
+                    strCustomerID = UCase(CType(Me.bmMaster.Current, DataRowView).Item("CustomerID").ToString).Trim
                 End If
                 If InputData <> strCustomerID Then
                     strCustomerName = Me.objGetData.GetCustomerData(InputData, "CustomerAttribName")
@@ -82,7 +82,7 @@ Partial Public Class frmAccountReceivable
                 Me.txReceiveDate.Text = Format(CDate(Me.txReceiveDate.Text), "yyyy/MM/dd")
                 If Me.txReceiveID.Text = "" Then
                     Me.txReceiveID.Text = Me.objAccountReceive.AddReceiveID(Me.txReceiveDate.Text)
-                    Me.txReceiveID_Validating(Me.txReceiveID, Nothing)
+                    Me.txReceiveID_Validating(Me.txReceiveID, New System.ComponentModel.CancelEventArgs())
                 End If
             End If
         End If
