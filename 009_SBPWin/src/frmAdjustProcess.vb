@@ -77,6 +77,10 @@ Public Class frmAdjustProcess
             ' restored after the reload.
             Dim Index As Integer = Me.bmMaster.Position
             Dim drMaster As DataRow = dsAdjustOrder.Tables("AdjustMaster").Rows(bmMaster.Position)
+            If drMaster.GetChildRows("AdjustOrder").Length = 0 Then
+                MessageBox.Show("無明細資料，無法更新!", "訊息", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
             With objAdjustOrder
                 .BegProductID = DataGrid1(0, 0)
                 ' The product range runs from the first to the last detail row in grid order,
