@@ -74,6 +74,7 @@ Public Class frmAdjustQuery
                     End If
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
     ''' <summary>
