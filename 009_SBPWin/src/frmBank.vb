@@ -45,14 +45,13 @@ Public Class frmBank
 
                     Exit Sub
                 Else
-                    Dim i As Integer
                     If Not CurrActionMode = FormActionMode.Add Then
-                        ' The binding position is used directly as the row index in the Bank
-                        ' table.
-                        i = bmMaster.Position
+                        ' The current row is taken from the binding, which follows the grid's
+                        ' sort order.
                         Dim OldData As String
-                        If Not TypeOf dsBank.Tables("Bank").Rows(i)("BankID") Is DBNull Then
-                            OldData = UCase(dsBank.Tables("Bank").Rows(i)("BankID")).ToString.Trim
+                        Dim drCur As DataRow = CType(bmMaster.Current, DataRowView).Row
+                        If Not TypeOf drCur("BankID") Is DBNull Then
+                            OldData = UCase(drCur("BankID")).ToString.Trim
                         End If
 
                         ' An edit that keeps the row's own code skips the duplicate check, so it
