@@ -64,6 +64,7 @@ Public Class frmBankQuery
                 End If
             End If
         End If
+        SelectForm.Dispose()
     End Sub
 
 End Class
