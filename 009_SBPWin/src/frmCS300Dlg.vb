@@ -43,18 +43,21 @@ Public Class frmCS300Dlg
     End Sub
 
     Private Sub bnTL200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnTL200.Click
-        Dim dlg As New frmTL200()
-        dlg.ShowDialog(Me)
+        Using dlg As New frmTL200()
+            dlg.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub bnAvgCost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnAvgCost.Click
-        Dim dlg As New AvgCost.frmCostProcess
-        dlg.ShowDialog(Me)
+        Using dlg As New AvgCost.frmCostProcess
+            dlg.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub bnTL300_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnTL300.Click
-        Dim dlg As New frmTL300()
-        dlg.ShowDialog(Me)
+        Using dlg As New frmTL300()
+            dlg.ShowDialog(Me)
+        End Using
     End Sub
 #End Region
 
