@@ -112,6 +112,7 @@ Public Class frmCustLabel
                         End If
                 End Select
         End Select
+        showform.Dispose()
     End Sub
 
     Private Sub frmCustLabel_PrintOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
@@ -127,6 +128,7 @@ Public Class frmCustLabel
 
         With New ReportForm(Me)
             .ShowDialog(Me)
+            .Dispose()
         End With
 
     End Sub
