@@ -28,7 +28,7 @@ Partial Public Class frmCustomer
 			Case FormActionMode.Non, FormActionMode.Query, FormActionMode.Nothing
 				Exit Sub
 			Case FormActionMode.Edit
-				If dsCustomer.HasChanges = False Then
+				If dsCustomer.HasChanges = False AndAlso txCustomerID.Modified = False Then
 					Exit Sub
 				End If
 		End Select
@@ -205,6 +205,8 @@ Partial Public Class frmCustomer
 					End If
 			End Select
 		Catch e1 As Exception
+			ShowErrorMessage(e1.Message)
+			e.Cancel = True
 		End Try
 
 	End Sub
@@ -297,6 +299,7 @@ Partial Public Class frmCustomer
 		Dim dlgret As DialogResult
 		Dim frmSet As New frmCustLabel
 		dlgret = frmSet.ShowDialog()
+		frmSet.Dispose()
 	End Sub
 
 #End Region
@@ -328,6 +331,7 @@ Partial Public Class frmCustomer
 					End If
 				End If
 		End Select
+		frmChild.Dispose()
 	End Sub
 	Protected Overrides Sub RunLoadData()
 		' Builds a new dataset on each call, so every binding and the BindingManager below are set
@@ -429,6 +433,7 @@ Partial Public Class frmCustomer
 				.EndDelDate = frmChild.EndDelDate
 			End With
 		End If
+		frmChild.Dispose()
 
 		' Reloads even when the query dialog is cancelled, using whatever criteria objCustomer
 		' already holds.
@@ -439,5 +444,6 @@ Partial Public Class frmCustomer
 		Dim dlgret As DialogResult
 		Dim frmChild As New frmCustomerDlg
 		dlgret = frmChild.ShowDialog
+		frmChild.Dispose()
 	End Sub
 End Class
