@@ -109,10 +109,12 @@ Public Class frmCustomerDlg
                     End If
                 End If
         End Select
+        frmSD.Dispose()
     End Sub
     Private Sub frmCustomerDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PrintOK_Click
         Dim frmRF As ReportForm
         frmRF = New ReportForm(CType(Me, System.Windows.Forms.Form))
         frmRF.ShowDialog(Me)
+        frmRF.Dispose()
     End Sub
 End Class
