@@ -116,5 +116,6 @@ Partial Public Class frmCustomerQuery
                     End If
                 End If
         End Select
+        SelectDataForm.Dispose()
     End Sub
 End Class
