@@ -178,6 +178,7 @@ Public Class frmDRDlg
                 End If
 
         End Select
+        frmSelect.Dispose()
 
     End Sub
 
@@ -194,6 +195,7 @@ Public Class frmDRDlg
 
         Dim rptfrmMain As New ReportForm(Me)
         rptfrmMain.ShowDialog(Me)
+        rptfrmMain.Dispose()
 
     End Sub
 
