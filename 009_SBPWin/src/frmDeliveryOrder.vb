@@ -121,6 +121,7 @@ Public Class frmDeliveryOrder
                                 If strNewVal = strOriVal Then Exit Sub
                                 Dim drCustomer As SqlClient.SqlDataReader
                                 drCustomer = objGetData.GetCustomerData(strNewVal)
+                                Using drCustomer
                                 txCustomerID.Text = strNewVal
                                 If drCustomer.Read Then
                                     If Not IsDBNull(drCustomer.Item("CustomerAttribName")) Then lblCustomerName.Text = CType(drCustomer.Item("CustomerAttribName"), String)
@@ -128,7 +129,7 @@ Public Class frmDeliveryOrder
                                     ' address is overwritten only if the user agrees.
                                     If txDeliveryAddress.Text = "" AndAlso Not IsDBNull(drCustomer.Item("DeliveryAddress")) Then
                                         txDeliveryAddress.Text = CType(drCustomer.Item("DeliveryAddress"), String).Trim
-                                    ElseIf txDeliveryAddress.Text.Trim <> CType(drCustomer.Item("DeliveryAddress"), String).Trim AndAlso MessageBox.Show("是否要更新送貨地址?", "訊息", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                    ElseIf Not IsDBNull(drCustomer.Item("DeliveryAddress")) AndAlso txDeliveryAddress.Text.Trim <> CType(drCustomer.Item("DeliveryAddress"), String).Trim AndAlso MessageBox.Show("是否要更新送貨地址?", "訊息", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         txDeliveryAddress.Text = CType(drCustomer.Item("DeliveryAddress"), String).Trim
                                     End If
                                     ' The customer's default salesperson is used only when none is
@@ -146,6 +147,7 @@ Public Class frmDeliveryOrder
                                     e.Cancel = True
                                 End If
                                 drCustomer.Close()
+                                End Using
                             Else
                                 lblCustomerName.Text = ""
                             End If
@@ -242,7 +244,7 @@ Public Class frmDeliveryOrder
     End Sub
 
     '主檔之下拉式清單之處理 將selected value 帶入相關欄位
-    Private Sub cboDeliveryProperty_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInvType.SelectedValueChanged, cboDeliveryProperty.SelectionChangeCommitted, cboTaxType.SelectionChangeCommitted, cboID.SelectionChangeCommitted
+    Private Sub cboDeliveryProperty_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInvType.SelectionChangeCommitted, cboDeliveryProperty.SelectionChangeCommitted, cboTaxType.SelectionChangeCommitted, cboID.SelectionChangeCommitted
         Select Case sender.name
             Case "cboDeliveryProperty"
                 txDeliveryProperty.Visible = True
@@ -532,6 +534,9 @@ Public Class frmDeliveryOrder
                         e.Row("SalesUnitPrice") = CType(IIf(IsNumeric(strTmpInf(3)), strTmpInf(3), 0), Decimal)
                         '數量為 0 時預設為 1
                         If CType(e.Row("SalesQuantity"), Decimal) = 0 Then e.Row("SalesQuantity") = 1
+                        sngCurRate = CType(e.Row("DiscountRate"), Single) / 10
+                        e.Row("SalesAmount") = objUti.RoundValue(CType(e.Row("SalesQuantity"), Single) * CType(e.Row("SalesUnitPrice"), Single) * sngCurRate, 0)
+                        ComputeSaleAMT(e.Row("SalesAmount"))
 
                 End Select
                 e.Row("ModUser") = strCurrentLoginUser
@@ -562,7 +567,7 @@ Public Class frmDeliveryOrder
             Dim iCusPoY As Integer = 23 + Me.Location.Y + GroupBox1.Location.Y + txCustomerID.Location.Y + txCustomerID.Height
             Dim frmSelectData As New WINBase.frmSelectData(iCusPoX, iCusPoY, "ProductID")
             frmSelectData.SetParentForm = Me
-            If Not IsDBNull(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)) Then frmSelectData.OriDataID = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)
+            If Not IsDBNull(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)) Then frmSelectData.OriDataID = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)
             If frmSelectData.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 If frmSelectData.DataID <> "" Then
                     ' Columns 0 and 1 are ProductID and ProductName in the table style. Setting
