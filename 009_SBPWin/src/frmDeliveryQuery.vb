@@ -130,6 +130,7 @@ Public Class frmDeliveryQuery
                 End If
 
         End Select
+        frmSelectData.Dispose()
     End Sub
 
     ''' <summary>
