@@ -147,11 +147,13 @@ Public Class frmPRDlg
                     End If
                 End If
         End Select
+        SelectID.Dispose()
     End Sub
 
     Private Sub frmPRDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
         ' The report is built from this dialog and shown modally over it.
         Dim rptform As New ReportForm(Me)
         rptform.ShowDialog(Me)
+        rptform.Dispose()
     End Sub
 End Class
