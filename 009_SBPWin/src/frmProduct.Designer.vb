@@ -113,7 +113,7 @@ Partial Class frmProduct
         Me.GroupBox1.Controls.Add(Me.cboID)
         Me.GroupBox1.Location = New System.Drawing.Point(16, 48)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(560, 264)
+        Me.GroupBox1.Size = New System.Drawing.Size(560, 304)
         Me.GroupBox1.TabIndex = 43
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "基本資料"
@@ -371,7 +371,7 @@ Partial Class frmProduct
         'frmProduct
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 16)
-        Me.ClientSize = New System.Drawing.Size(594, 355)
+        Me.ClientSize = New System.Drawing.Size(594, 379)
         Me.Controls.Add(Me.GroupBox1)
         Me.MinimizeBox = False
         Me.Name = "frmProduct"
