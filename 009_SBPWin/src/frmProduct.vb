@@ -44,7 +44,7 @@ Public Class frmProduct
                 Exit Sub
             Case FormActionMode.Edit
                 '資料是否已變更
-                If dsProducts.HasChanges = False Then
+                If dsProducts.HasChanges = False AndAlso txProductID.Modified = False Then
                     Exit Sub
                 End If
         End Select
@@ -239,6 +239,7 @@ Public Class frmProduct
 
             End With
         End If
+        frm.Dispose()
 
         ' Reloads even when the query dialog is cancelled, using whatever criteria were set
         ' before.
@@ -252,6 +253,7 @@ Public Class frmProduct
         Dim frm As New frmProductDlg
 
         dlgRes = frm.ShowDialog
+        frm.Dispose()
 
     End Sub
 
