@@ -58,6 +58,7 @@ Public Class frmProductDlg
                 End If
 
         End Select
+        frmSS.Dispose()
     End Sub
 
     Private Sub frmProductDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
