@@ -62,6 +62,7 @@ Public Class frmProductQuery
                 End If
 
         End Select
+        SelectForm.Dispose()
 
     End Sub
 
