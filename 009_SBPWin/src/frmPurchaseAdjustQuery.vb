@@ -90,5 +90,6 @@ Public Class frmPurchaseAdjustQuery
                     End If
                 End If
         End Select
+        oForm.Dispose()
     End Sub
 End Class
