@@ -130,8 +130,7 @@ Public Class frmSY110
     End Sub
     Protected Overrides Sub ShowMessageNoNullAllowed(ByVal ColumnID As String)
         Dim objError As New ErrorCatch
-        objError.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(objError.GetCHFieldName(ColumnID))
     End Sub
     Protected Overrides Sub RunAfterAdd()
         CallAddUserID("")
@@ -148,6 +147,7 @@ Public Class frmSY110
                 .UserName = dlgDialog.UserName
             End With
         End If
+        dlgDialog.Dispose()
         ' Reloads even when the dialog is cancelled, using the previous filter.
         RunLoadData()
     End Sub
@@ -156,6 +156,7 @@ Public Class frmSY110
         Dim dlgResult As System.Windows.Forms.DialogResult
         Dim dlgDialog As New frmSY110Dlg
         dlgResult = dlgDialog.ShowDialog()
+        dlgDialog.Dispose()
     End Sub
     Protected Overrides Sub RunControlEnabled()
         SetControlEnabled(GroupBox1)
