@@ -55,6 +55,7 @@ Partial Public Class frmSY118Query
                     txEndID.Focus()
                 End If
         End Select
+        mfrmChild.Dispose()
 
 
     End Sub
