@@ -131,6 +131,7 @@ Public Class frmSY130
 
             End With
         End If
+        frmQuery.Dispose()
         ' Runs even when the query is cancelled, reloading with the earlier criteria.
         RunLoadData()
 
@@ -141,6 +142,7 @@ Public Class frmSY130
         Dim intResult As Windows.Forms.DialogResult
         frmDlg = New frmSY130Dlg
         intResult = frmDlg.ShowDialog()
+        frmDlg.Dispose()
     End Sub
 
 
