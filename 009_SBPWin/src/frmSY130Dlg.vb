@@ -95,6 +95,7 @@ Public Class frmSY130Dlg
                     txEndModuleID.Focus()
                 End If
         End Select
+        selectForm.Dispose()
     End Sub
 #End Region
 
@@ -114,5 +115,6 @@ Public Class frmSY130Dlg
         Dim reportFrm As ReportForm
         reportFrm = New ReportForm(Me)
         reportFrm.ShowDialog(Me)
+        reportFrm.Dispose()
     End Sub
 End Class
