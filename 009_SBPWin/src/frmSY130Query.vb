@@ -87,5 +87,6 @@ Public Class frmSY130Query
                     End If
                 End If
         End Select
+        A.Dispose()
     End Sub
 End Class
