@@ -42,8 +42,10 @@ Public Class frmSY140
     End Sub
 
     Private Sub txNewPasswordCode_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txNewPasswordCode.Validating
-        If Not CheckNewPasswordNonNull() Then
-            e.Cancel = True
+        If txNewPasswordCode.Text.Trim <> "" Then
+            If Not CheckNewPasswordNonNull() Then
+                e.Cancel = True
+            End If
         End If
     End Sub
 
