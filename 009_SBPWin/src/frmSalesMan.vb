@@ -196,6 +196,7 @@ Public Class frmSalesMan
         Dim frm As New frmSalesManDlg
 
         intReturn = frm.ShowDialog
+        frm.Dispose()
     End Sub
 
     Protected Overrides Sub RunControlEnabled()
