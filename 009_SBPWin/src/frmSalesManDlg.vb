@@ -63,6 +63,7 @@ Partial Public Class frmSalesManDlg
                 End If
 
         End Select
+        frmSelectData1.Dispose()
 
     End Sub
 
