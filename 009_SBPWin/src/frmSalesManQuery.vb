@@ -69,5 +69,6 @@ Public Class frmSalesManQuery
                     End If
                 End If
         End Select
+        selectQuery.Dispose()
     End Sub
 End Class
