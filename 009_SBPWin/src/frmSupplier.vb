@@ -31,12 +31,12 @@ Public Class frmSupplier
     '驗証廠商編號
     Private Sub txSupplierID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txSupplierID.Validating
         ' No check while the form is idle, querying or opening a new row. In Edit mode, only rows
-        ' with pending changes are checked.
+        ' with pending changes or a typed ID are checked.
         Select Case Me.CurrActionMode
             Case WINBase.FormActionMode.FirstAddNew, WINBase.FormActionMode.Query, WINBase.FormActionMode.None
                 Exit Sub
             Case WINBase.FormActionMode.Edit
-                If Me.dsSupplier.HasChanges = False Then Exit Sub
+                If Me.dsSupplier.HasChanges = False AndAlso txSupplierID.Modified = False Then Exit Sub
         End Select
 
         ' Upper-cased and trimmed on both sides, so an edit that only changes case or spacing
@@ -243,7 +243,7 @@ Public Class frmSupplier
                 txSupplierID.Focus()
             Case "cboUnifyNo"
                 txInvoiceNo.Visible = True
-                txSupplierID.Focus()
+                txInvoiceNo.Focus()
         End Select
 
         ' The combo is bound to the same DataSet and table as bmMaster, so its SelectedIndex is
@@ -378,6 +378,7 @@ Public Class frmSupplier
                 .EndPurDate = objQueryDlg.EndPurDate
             End With
         End If
+        objQueryDlg.Dispose()
         Call RunLoadData()
     End Sub
 
@@ -385,6 +386,7 @@ Public Class frmSupplier
         Dim objResult As DialogResult
         Dim objPrintDlg As New frmSupplierDlg
         objResult = objPrintDlg.ShowDialog()
+        objPrintDlg.Dispose()
     End Sub
 
 #End Region
