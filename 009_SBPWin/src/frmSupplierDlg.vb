@@ -140,12 +140,14 @@ Public Class frmSupplierDlg
                 End If
 
         End Select
+        selectDataForm.Dispose()
 
     End Sub
 
     Private Sub frmSupplierDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
         Dim reportForm As New ReportForm(Me)
         reportForm.ShowDialog(Me)
+        reportForm.Dispose()
     End Sub
 
 #End Region
