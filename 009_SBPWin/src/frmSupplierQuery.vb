@@ -125,5 +125,6 @@ Public Class frmSupplierQuery
                     End If
                 End If
         End Select
+        form.Dispose()
     End Sub
 End Class
