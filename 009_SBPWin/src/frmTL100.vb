@@ -118,6 +118,7 @@ Public Class frmTL100
                     End If
                 End If
         End Select
+        fmSelectData.Dispose()
     End Sub
 
     Private Sub cboIndustryID_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboIndustryID.MouseDown
