@@ -91,6 +91,7 @@ Partial Public Class frmTL400
                 End If
 
         End Select
+        fmSD.Dispose()
 
     End Sub
 #End Region
@@ -114,6 +115,7 @@ Partial Public Class frmTL400
             objTL400.HyperWebString = fmHyperWeb.DBConnectionString
             SetProductPage()
         End If
+        fmHyperWeb.Dispose()
     End Sub
     ''' <summary>
     ''' Returns True when a connection string is stored. With none stored, it opens the setup dialog
@@ -163,7 +165,9 @@ Partial Public Class frmTL400
     Private Sub bnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnOK.Click
         ' Every transfer needs a stored connection string. The check also reloads the product page
         ' list.
+        Dim objPage As Object = cboProductPage.SelectedValue
         If CheckConnectionString() = False Then Exit Sub
+        If objPage IsNot Nothing Then cboProductPage.SelectedValue = objPage
 
         Dim intResult() As Integer
         Dim intPurchase As Integer
