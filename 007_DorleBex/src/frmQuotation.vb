@@ -531,6 +531,7 @@ Public Class frmQuotation
                     Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1) = NewForm.DataName
                 End If
             End If
+            NewForm.Dispose()
         End If
     End Sub
 
@@ -696,6 +697,7 @@ Public Class frmQuotation
                     End If
                 End If
         End Select
+        NewForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -845,6 +847,7 @@ Public Class frmQuotation
                 .ChineseName = frmQuery.ChineseName
             End With
         End If
+        frmQuery.Dispose()
         '顯示資料
         RunLoadData()
     End Sub
@@ -854,6 +857,7 @@ Public Class frmQuotation
         Dim frmPrint As New frmQuotationDlg
 
         dlgResult = frmPrint.ShowDialog
+        frmPrint.Dispose()
     End Sub
 
     Protected Overrides Sub RunAfterAdd()

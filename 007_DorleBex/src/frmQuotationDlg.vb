@@ -89,6 +89,7 @@ Public Class frmQuotationDlg
             box.Text = IIf(box Is txCustomerAttribName, Lsf.DataName, Lsf.DataID)
             box.Focus()
         End If
+        Lsf.Dispose()
     End Sub
 
     Private Sub frmQuotationDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click

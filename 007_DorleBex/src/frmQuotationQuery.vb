@@ -86,6 +86,7 @@ Public Class frmQuotationQuery
             box.Text = IIf(byName, Lsf.DataName, Lsf.DataID)
             box.Focus()
         End If
+        Lsf.Dispose()
     End Sub
 
 End Class

@@ -93,6 +93,7 @@ Public Class frmAP210Dlg
                     End If
                 End If
         End Select
+        selectForm.Dispose()
     End Sub
 
 

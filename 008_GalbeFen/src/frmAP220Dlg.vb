@@ -82,6 +82,7 @@ Public Class frmAP220Dlg
                 End If
             End If
         End If
+        fmSelect.Dispose()
 
     End Sub
 

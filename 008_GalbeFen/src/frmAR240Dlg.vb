@@ -60,6 +60,7 @@ Public Class frmAR240Dlg
                     txEndID.Focus()
                 End If
         End Select
+        aForm.Dispose()
     End Sub
 
     Private Sub frmAR240Dlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click

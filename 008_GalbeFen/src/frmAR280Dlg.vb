@@ -56,6 +56,7 @@ Partial Public Class frmAR280Dlg
                     End If
                 End If
         End Select
+        oSelectForm.Dispose()
     End Sub
 
     ''' <summary>

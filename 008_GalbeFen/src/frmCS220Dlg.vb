@@ -61,6 +61,7 @@ Public Class frmCS220Dlg
             box.Text = FrmSel.DataID
             box.Focus()
         End If
+        FrmSel.Dispose()
     End Sub
 
     Private Sub frmCS220Dlg_PrintOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.PrintOK_Click

@@ -117,6 +117,7 @@ Public Class frmDL210Dlg
                     End If
                 End If
         End Select
+        Lsf.Dispose()
     End Sub
 
     Private Sub cboCustomerName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _

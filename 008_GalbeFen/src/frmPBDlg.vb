@@ -91,6 +91,7 @@ Public Class frmPBDlg
                     txEndPurchaseID.Focus()
                 End If
         End Select
+        Lsf.Dispose()
     End Sub
 
     Private Sub cboSupplierName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _

@@ -122,6 +122,7 @@ Public Class frmPR220Dlg
 					End If
 				End If
 		End Select
+		FormSelect.Dispose()
 	End Sub
 
 #End Region

@@ -218,6 +218,7 @@ Partial Public Class frmAccountReceivable
             Me.gdDetail(Me.gdDetail.CurrentRowIndex, 0) = frm.DeliveryID
             Me.gdDetail(Me.gdDetail.CurrentRowIndex, 1) = frm.BalanceAmount
         End If
+        frm.Dispose()
     End Sub
     Protected Overrides Sub RunLoadData()
         Dim intIndex As Integer
@@ -328,6 +329,7 @@ Partial Public Class frmAccountReceivable
                 .EndNo = frm.EndCheckNo
             End With
         End If
+        frm.Dispose()
         ' Reload runs even when the query dialog is cancelled, reusing the previous criteria.
         Me.RunLoadData()
     End Sub
@@ -336,6 +338,7 @@ Partial Public Class frmAccountReceivable
         Dim frm As Form
         frm = New GalbeFen.frmAR210Dlg()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Protected Overrides Sub RunControlEnabled()
@@ -425,6 +428,7 @@ Partial Public Class frmAccountReceivable
                 End If
             End If
         End If
+        ctlfrmSelectData.Dispose()
     End Sub
 
 End Class

@@ -132,6 +132,7 @@ Public Class frmBank
         Dim objfrm As New frmBankDlg
         Dim rtn As DialogResult
         rtn = objfrm.ShowDialog
+        objfrm.Dispose()
     End Sub
 
     Protected Overrides Sub RunControlEnabled()

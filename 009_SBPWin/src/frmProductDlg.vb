@@ -64,5 +64,6 @@ Public Class frmProductDlg
     Private Sub frmProductDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PrintOK_Click
         Dim frm As New ReportForm(Me)
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 End Class

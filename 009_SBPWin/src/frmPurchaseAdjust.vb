@@ -546,6 +546,7 @@ Public Class frmPurchaseAdjust
 
             End If
         End If
+        fmSelect.Dispose()
 
     End Sub
 
@@ -649,6 +650,7 @@ Public Class frmPurchaseAdjust
                         End If
                     End If
                 End If
+                fmSelect.Dispose()
         End Select
     End Sub
 
@@ -805,6 +807,7 @@ Public Class frmPurchaseAdjust
             objPurchaseOrder.BegDate = fmQuery.BegDate
             objPurchaseOrder.EndDate = fmQuery.EndDate
         End If
+        fmQuery.Dispose()
 
         ' The data reloads even when the query is cancelled, using whatever criteria were set
         ' last.
@@ -821,6 +824,7 @@ Public Class frmPurchaseAdjust
         Dim AD210Dlg As New frmAD210Dlg()
         Dim dlgResult As DialogResult
         dlgResult = AD210Dlg.ShowDialog
+        AD210Dlg.Dispose()
     End Sub
 
 

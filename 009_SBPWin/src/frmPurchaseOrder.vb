@@ -500,6 +500,7 @@ Public Class frmPurchaseOrder
                 DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1) = frm.DataName
             End If
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -614,6 +615,7 @@ Public Class frmPurchaseOrder
                             End If
                         End If
                 End Select
+                frm.Dispose()
         End Select
     End Sub
 
@@ -765,6 +767,7 @@ Public Class frmPurchaseOrder
             objPurchaseOrder.EndInvDate = frm.EndInvDate
             objPurchaseOrder.Supplier = frm.SupplierName
         End If
+        frm.Dispose()
 
         ' Runs even when the query is cancelled, and then reloads with the filters set last time.
         RunLoadData()
@@ -780,6 +783,7 @@ Public Class frmPurchaseOrder
         Dim MsgResult As DialogResult
 
         MsgResult = frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

@@ -143,6 +143,7 @@ Public Class frmPurchaseQuery
                     End If
                 End If
         End Select
+        frmSelect.Dispose()
 
     End Sub
 

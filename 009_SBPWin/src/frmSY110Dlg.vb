@@ -39,6 +39,7 @@ Public Class frmSY110Dlg
                     End If
                 End If
         End Select
+        SelectForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -70,6 +71,7 @@ Public Class frmSY110Dlg
         Dim frmReport As New ReportForm(Me)
         '建立報表畫面
         frmReport.ShowDialog(Me)
+        frmReport.Dispose()
     End Sub
 
 End Class

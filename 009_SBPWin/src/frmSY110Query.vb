@@ -60,6 +60,7 @@ Public Class frmSY110Query
                     End If
                 End If
         End Select
+        oSelect.Dispose()
 
     End Sub
 #End Region

@@ -187,6 +187,7 @@ Public Class frmSalesMan
                 .ChineseName = frmSalesManQuery.ChineseNname
             End With
         End If
+        frmSalesManQuery.Dispose()
         ' This reloads even when the dialog is cancelled, using any criteria set earlier.
         RunLoadData()
     End Sub

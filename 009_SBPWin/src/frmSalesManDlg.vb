@@ -70,6 +70,7 @@ Partial Public Class frmSalesManDlg
     Private Sub frmSalesManDlg_PrintOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PrintOK_Click
         Dim frmRpt As New ReportForm(Me)
         frmRpt.ShowDialog(Me)
+        frmRpt.Dispose()
 
     End Sub
 
