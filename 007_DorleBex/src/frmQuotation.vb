@@ -547,7 +547,7 @@ Public Class frmQuotation
 
         '資料儲存錯誤，顯示錯誤資料
         If objQuotationOrder.UpdateMaster(dsQuotationOrder) Then
-            dsQuotationOrder.AcceptChanges()
+            dsQuotationOrder.Tables("QuotationMaster").AcceptChanges()
             Me.ChangeActionMode()
             '控制項反應啟動或關閉
             Me.SetControlEnabled(DataGrid1)

@@ -594,7 +594,7 @@ Public Class frmDeliveryOrder
         bmMaster.EndCurrentEdit()
         bRes = objDeliveryOrder.UpdateMaster(dsDeliveryOrder)
         If bRes Then
-            dsDeliveryOrder.AcceptChanges()
+            dsDeliveryOrder.Tables("DeliveryMaster").AcceptChanges()
             ChangeActionMode() '模式改成修改模式
             ' The detail grid is enabled only once the master row has been saved.
             Me.SetControlEnabled(DataGrid1)

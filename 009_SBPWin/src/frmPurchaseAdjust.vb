@@ -562,7 +562,7 @@ Public Class frmPurchaseAdjust
         ' Changes are accepted and the grid enabled only when the update succeeds. A failed save
         ' leaves the row pending.
         If Me.objPurchaseOrder.UpdateMaster(Me.dsPurchaseOrder) Then
-            dsPurchaseOrder.AcceptChanges()
+            dsPurchaseOrder.Tables("PurchaseMaster").AcceptChanges()
 
             ChangeActionMode()
             SetControlEnabled(Me.DataGrid1)

@@ -515,7 +515,7 @@ Public Class frmPurchaseOrder
         Dim blnUpdate As Boolean = objPurchaseOrder.UpdateMaster(dsPurchaseOrder)
 
         If blnUpdate Then
-            dsPurchaseOrder.AcceptChanges() : ChangeActionMode() : SetControlEnabled(DataGrid1)
+            dsPurchaseOrder.Tables("PurchaseMaster").AcceptChanges() : ChangeActionMode() : SetControlEnabled(DataGrid1)
             copPurchaseID.Enabled = True
         End If
     End Sub
