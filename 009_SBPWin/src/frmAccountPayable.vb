@@ -130,7 +130,7 @@ Public Class frmAccountPayable
 
                         If txPaymentID.Text = "" Then
                             txPaymentID.Text = objAccountPayable.AddPaymentID(txPayDate.Text)
-                            txPaymentID_Validating(txPaymentID, Nothing)
+                            txPaymentID_Validating(txPaymentID, New System.ComponentModel.CancelEventArgs())
                         End If
                     End If
                 End If
