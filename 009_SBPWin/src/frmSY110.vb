@@ -63,10 +63,10 @@ Public Class frmSY110
         ' When editing, an unchanged ID would match its own row, so the duplicate check is
         ' skipped.
         If Me.CurrActionMode <> WINBase.FormActionMode.eAdd Then
-            Dim iCurrentRowPos As Integer = Me.bmMaster.Position
+            Dim drCur As DataRow = CType(Me.bmMaster.Current, DataRowView).Row
             Dim strTemp As String
-            If Not (TypeOf (dsSY110.Tables("Users").Rows(iCurrentRowPos).Item("UserID")) Is DBNull) Then
-                strTemp = UCase(dsSY110.Tables("Users").Rows(iCurrentRowPos).Item("UserID")).ToString.Trim
+            If Not (TypeOf (drCur.Item("UserID")) Is DBNull) Then
+                strTemp = UCase(drCur.Item("UserID")).ToString.Trim
             End If
             If strUserID = strTemp Then Exit Sub
         End If
