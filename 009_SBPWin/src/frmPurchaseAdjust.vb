@@ -535,8 +535,8 @@ Public Class frmPurchaseAdjust
         fmSelect.SetParentForm = Me
 
         ' Grid columns 0 and 1 are ProductID and ProductName, in the order set by the table style.
-        If IsDBNull(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)) = False Then
-            fmSelect.OriDataID = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)
+        If IsDBNull(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)) = False Then
+            fmSelect.OriDataID = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)
         End If
 
         If fmSelect.ShowDialog = Windows.Forms.DialogResult.OK Then

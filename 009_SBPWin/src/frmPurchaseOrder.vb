@@ -488,8 +488,8 @@ Public Class frmPurchaseOrder
         Dim frm As New WINBase.frmSelectData(intX, intY, "ProductID")
         frm.SetParentForm = Me
 
-        If Not IsDBNull(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)) Then
-            frm.OriDataID = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)
+        If Not IsDBNull(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)) Then
+            frm.OriDataID = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)
         End If
 
         If frm.ShowDialog() = DialogResult.OK Then
