@@ -166,7 +166,7 @@ Public Class frmAdjustProcess
         Dim objError As New ErrorCatch
         Dim strCHName As String = objError.GetCHFieldName(ColumnID)
 
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(strCHName)
 
     End Sub
 

@@ -109,7 +109,7 @@ Public Class frmBank
         Dim objData As New ErrorCatch
         Dim chColumnName As String
         chColumnName = objData.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(chColumnName)
     End Sub
     Protected Overrides Sub RunAfterAdd()
         txBankID.Focus()

@@ -219,7 +219,7 @@ Public Class frmProduct
         Dim err As New ErrorCatch
 
         strFieldName = err.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(strFieldName)
 
     End Sub
 

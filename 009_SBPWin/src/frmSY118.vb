@@ -95,7 +95,7 @@ Public Class frmSY118
 
         strFieldName = objErrorCatch.GetCHFieldName(ColumnID)
 
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(strFieldName)
     End Sub
 
     Protected Overrides Sub RunLookupData()

@@ -109,8 +109,7 @@ Public Class frmSY130
 
     Protected Overrides Sub ShowMessageNoNullAllowed(ByVal ColumnID As String)
         Dim objEr As New ErrorCatch
-        objEr.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(objEr.GetCHFieldName(ColumnID))
     End Sub
 
 

@@ -165,7 +165,7 @@ Public Class frmSalesMan
         Dim objErrorCatch As New ErrorCatch
         Dim errorString As String
         errorString = objErrorCatch.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(errorString)
     End Sub
 
     Protected Overrides Sub RunAfterAdd()

@@ -268,7 +268,7 @@ Public Class BAJobsTests
                 ElseIf c(1) = "Bank" Then
                     Enter(frm, "txBankID", "")
                     Enter(frm, "txBankName", "無編號")
-                    Assert.AreEqual({"BankID 尚未輸入"}, Click(frm, "bnUpdate_Click"))
+                    Assert.AreEqual({"銀行編號 尚未輸入"}, Click(frm, "bnUpdate_Click"))
                 End If
                 Click(frm, "bnCancel_Click")
             Finally
