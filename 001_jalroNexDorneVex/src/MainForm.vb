@@ -363,6 +363,7 @@ Public Class MainForm
         If currentUserNo Is Nothing Then
             MessageBox.Show("尚未登入系統", "Error", _
             MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End If
         isAuthenticated = True
 
@@ -576,6 +577,9 @@ Public Class MainForm
         Dim selectedGroupCode As String = sboxGroup.Name.Substring(sboxGroup.Name.Length - 1)
 
         ' Old trees are removed before the selected group's trees are built.
+        For i = Me.PanelMenu.Controls.Count - 1 To 0 Step -1
+            Me.PanelMenu.Controls(i).Dispose()
+        Next
         Me.PanelMenu.Controls.Clear()
 
         Dim ua As New jalroNex.Common.UserAuth
