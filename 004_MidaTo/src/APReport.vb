@@ -401,7 +401,7 @@ Public Class APReport
             .Parameters.Add("@EndID", SqlDbType.VarChar, 10)
             .Parameters.Add("@BegDate", SqlDbType.DateTime, 8)
             .Parameters.Add("@EndDate", SqlDbType.DateTime, 8)
-            .Parameters.Add("@SupplierName", SqlDbType.NVarChar, 10)
+            .Parameters.Add("@SupplierName", SqlDbType.NVarChar, 22)
             .Parameters("@BegID").Value = mstrBegID
             .Parameters("@EndID").Value = mstrEndID
             .Parameters("@BegDate").Value = mstrBegDate

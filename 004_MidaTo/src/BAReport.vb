@@ -198,8 +198,8 @@ Public Class BAReport
                     End If
                     sdaBA = New SqlDataAdapter(strSQL.ToString, StrConnectionString)
                     With sdaBA.SelectCommand
-                        .Parameters.Add("@BegID", SqlDbType.VarChar, 4)
-                        .Parameters.Add("@EndID", SqlDbType.VarChar, 4)
+                        .Parameters.Add("@BegID", SqlDbType.VarChar, 8)
+                        .Parameters.Add("@EndID", SqlDbType.VarChar, 8)
                         ' The name parameter is always added, but it is only used when a name was
                         ' given.
                         .Parameters.Add("@ChineseName", SqlDbType.NVarChar, 8)
@@ -246,10 +246,10 @@ Public Class BAReport
                         .Parameters.Add("@BegID", SqlDbType.VarChar, 8)
                         .Parameters.Add("@EndID", SqlDbType.VarChar, 8)
                         .Parameters.Add("@UnifyNo", SqlDbType.VarChar, 8)
-                        .Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 20)
-                        .Parameters.Add("@ContactPhone1", SqlDbType.VarChar, 20)
-                        .Parameters.Add("@ContactPhone2", SqlDbType.VarChar, 20)
-                        .Parameters.Add("@CustomerAddress", SqlDbType.NVarChar, 60)
+                        .Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 22)
+                        .Parameters.Add("@ContactPhone1", SqlDbType.VarChar, 22)
+                        .Parameters.Add("@ContactPhone2", SqlDbType.VarChar, 22)
+                        .Parameters.Add("@CustomerAddress", SqlDbType.NVarChar, 62)
                         .Parameters.Add("@BegDelDate", SqlDbType.DateTime, 10)
                         .Parameters.Add("@EndDelDate", SqlDbType.DateTime, 10)
 
@@ -308,10 +308,10 @@ Public Class BAReport
                         .Parameters.Add("@BegID", SqlDbType.VarChar, 8)
                         .Parameters.Add("@EndID", SqlDbType.VarChar, 8)
                         .Parameters.Add("@UnifyNo", SqlDbType.VarChar, 8)
-                        .Parameters.Add("@SupplierAttribName", SqlDbType.NVarChar, 20)
-                        .Parameters.Add("@ContactPhone1", SqlDbType.VarChar, 20)
-                        .Parameters.Add("@ContactPhone2", SqlDbType.VarChar, 20)
-                        .Parameters.Add("@CompanyAddress", SqlDbType.NVarChar, 60)
+                        .Parameters.Add("@SupplierAttribName", SqlDbType.NVarChar, 22)
+                        .Parameters.Add("@ContactPhone1", SqlDbType.VarChar, 22)
+                        .Parameters.Add("@ContactPhone2", SqlDbType.VarChar, 22)
+                        .Parameters.Add("@CompanyAddress", SqlDbType.NVarChar, 62)
                         .Parameters.Add("@BegPurDate", SqlDbType.DateTime, 10)
                         .Parameters.Add("@EndPurDate", SqlDbType.DateTime, 10)
 

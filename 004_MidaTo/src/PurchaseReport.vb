@@ -274,7 +274,7 @@ Public Class PurchaseReport
             .Parameters.Add("@EndInvNo", SqlDbType.VarChar, 10)
             .Parameters.Add("@BegInvDate", SqlDbType.DateTime, 10)
             .Parameters.Add("@EndInvDate", SqlDbType.DateTime, 10)
-            .Parameters.Add("@Supplier", SqlDbType.NVarChar, 10)
+            .Parameters.Add("@Supplier", SqlDbType.NVarChar, 22)
             .Parameters.Add("@BegProductID", SqlDbType.VarChar, 20)
             .Parameters.Add("@EndProductID", SqlDbType.VarChar, 20)
 

@@ -136,12 +136,12 @@ Public Class SYReport
                     With sdaSY.SelectCommand
                         .Parameters.Add("@BegID", SqlDbType.VarChar, 10)
                         .Parameters.Add("@EndID", SqlDbType.VarChar, 10)
-                        .Parameters.Add("@UserName", SqlDbType.VarChar, 20)
+                        .Parameters.Add("@UserName", SqlDbType.VarChar, 22)
                         .Parameters.Add("@BegModuleID", SqlDbType.VarChar, 10)
                         .Parameters.Add("@EndModuleID", SqlDbType.VarChar, 10)
-                        ' With the two wildcards, module names up to 28 characters fit the
-                        ' 30-character size.
-                        .Parameters.Add("@ModuleName", SqlDbType.VarChar, 30)
+                        ' With the two wildcards, module names up to 30 characters fit the
+                        ' 32-character size.
+                        .Parameters.Add("@ModuleName", SqlDbType.VarChar, 32)
 
                         .Parameters("@BegID").Value = mStrBegID
                         .Parameters("@EndID").Value = mStrEndID
