@@ -54,9 +54,9 @@ Public Class ReportForm
 
             rpt.Load(GetReportPath & strReportName & ".rpt")
 
-            ' Each value is wrapped in single quotes to form a Crystal string literal, so it must
-            ' not contain a single quote.
-            rpt.DataDefinition.FormulaFields("CompanyName").Text = "'" & GetCompanyName & "'"
+            ' Each value is wrapped in single quotes to form a Crystal string literal. A single
+            ' quote in the company name is doubled; the other values must not contain one.
+            rpt.DataDefinition.FormulaFields("CompanyName").Text = "'" & Replace(GetCompanyName, "'", "''") & "'"
             rpt.DataDefinition.FormulaFields("Tel").Text = "'TEL：" & GetTel & "  FAX：" & GetFax & "'  "
             rpt.DataDefinition.FormulaFields("Address").Text = "'" & GetAddress & "'"
 

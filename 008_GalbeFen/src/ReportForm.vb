@@ -482,7 +482,7 @@ Public Class ReportForm
             rpt.DataDefinition.FormulaFields("BegDate").Text = "Date('" + Me.strPrintBegDate + "')"
             rpt.DataDefinition.FormulaFields("EndDate").Text = "Date('" + Me.strPrintEndDate + "')"
             ' The company name becomes a quoted string literal inside the formula.
-            rpt.DataDefinition.FormulaFields("CompanyName").Text = "'" + Me.GetCompanyName + "'"
+            rpt.DataDefinition.FormulaFields("CompanyName").Text = "'" + Replace(Me.GetCompanyName, "'", "''") + "'"
 
             rpt.SetDataSource(ds)
             Me.Text = "報表預覽" & " - " & dialogForm.Text

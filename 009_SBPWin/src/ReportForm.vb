@@ -153,7 +153,7 @@ Public Class ReportForm
             End If
             ' Every .rpt loaded here must define a CompanyName formula, or the lookup fails into
             ' the Catch.
-            rptDoc.DataDefinition.FormulaFields.Item("CompanyName").Text = "'" & GetCompanyName & "'"
+            rptDoc.DataDefinition.FormulaFields.Item("CompanyName").Text = "'" & Replace(GetCompanyName, "'", "''") & "'"
             rptDoc.SetDataSource(dsReport)
             Me.Text = "報表預覽 - " & dialogForm.Text
             CRV.ReportSource = rptDoc
