@@ -120,8 +120,8 @@ Public Class APReport
 
         sbSQL = New StringBuilder
 
-        ' Every failure is swallowed here, including an unknown report name that leaves the
-        ' SQL empty, so callers get an empty DataSet instead of an exception.
+        ' Every failure reaches the caller, including an unknown report name that leaves the
+        ' SQL empty.
         Try
             sbSQL.Remove(0, sbSQL.Length)
             Select Case strReportName
@@ -183,7 +183,7 @@ Public Class APReport
             sdaPA.Fill(ds, dstName)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return ds

@@ -189,7 +189,7 @@ Public Class ARReport
 
 			' strFrom names the table that Fill creates, and each report's caller reads that
 			' name. An unrecognised report name leaves the SQL empty. Any failure in this
-			' block returns the DataSet unfilled.
+			' block reaches the caller.
 			Select Case strReportName
 				Case "AR210"
 					strFrom = "AR210"
@@ -328,7 +328,7 @@ Public Class ARReport
 			sdaAR.Fill(dsAR, strFrom)
 
 		Catch ex As Exception
-
+			Throw
 		End Try
 
 		Return dsAR

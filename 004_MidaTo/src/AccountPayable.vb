@@ -148,7 +148,7 @@ Public Class AccountPayable
         End Try
 
         '設定Command's connection,Add its Parameters
-        SetSqlCommand()
+        If Not sdaPayableMaster Is Nothing And Not sdaPayableDetail Is Nothing Then SetSqlCommand()
         ' The update commands are attached only after both adapters exist. RunDeleteData,
         ' RunModifyData and UpdateMaster do not build them, so they depend on an earlier
         ' CreateDataSet; only UpdateDataSet rebuilds them on its own.

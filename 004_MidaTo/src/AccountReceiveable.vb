@@ -143,11 +143,11 @@ Public Class AccountReceiveable
       sdaReceivableDetail.Fill(dsReceiveable, "AccountReceivableMaster.AccountReceive")
 
     Catch ex As Exception
-
+      SetErrorMsg(ex.Message)
     End Try
     ' The insert, update and delete commands are attached to the two adapters, so they can only be
     ' built after the adapters exist.
-    SetSqlcommand()
+    If Not sdaReceivableMaster Is Nothing And Not sdaReceivableDetail Is Nothing Then SetSqlcommand()
     Return dsReceiveable
   End Function
 

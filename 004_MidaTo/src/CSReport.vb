@@ -104,8 +104,8 @@ Public Class CSReport
       Return strResult
    End Function
    ''' <summary>
-   ''' Maps a report code to a procedure and a table name. An unknown code, or any failure, returns
-   ''' the DataSet as filled so far, possibly empty.
+   ''' Maps a report code to a procedure and a table name. An unknown code returns the DataSet
+   ''' empty; a failure reaches the caller.
    ''' </summary>
    Function CreateDataset(ByVal strReportName As String) As DataSet
       Dim ds As New DataSet
@@ -168,6 +168,7 @@ Public Class CSReport
                sdaCS.Fill(ds, "CostCalProfit")
          End Select
       Catch e As Exception
+         Throw
       Finally
          cncn.Close()
       End Try

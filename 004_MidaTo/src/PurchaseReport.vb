@@ -253,9 +253,7 @@ Public Class PurchaseReport
             ' Case leaves SQL empty and strMain unset.
             sdaPurchaseReport.Fill(DC, strMain)
         Catch objException As SqlException
-            Dim strMsg As String
-
-            strMsg = objException.Message
+            Throw
         End Try
 
         Return DC
