@@ -65,12 +65,11 @@ Public Class ADReport
     End Property
 
     ''' <summary>
-    ''' Failures from Open reach the caller; failures from the query leave the result empty.
+    ''' Failures from Open or the query leave the result empty.
     ''' </summary>
     Private Function RunStoreProcedure(ByVal strMinMax As String) As String
         Dim myCommand As New SqlCommand
         Dim myConnection As New SqlConnection(Me.ConnectionString)
-        myConnection.Open()
 
         With myCommand
             .Connection = myConnection
@@ -80,6 +79,7 @@ Public Class ADReport
             .Parameters("@MinMax").Value = strMinMax
             RunStoreProcedure = ""
             Try
+                myConnection.Open()
                 RunStoreProcedure = Convert.ToString(.ExecuteScalar())
             Catch ex As Exception
             End Try

@@ -83,7 +83,7 @@ Public Class APReport
             BegPurchaseDate = mstrBegDate
         End Get
         Set(ByVal Value As String)
-            mstrBegDate = IIf(IsDate(Value), Value, RunStoreProcedure2("Min")).ToString()
+            mstrBegDate = Convert.ToString(IIf(IsDate(Value), Value, RunStoreProcedure2("Min")))
             If Not IsDate(mstrBegDate) Then mstrBegDate = "1911/01/01"
             mstrBegDate = Format(mstrBegDate, "Short Date")
         End Set
@@ -97,7 +97,7 @@ Public Class APReport
             EndPurchaseDate = mstrEndDate
         End Get
         Set(ByVal Value As String)
-            mstrEndDate = IIf(IsDate(Value), Value, RunStoreProcedure2("Max")).ToString()
+            mstrEndDate = Convert.ToString(IIf(IsDate(Value), Value, RunStoreProcedure2("Max")))
             If Not IsDate(mstrEndDate) Then mstrEndDate = "9999/12/31"
             mstrEndDate = Format(mstrEndDate, "Short Date")
         End Set
@@ -412,13 +412,12 @@ Public Class APReport
         End With
     End Sub
     ''' <summary>
-    ''' Failures from Open reach the caller. Failures from the query are swallowed and leave the
-    ''' result Nothing, as does a NULL result that CStr cannot convert.
+    ''' Failures from Open or the query are swallowed and leave the result Nothing, as does a
+    ''' NULL result that CStr cannot convert.
     ''' </summary>
     Private Function RunStoreProcedure(ByVal strMinMax As String) As String
         Dim myCommand As New SqlCommand
         Dim myConnection As New SqlConnection(Me.ConnectionString)
-        myConnection.Open()
         With myCommand
             .Connection = myConnection
             .CommandText = "sp_GetPayDate"
@@ -426,6 +425,7 @@ Public Class APReport
             .Parameters.Add(New SqlParameter("@MinMax", SqlDbType.NVarChar, 10))
             .Parameters("@MinMax").Value = strMinMax
             Try
+                myConnection.Open()
                 RunStoreProcedure = CStr(.ExecuteScalar())
             Catch ex As Exception
             End Try
@@ -436,7 +436,6 @@ Public Class APReport
     Private Function RunStoreProcedure2(ByVal strMinMax As String) As String
         Dim myCommand As New SqlCommand
         Dim myConnection As New SqlConnection(Me.ConnectionString)
-        myConnection.Open()
         With myCommand
             .Connection = myConnection
             .CommandText = "sp_GetPurchaseDate"
@@ -444,6 +443,7 @@ Public Class APReport
             .Parameters.Add(New SqlParameter("@MinMax", SqlDbType.NVarChar, 10))
             .Parameters("@MinMax").Value = strMinMax
             Try
+                myConnection.Open()
                 RunStoreProcedure2 = CStr(.ExecuteScalar())
             Catch ex As Exception
             End Try

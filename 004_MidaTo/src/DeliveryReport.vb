@@ -270,7 +270,6 @@ Public Class DeliveryReport
       Dim strResult As String
       Dim Cmd1 As New SqlCommand
       Dim Conn1 As New SqlConnection(ConnectionString)
-      Conn1.Open()
       With Cmd1
          .Connection = Conn1
          .CommandText = "sp_GetDeliveryDate"
@@ -278,6 +277,7 @@ Public Class DeliveryReport
          .Parameters.Add(New SqlParameter("@MinMax", SqlDbType.VarChar, 10))
          .Parameters("@MinMax").Value = strMinMax
          Try
+            Conn1.Open()
             strResult = .ExecuteScalar
          Catch eSql As Exception
          End Try

@@ -303,9 +303,6 @@ Public Class PurchaseReport
 
         Dim cnstr As String = ConnectionString
         Dim cn As New SqlConnection(cnstr)
-        ' An open failure is not caught here, so it propagates out of the BegDate or EndDate
-        ' setter.
-        cn.Open()
         With cmd
             .Connection = cn
             .CommandText = "sp_GetPurchaseDate"
@@ -313,8 +310,9 @@ Public Class PurchaseReport
             .Parameters.Add(New SqlParameter("@MinMax", SqlDbType.NVarChar, 10))
             .Parameters("@MinMax").Value = strMinMax
             Try
-                ' Any failure here, including a DBNull result failing CStr, leaves DRDate as
-                ' Nothing. The caller then receives an empty string.
+                ' Any failure here, including an open failure or a DBNull result failing CStr,
+                ' leaves DRDate as Nothing. The caller then receives an empty string.
+                cn.Open()
                 DRDate = CStr(.ExecuteScalar)
             Catch e As Exception
             End Try
