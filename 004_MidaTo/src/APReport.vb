@@ -212,9 +212,9 @@ Public Class APReport
         If mstrSupplier <> "" Then strSQL += "And Supplier.SupplierAttribName LIKE @SupplierName "
         cmdSQL1.CommandText = strSQL
         cmdSQL1.Connection = cnKS
-        ' These parameters are added to the class-level commands on every call, so a second
-        ' call on the same instance would give each command duplicate names. Use one instance
-        ' per run of this report.
+        ' The class-level commands are cleared of their parameters first, so the same instance
+        ' can run this report again.
+        cmdSQL1.Parameters.Clear()
         cmdSQL1.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "PurchaseDate"))
         cmdSQL1.Parameters.Add(New SqlParameter("@SupplierName", SqlDbType.NVarChar, 20, "SupplierAttribName"))
 
@@ -226,6 +226,7 @@ Public Class APReport
         If mstrSupplier <> "" Then strSQL += "And Supplier.SupplierAttribName LIKE @SupplierName "
         cmdSQL2.CommandText = strSQL
         cmdSQL2.Connection = cnKS
+        cmdSQL2.Parameters.Clear()
         cmdSQL2.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "PayDate"))
         cmdSQL2.Parameters.Add(New SqlParameter("@SupplierName", SqlDbType.NVarChar, 20, "SupplierAttribName"))
 
@@ -242,69 +243,73 @@ Public Class APReport
         ' Unlike CreateDataSet, no % is added here, so LIKE matches the whole name unless the
         ' caller supplies wildcards.
         cmdSQL1.Parameters("@SupplierName").Value = mstrSupplier
-        cnKS.Open()
-        ' CloseConnection makes dr.Close() close cnKS, which lets the second query open it
-        ' again below.
-        dr = cmdSQL1.ExecuteReader(CommandBehavior.CloseConnection)
-        Do While dr.Read()
-            i = view.Find(dr.GetString(1))
-            If i = -1 Then
-                row = tab.NewRow
-                row("SupplierID") = dr.GetString(1)
-                row("SupplierAttribName") = dr.GetString(2)
-                row("APBeginning") = 0
-                row("APPeriod") = 0
-                row("APPay") = 0
-                row("APBalance") = 0
-                tab.Rows.Add(row)
-            End If
-            ' Look the supplier up again, because adding a row re-sorts the view and an index
-            ' taken before the add may no longer point at that row.
-            i = view.Find(dr.GetString(1))
-            If i <> -1 Then
-                view(i).BeginEdit()
-                ' Both queries read everything up to the end date. Rows dated before the begin
-                ' date roll into the opening balance and the rest go into the period columns.
-                If dr.GetDateTime(0) < sDate Then
-                    view(i)("APBeginning") = CDec(view(i)("APBeginning")) + dr.GetDecimal(3)
-                Else
-                    view(i)("APPeriod") = CDec(view(i)("APPeriod")) + dr.GetDecimal(3)
+        Try
+            cnKS.Open()
+            ' CloseConnection makes dr.Close() close cnKS, which lets the second query open it
+            ' again below.
+            dr = cmdSQL1.ExecuteReader(CommandBehavior.CloseConnection)
+            Do While dr.Read()
+                i = view.Find(dr.GetString(1))
+                If i = -1 Then
+                    row = tab.NewRow
+                    row("SupplierID") = dr.GetString(1)
+                    row("SupplierAttribName") = dr.GetString(2)
+                    row("APBeginning") = 0
+                    row("APPeriod") = 0
+                    row("APPay") = 0
+                    row("APBalance") = 0
+                    tab.Rows.Add(row)
                 End If
-                view(i).EndEdit()
-            End If
-        Loop
-        dr.Close()
+                ' Look the supplier up again, because adding a row re-sorts the view and an index
+                ' taken before the add may no longer point at that row.
+                i = view.Find(dr.GetString(1))
+                If i <> -1 Then
+                    view(i).BeginEdit()
+                    ' Both queries read everything up to the end date. Rows dated before the begin
+                    ' date roll into the opening balance and the rest go into the period columns.
+                    If dr.GetDateTime(0) < sDate Then
+                        view(i)("APBeginning") = CDec(view(i)("APBeginning")) + dr.GetDecimal(3)
+                    Else
+                        view(i)("APPeriod") = CDec(view(i)("APPeriod")) + dr.GetDecimal(3)
+                    End If
+                    view(i).EndEdit()
+                End If
+            Loop
+            dr.Close()
 
-        cmdSQL2.Parameters("@sDate").Value = eDate
-        cmdSQL2.Parameters("@SupplierName").Value = mstrSupplier
-        cnKS.Open()
-        dr = cmdSQL2.ExecuteReader(CommandBehavior.CloseConnection)
-        Do While dr.Read()
-            i = view.Find(dr.GetString(1))
-            If i = -1 Then
-                row = tab.NewRow
-                row("SupplierID") = dr.GetString(1)
-                row("SupplierAttribName") = dr.GetString(2)
-                row("APBeginning") = 0
-                row("APPeriod") = 0
-                row("APPay") = 0
-                row("APBalance") = 0
-                tab.Rows.Add(row)
-            End If
-            i = view.Find(dr.GetString(1))
-            If i <> -1 Then
-                view(i).BeginEdit()
-                If dr.GetDateTime(0) < sDate Then
-                    ' Payments made before the begin date reduce the opening balance instead
-                    ' of counting as paid in the period.
-                    view(i)("APBeginning") = CDec(view(i)("APBeginning")) - dr.GetDecimal(3)
-                Else
-                    view(i)("APPay") = CDec(view(i)("APPay")) + dr.GetDecimal(3)
+            cmdSQL2.Parameters("@sDate").Value = eDate
+            cmdSQL2.Parameters("@SupplierName").Value = mstrSupplier
+            cnKS.Open()
+            dr = cmdSQL2.ExecuteReader(CommandBehavior.CloseConnection)
+            Do While dr.Read()
+                i = view.Find(dr.GetString(1))
+                If i = -1 Then
+                    row = tab.NewRow
+                    row("SupplierID") = dr.GetString(1)
+                    row("SupplierAttribName") = dr.GetString(2)
+                    row("APBeginning") = 0
+                    row("APPeriod") = 0
+                    row("APPay") = 0
+                    row("APBalance") = 0
+                    tab.Rows.Add(row)
                 End If
-                view(i).EndEdit()
-            End If
-        Loop
-        dr.Close()
+                i = view.Find(dr.GetString(1))
+                If i <> -1 Then
+                    view(i).BeginEdit()
+                    If dr.GetDateTime(0) < sDate Then
+                        ' Payments made before the begin date reduce the opening balance instead
+                        ' of counting as paid in the period.
+                        view(i)("APBeginning") = CDec(view(i)("APBeginning")) - dr.GetDecimal(3)
+                    Else
+                        view(i)("APPay") = CDec(view(i)("APPay")) + dr.GetDecimal(3)
+                    End If
+                    view(i).EndEdit()
+                End If
+            Loop
+            dr.Close()
+        Finally
+            cnKS.Close()
+        End Try
 
         For Each row In tab.Rows
             row.BeginEdit()
@@ -360,37 +365,41 @@ Public Class APReport
 
         Dim i As Integer
         Dim row As DataRow
-        dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        Try
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
-        Do While dr.Read()
-            If Not IsDBNull(dr.Item(0)) Then
-                i = view.Find(dr.GetString(0))
-                If i = -1 Then
-                    ' Suppliers with an opening balance but no purchases in the period get a
-                    ' placeholder row with zero amounts so they still appear.
-                    row = tab.NewRow()
-                    row("SupplierID") = dr.GetString(0)
-                    row("SupplierAttribName") = dr.GetString(1)
-                    row("PurchaseProperty") = "1"
-                    row("APBegging") = dr.GetDecimal(2)
-                    row("SubTotal") = 0
-                    row("Amount") = 0
-                    row("ValueAddTax") = 0
-                    row("AccountPayable") = 0
-                    row("Paid") = 0
-                    tab.Rows.Add(row)
-                Else
-                    ' A supplier already present can have many detail rows. Find returns one
-                    ' of them and only that row carries the opening balance, so summing
-                    ' APBegging per supplier counts it once.
-                    row = view(i).Row
-                    row.BeginEdit()
-                    row("APBegging") = dr.GetDecimal(2)
-                    row.EndEdit()
+            Do While dr.Read()
+                If Not IsDBNull(dr.Item(0)) Then
+                    i = view.Find(dr.GetString(0))
+                    If i = -1 Then
+                        ' Suppliers with an opening balance but no purchases in the period get a
+                        ' placeholder row with zero amounts so they still appear.
+                        row = tab.NewRow()
+                        row("SupplierID") = dr.GetString(0)
+                        row("SupplierAttribName") = dr.GetString(1)
+                        row("PurchaseProperty") = "1"
+                        row("APBegging") = dr.GetDecimal(2)
+                        row("SubTotal") = 0
+                        row("Amount") = 0
+                        row("ValueAddTax") = 0
+                        row("AccountPayable") = 0
+                        row("Paid") = 0
+                        tab.Rows.Add(row)
+                    Else
+                        ' A supplier already present can have many detail rows. Find returns one
+                        ' of them and only that row carries the opening balance, so summing
+                        ' APBegging per supplier counts it once.
+                        row = view(i).Row
+                        row.BeginEdit()
+                        row("APBegging") = dr.GetDecimal(2)
+                        row.EndEdit()
+                    End If
                 End If
-            End If
-        Loop
-        dr.Close()
+            Loop
+            dr.Close()
+        Finally
+            cn.Close()
+        End Try
 
         Return ds
     End Function

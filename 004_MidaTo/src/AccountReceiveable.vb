@@ -330,8 +330,9 @@ Public Class AccountReceiveable
     Dim intCodeLen As Integer = Len(strCriterial)
 
     Dim strSQL As String
+    Dim cn As SqlConnection = Nothing
     Try
-      Dim cn As SqlConnection = New SqlConnection(ConnectionString)
+      cn = New SqlConnection(ConnectionString)
       cn.Open()
       strSQL = ""
       strSQL &= "SELECT Max(ReceiveID) As MaxID FROM AccountReceivableMaster "
@@ -352,6 +353,7 @@ Public Class AccountReceiveable
       dr.Close()
       cn.Close()
     Catch ex As Exception
+      If Not cn Is Nothing Then cn.Close()
       ' Errors are dropped, and the caller gets whatever strReceiveID held at that point, by
       ' default the prefix and 01.
       Dim errStr As String = ex.Message
@@ -368,8 +370,11 @@ Public Class AccountReceiveable
     cmd.Parameters("@ReceiveID").Value = CurrentID
     ' True only when the procedure's scalar is 0; an empty result gives Nothing, which CInt also
     ' turns into 0.
-    CheckReceiveID = (CInt(cmd.ExecuteScalar()) = 0)
-    cn.Close()
+    Try
+      CheckReceiveID = (CInt(cmd.ExecuteScalar()) = 0)
+    Finally
+      cn.Close()
+    End Try
   End Function
 
   Protected Overrides Function RunAddData(ByRef inDS As DataSet) As Boolean

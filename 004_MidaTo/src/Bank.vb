@@ -77,8 +77,12 @@ Public Class Bank
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Parameters.Add("@BankID", SqlDbType.VarChar, 8).Value = CurrentID
         cnn.Open()
-        Dim iNo As Integer = CInt(cmd.ExecuteScalar)
-        cnn.Close()
+        Dim iNo As Integer
+        Try
+            iNo = CInt(cmd.ExecuteScalar)
+        Finally
+            cnn.Close()
+        End Try
         Return iNo = 0
     End Function
 

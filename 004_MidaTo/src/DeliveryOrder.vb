@@ -283,8 +283,12 @@ Public Class DeliveryOrder
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Parameters.Add("@DeliveryID", SqlDbType.VarChar, 10).Value = CurrentID
         cnn.Open()
-        Dim iNo As Integer = CInt(cmd.ExecuteScalar)
-        cnn.Close()
+        Dim iNo As Integer
+        Try
+            iNo = CInt(cmd.ExecuteScalar)
+        Finally
+            cnn.Close()
+        End Try
         Return iNo = 0
     End Function
 

@@ -117,8 +117,12 @@ Public Class Product
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Parameters.Add("@ProductID", SqlDbType.VarChar, 20).Value = CurrentID
         cnn.Open()
-        Dim iNo As Integer = CInt(cmd.ExecuteScalar)
-        cnn.Close()
+        Dim iNo As Integer
+        Try
+            iNo = CInt(cmd.ExecuteScalar)
+        Finally
+            cnn.Close()
+        End Try
         Return iNo = 0
     End Function
 

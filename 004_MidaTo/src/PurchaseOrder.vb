@@ -293,8 +293,12 @@ Public Class PurchaseOrder
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Parameters.Add("@PurchaseID", SqlDbType.VarChar, 10).Value = CurrentID
         cnn.Open()
-        Dim iNo As Integer = CInt(cmd.ExecuteScalar)
-        cnn.Close()
+        Dim iNo As Integer
+        Try
+            iNo = CInt(cmd.ExecuteScalar)
+        Finally
+            cnn.Close()
+        End Try
         Return iNo = 0
     End Function
 
