@@ -29,8 +29,8 @@ Public Class PurchaseReport
     Private mstrProperty As String = ""
     Private mstrBegInv As String = ""
     Private mstrEndInv As String = ""
-    Private mstrBegInvDate As String = "1911/1/1"
-    Private mstrEndInvDate As String = "9999/12/31"
+    Private mstrBegInvDate As String = ""
+    Private mstrEndInvDate As String = ""
     Private mstrSupplier As String = ""
     Private mstrBegProductID As String = ""
     Private mstrEndProductID As String = ""
@@ -102,16 +102,16 @@ Public Class PurchaseReport
 
     WriteOnly Property BegInvDate() As String
         Set(ByVal Value As String)
-            ' Invoice dates fall back to fixed bounds with no database lookup.
-            mstrBegInvDate = IIf(IsDate(Value), Value, "1911/1/1").ToString
-            mstrBegInvDate = Microsoft.VisualBasic.Format(mstrBegInvDate, "Short Date")
+            ' An invoice date that is not a date leaves that bound unset.
+            mstrBegInvDate = IIf(IsDate(Value), Value, "").ToString
+            If mstrBegInvDate <> "" Then mstrBegInvDate = Microsoft.VisualBasic.Format(mstrBegInvDate, "Short Date")
         End Set
     End Property
 
     WriteOnly Property EndInvDate() As String
         Set(ByVal Value As String)
-            mstrEndInvDate = IIf(IsDate(Value), Value, "9999/12/31").ToString
-            mstrEndInvDate = Microsoft.VisualBasic.Format(mstrEndInvDate, "Short Date")
+            mstrEndInvDate = IIf(IsDate(Value), Value, "").ToString
+            If mstrEndInvDate <> "" Then mstrEndInvDate = Microsoft.VisualBasic.Format(mstrEndInvDate, "Short Date")
         End Set
     End Property
 
@@ -195,8 +195,8 @@ Public Class PurchaseReport
                     ' an empty string.
                     If mstrBegInv <> "" Then SQL.Append("And InvoiceNo  >= @BegInvNo ")
                     If mstrEndInv <> "" Then SQL.Append("And InvoiceNo  <= @EndInvNo ")
-                    ' Invoice date bounds are never empty, so these filters always apply. Rows
-                    ' whose InvoiceDate is NULL fail them.
+                    ' Invoice date bounds apply only when set, so rows whose InvoiceDate is NULL
+                    ' stay in otherwise.
                     If mstrBegInvDate <> "" Then SQL.Append("And InvoiceDate  >= @BegInvDate ")
                     If mstrEndInvDate <> "" Then SQL.Append("And InvoiceDate  <= @EndInvDate ")
                 Case "PR220", "PR320"
@@ -283,8 +283,8 @@ Public Class PurchaseReport
             .Parameters("@PurchaseProperty").Value = mstrProperty
             .Parameters("@BegInvNo").Value = mstrBegInv
             .Parameters("@EndInvNo").Value = mstrEndInv
-            .Parameters("@BegInvDate").Value = mstrBegInvDate
-            .Parameters("@EndInvDate").Value = mstrEndInvDate
+            .Parameters("@BegInvDate").Value = IIf(mstrBegInvDate = "", DBNull.Value, mstrBegInvDate)
+            .Parameters("@EndInvDate").Value = IIf(mstrEndInvDate = "", DBNull.Value, mstrEndInvDate)
             ' An empty supplier gives "%", but the supplier filter is only added when mstrSupplier
             ' is not empty.
             .Parameters("@Supplier").Value = mstrSupplier & "%"
