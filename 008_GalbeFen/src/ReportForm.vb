@@ -494,8 +494,21 @@ Public Class ReportForm
             ' still opens, and the viewer has no report unless the failure came after ReportSource
             ' was set.
             MessageBox.Show(Err.ToString & vbCrLf & ex.Message, "報表準備錯誤", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If CRV.ReportSource IsNot rpt Then
+                rpt.Close()
+                rpt.Dispose()
+            End If
         End Try
 
+    End Sub
+
+    Private Sub ReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Dim shownReport As ReportDocument = TryCast(CRV.ReportSource, ReportDocument)
+        If shownReport IsNot Nothing Then
+            CRV.ReportSource = Nothing
+            shownReport.Close()
+            shownReport.Dispose()
+        End If
     End Sub
 
 End Class

@@ -185,8 +185,22 @@ Public Class ReportForm
             ' Any failure above lands here; the window still opens with whatever was set before
             ' the error.
             MessageBox.Show(Err.ToString & vbNewLine & ex.Message, "報表準備錯誤", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If CRV.ReportSource IsNot rptDoc Then
+                rptDoc.Close()
+                rptDoc.Dispose()
+            End If
         End Try
 
+    End Sub
+
+    Private Sub ReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
+            TryCast(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If shownReport IsNot Nothing Then
+            CRV.ReportSource = Nothing
+            shownReport.Close()
+            shownReport.Dispose()
+        End If
     End Sub
     ''' <summary>
     ''' Looks for an exact paper-name match in printdoc's printer list and sets it as both the

@@ -113,9 +113,10 @@ Public Class APARJobsTests
             Dim shown As List(Of String) = AnswerYes(Sub() CType(Member(dlg, "bnOK"), Button).PerformClick())
             Dim rf As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.GetType().Name = "ReportForm")
             Dim rpt As Object = CType(Member(rf, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
+            Dim data As DataSet = CType(Member(rpt, "Data"), DataSet)
             rf.Close()
             Assert.That(shown, Has.None.Contains("錯誤"), dlg.Text)
-            Return CType(Member(rpt, "Data"), DataSet)
+            Return data
         Finally
             dlg.Close()
         End Try

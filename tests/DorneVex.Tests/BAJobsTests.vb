@@ -77,6 +77,7 @@ Public Class BAJobsTests
             seen.Add(f)
             If TypeOf f Is SBPWin.ReportForm Then
                 report = CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
+                CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource = Nothing
                 f.Close()
             ElseIf TypeOf f Is WINBase.FormBase Then
                 f.BeginInvoke(fill, f)

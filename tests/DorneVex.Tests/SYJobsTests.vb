@@ -56,6 +56,7 @@ Public Class SYJobsTests
                          seen.Add(f)
                          If TypeOf f Is SBPWin.ReportForm Then
                              report = CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
+                             CType(Member(f, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource = Nothing
                              f.Close()
                          ElseIf TypeOf f Is WINBase.FormBase Then
                              Try

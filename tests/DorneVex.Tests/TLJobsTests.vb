@@ -107,8 +107,8 @@ Public Class TLJobsTests
         Assert.IsEmpty(Click(frm, "bnOK"))
         Dim rf As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) TypeOf f Is SBPWin.ReportForm)
         Dim rpt As Object = CType(Member(rf, "CRV"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource
-        rf.Close()
         Dim faults = CType(Member(rpt, "Data"), DataSet).Tables("TL200").Rows.Cast(Of DataRow)().Select(Function(r) r("DocID").ToString & " " & r("ErrorMsg").ToString)
+        rf.Close()
         Assert.AreEqual({"2061010201 小計與明細金額合計不符", "2061011201 無明細資料", "2061012201 廠商不存在"}, faults.ToArray())
 
         CType(Member(frm, "cboCheckTable"), ComboBox).SelectedIndex = 3
