@@ -143,8 +143,7 @@ Public Class AccountPayable
             '設定單一資料表with Relation
             sdaPayableDetail.Fill(dts, MasterTableName & "." & strRelationName)
         Catch ex As Exception
-            Dim strErr As String = ex.Message
-            SetErrorMsg(strErr)
+            SetErrorMsg(ex.Message)
         End Try
 
         '設定Command's connection,Add its Parameters

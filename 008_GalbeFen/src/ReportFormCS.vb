@@ -179,9 +179,9 @@ Public Class ReportFormCS
     End Sub
 
     Private Sub ReportFormCS_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        If TypeOf CRV.ReportSource Is CrystalDecisions.CrystalReports.Engine.ReportDocument Then
-            Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
-                CType(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
+            TryCast(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If shownReport IsNot Nothing Then
             CRV.ReportSource = Nothing
             shownReport.Close()
             shownReport.Dispose()

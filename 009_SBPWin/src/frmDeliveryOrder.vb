@@ -119,34 +119,31 @@ Public Class frmDeliveryOrder
                                 ' An unchanged customer skips the lookup, so the address and
                                 ' salesperson are not refilled.
                                 If strNewVal = strOriVal Then Exit Sub
-                                Dim drCustomer As SqlClient.SqlDataReader
-                                drCustomer = objGetData.GetCustomerData(strNewVal)
-                                Using drCustomer
-                                txCustomerID.Text = strNewVal
-                                If drCustomer.Read Then
-                                    If Not IsDBNull(drCustomer.Item("CustomerAttribName")) Then lblCustomerName.Text = CType(drCustomer.Item("CustomerAttribName"), String)
-                                    ' An empty address is filled silently; a different existing
-                                    ' address is overwritten only if the user agrees.
-                                    If txDeliveryAddress.Text = "" AndAlso Not IsDBNull(drCustomer.Item("DeliveryAddress")) Then
-                                        txDeliveryAddress.Text = CType(drCustomer.Item("DeliveryAddress"), String).Trim
-                                    ElseIf Not IsDBNull(drCustomer.Item("DeliveryAddress")) AndAlso txDeliveryAddress.Text.Trim <> CType(drCustomer.Item("DeliveryAddress"), String).Trim AndAlso MessageBox.Show("是否要更新送貨地址?", "訊息", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                                        txDeliveryAddress.Text = CType(drCustomer.Item("DeliveryAddress"), String).Trim
-                                    End If
-                                    ' The customer's default salesperson is used only when none is
-                                    ' entered yet.
-                                    If txSalesManID.Text = "" Then
-                                        If Not IsDBNull(drCustomer.Item("SalesManID")) Then
-                                            txSalesManID.Text = CType(drCustomer.Item("SalesManID"), String).Trim
-                                            If Not IsDBNull(drCustomer.Item("ChineseName")) Then lblChineseName.Text = CType(drCustomer.Item("ChineseName"), String).Trim
+                                Using drCustomer As SqlClient.SqlDataReader = objGetData.GetCustomerData(strNewVal)
+                                    txCustomerID.Text = strNewVal
+                                    If drCustomer.Read Then
+                                        If Not IsDBNull(drCustomer.Item("CustomerAttribName")) Then lblCustomerName.Text = CType(drCustomer.Item("CustomerAttribName"), String)
+                                        ' An empty address is filled silently; a different existing
+                                        ' address is overwritten only if the user agrees.
+                                        If txDeliveryAddress.Text = "" AndAlso Not IsDBNull(drCustomer.Item("DeliveryAddress")) Then
+                                            txDeliveryAddress.Text = CType(drCustomer.Item("DeliveryAddress"), String).Trim
+                                        ElseIf Not IsDBNull(drCustomer.Item("DeliveryAddress")) AndAlso txDeliveryAddress.Text.Trim <> CType(drCustomer.Item("DeliveryAddress"), String).Trim AndAlso MessageBox.Show("是否要更新送貨地址?", "訊息", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                            txDeliveryAddress.Text = CType(drCustomer.Item("DeliveryAddress"), String).Trim
                                         End If
+                                        ' The customer's default salesperson is used only when none is
+                                        ' entered yet.
+                                        If txSalesManID.Text = "" Then
+                                            If Not IsDBNull(drCustomer.Item("SalesManID")) Then
+                                                txSalesManID.Text = CType(drCustomer.Item("SalesManID"), String).Trim
+                                                If Not IsDBNull(drCustomer.Item("ChineseName")) Then lblChineseName.Text = CType(drCustomer.Item("ChineseName"), String).Trim
+                                            End If
+                                        End If
+                                    Else
+                                        MessageBox.Show("無此客戶代號，請重新輸入！", "訊息", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                        txCustomerID.Text = ""
+                                        lblCustomerName.Text = ""
+                                        e.Cancel = True
                                     End If
-                                Else
-                                    MessageBox.Show("無此客戶代號，請重新輸入！", "訊息", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                    txCustomerID.Text = ""
-                                    lblCustomerName.Text = ""
-                                    e.Cancel = True
-                                End If
-                                drCustomer.Close()
                                 End Using
                             Else
                                 lblCustomerName.Text = ""
