@@ -231,22 +231,22 @@ Public Class AccountPayable
     ''' </summary>
     Private Sub SetSqlCommand()
         Dim sb As New StringBuilder
-        Dim conToCouser As New SqlConnection(ConnectionString)
-        conToCouser.Open()
+        Dim cnUpdate As New SqlConnection(ConnectionString)
+        cnUpdate.Open()
 
         '====================== 更新AccountPayableMaster的Command ======================
         '設定AccountPayableMaster的InsertCommand
         sb.Remove(0, sb.Length)
         sb.Append("INSERT INTO AccountPayableMaster(PaymentID, PayDate, SupplierID, PayCash, PayCheck, NoteNo, DueDate, BankID, AccountNo, Discount, Remittance, Prepaid, Others, PayAmount, TotalBalance,PrepaidType,Notes) ")
         sb.Append("VALUES (@PaymentID, @PayDate, @SupplierID, @PayCash, @PayCheck, @NoteNo, @DueDate, @BankID, @AccountNo, @Discount, @Remittance, @Prepaid, @Others, @PayAmount, @TotalBalance,@PrepaidType,@Notes); ")
-        Dim cmdPayableMaster As SqlCommand = New SqlCommand(sb.ToString, conToCouser)
+        Dim cmdPayableMaster As SqlCommand = New SqlCommand(sb.ToString, cnUpdate)
         AddMasterParameters(cmdPayableMaster)
         sdaPayableMaster.InsertCommand = cmdPayableMaster
 
         '設定AccountPayableMaster的DeleteCommand
         sb.Remove(0, sb.Length)
         sb.Append("DELETE FROM AccountPayableMaster WHERE (PaymentID = @PaymentID)")
-        cmdPayableMaster = New SqlCommand(sb.ToString(), conToCouser)
+        cmdPayableMaster = New SqlCommand(sb.ToString(), cnUpdate)
         AddMasterParameters(cmdPayableMaster)
         sdaPayableMaster.DeleteCommand = cmdPayableMaster
 
@@ -256,7 +256,7 @@ Public Class AccountPayable
         ' number can be renamed in place.
         sb.Append("UPDATE AccountPayableMaster SET PaymentID = @PaymentID, PayDate = @PayDate, SupplierID = @SupplierID, PayCash = @PayCash, PayCheck = @PayCheck, NoteNo = @NoteNo, DueDate = @DueDate, BankID = @BankID, AccountNo = @AccountNo, Discount = @Discount, Remittance = @Remittance, Prepaid = @Prepaid, Others = @Others, PayAmount = @PayAmount, TotalBalance = @TotalBalance ,PrepaidType = @PrepaidType,Notes = @Notes ")
         sb.Append("WHERE (PaymentID = @oldPaymentID) ")
-        cmdPayableMaster = New SqlCommand(sb.ToString(), conToCouser)
+        cmdPayableMaster = New SqlCommand(sb.ToString(), cnUpdate)
         AddMasterParameters(cmdPayableMaster)
         cmdPayableMaster.Parameters.Add("@oldPaymentID", SqlDbType.VarChar, 10, "PaymentID")
         cmdPayableMaster.Parameters("@oldPaymentID").SourceVersion = DataRowVersion.Original
@@ -270,7 +270,7 @@ Public Class AccountPayable
         ' back into the DataRow.
         sb.Append("VALUES (@PaymentID, @PurchaseID, @Balance); SELECT PaymentID, PurchaseID, Balance FROM AccountPayableDetail ")
         sb.Append("WHERE (PaymentID = @PaymentID) AND (PurchaseID = @PurchaseID)")
-        Dim cmdPayableDetail As SqlCommand = New SqlCommand(sb.ToString, conToCouser)
+        Dim cmdPayableDetail As SqlCommand = New SqlCommand(sb.ToString, cnUpdate)
         AddDetailParameters(cmdPayableDetail)
         sdaPayableDetail.InsertCommand = cmdPayableDetail
 
@@ -278,7 +278,7 @@ Public Class AccountPayable
         sb.Remove(0, sb.Length)
         sb.Append("DELETE FROM AccountPayableDetail ")
         sb.Append("WHERE (PaymentID=@PaymentID And PurchaseID=@PurchaseID)")
-        cmdPayableDetail = New SqlCommand(sb.ToString, conToCouser)
+        cmdPayableDetail = New SqlCommand(sb.ToString, cnUpdate)
         AddDetailParameters(cmdPayableDetail)
         sdaPayableDetail.DeleteCommand = cmdPayableDetail
 
@@ -289,7 +289,7 @@ Public Class AccountPayable
         ' Both key columns come from the Original version, so either part of the composite key can
         ' change.
         sb.Append("WHERE (PaymentID = @oldPaymentID) AND (PurchaseID = @oldPurchaseID)")
-        cmdPayableDetail = New SqlCommand(sb.ToString(), conToCouser)
+        cmdPayableDetail = New SqlCommand(sb.ToString(), cnUpdate)
         AddDetailParameters(cmdPayableDetail)
         cmdPayableDetail.Parameters.Add("@oldPaymentID", SqlDbType.VarChar, 10, "PaymentID")
         cmdPayableDetail.Parameters.Add("@oldPurchaseID", SqlDbType.VarChar, 10, "PurchaseID")
@@ -297,7 +297,7 @@ Public Class AccountPayable
         cmdPayableDetail.Parameters("@oldPurchaseID").SourceVersion = DataRowVersion.Original
         sdaPayableDetail.UpdateCommand = cmdPayableDetail
 
-        conToCouser.Close()
+        cnUpdate.Close()
     End Sub
 
     ''' <summary>
@@ -342,7 +342,7 @@ Public Class AccountPayable
     Public Function AddPaymentID(ByVal strCriterial As String) As String
         Dim strConString As String = ConnectionString, intLen As Integer
         Dim strID As String = ""
-        Dim sqlConToNowXT2 As SqlConnection = Nothing, sqlCmd As SqlCommand, sbSql As New StringBuilder
+        Dim sqlCon As SqlConnection = Nothing, sqlCmd As SqlCommand, sbSql As New StringBuilder
         Dim sdrData As SqlDataReader, u As New Utility
 
         If strCriterial = "" Then
@@ -354,8 +354,8 @@ Public Class AccountPayable
         intLen = Len(strCriterial)
 
         Try
-            sqlConToNowXT2 = New SqlConnection(strConString)
-            sqlConToNowXT2.Open()
+            sqlCon = New SqlConnection(strConString)
+            sqlCon.Open()
             sbSql.Remove(0, sbSql.Length)
             sbSql.Append("SELECT Max(PaymentID) As MaxID FROM AccountPayableMaster ")
             If strCriterial <> "" Then
@@ -364,7 +364,7 @@ Public Class AccountPayable
                 ' highest number to come back.
                 sbSql.Append("WHERE LEFT(PaymentID," & intLen.ToString & ") = @Prefix ")
             End If
-            sqlCmd = New SqlCommand(sbSql.ToString, sqlConToNowXT2)
+            sqlCmd = New SqlCommand(sbSql.ToString, sqlCon)
             If strCriterial <> "" Then
                 sqlCmd.Parameters.AddWithValue("@Prefix", strCriterial)
             End If
@@ -378,9 +378,9 @@ Public Class AccountPayable
                 End If
             End If
             sdrData.Close()
-            sqlConToNowXT2.Close()
+            sqlCon.Close()
         Catch ex As Exception
-            If Not sqlConToNowXT2 Is Nothing Then sqlConToNowXT2.Close()
+            If Not sqlCon Is Nothing Then sqlCon.Close()
             SetErrorMsg(ex.Message)
         End Try
         ' If the query fails, the error is recorded and the caller receives prefix & "01".

@@ -43,20 +43,20 @@ Partial Public Class frmTestConnection
 
 #Region "method(function)"
     Private Sub CheckConnection()
-        Dim honey As New SQLHelper
+        Dim helper As New SQLHelper
         Dim Table As String
         Dim bRes As Boolean
         If rbtNTAuth.Checked Then
             ' Windows sign-in passes no user or password.
-            honey.AuthMode = "1"
+            helper.AuthMode = "1"
         Else
-            honey.AuthMode = "2"
-            honey.LoginUser = txtUser.Text
-            honey.Password = txtPwd.Text
+            helper.AuthMode = "2"
+            helper.LoginUser = txtUser.Text
+            helper.Password = txtPwd.Text
         End If
-        honey.Server = txtServer.Text
+        helper.Server = txtServer.Text
         Table = txtDataBase.Text
-        bRes = honey.TestConnection(Table)
+        bRes = helper.TestConnection(Table)
         Dim TestMsg As String
         TestMsg = "測試連線: " & Table & " 成功"
         If bRes Then
@@ -75,19 +75,19 @@ Partial Public Class frmTestConnection
     End Sub
 
     Private Sub butOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOK.Click
-        Dim honey As New SQLHelper
+        Dim helper As New SQLHelper
         If rbtNTAuth.Checked Then
-            honey.AuthMode = "1"
+            helper.AuthMode = "1"
         Else
-            honey.AuthMode = "2"
-            honey.LoginUser = txtUser.Text
-            honey.Password = txtPwd.Text
+            helper.AuthMode = "2"
+            helper.LoginUser = txtUser.Text
+            helper.Password = txtPwd.Text
         End If
-        honey.Server = txtServer.Text
+        helper.Server = txtServer.Text
         ' Runs only after a successful test, since butOK starts disabled. The name is trimmed here
         ' but not when tested. butOK's DialogResult OK tells the caller to read
         ' DBConnectionString, which stays "" on cancel.
-        _DBConnectionString = honey.GetConnectionString(txtDataBase.Text.Trim)
+        _DBConnectionString = helper.GetConnectionString(txtDataBase.Text.Trim)
         Me.Close()
     End Sub
 

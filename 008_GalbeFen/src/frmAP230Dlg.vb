@@ -38,7 +38,7 @@ Public Class frmAP230Dlg
     End Sub
     Private Sub ShowSelectForm(ByVal sender As Object)
         Dim sfrmx, sfrmy As Integer
-        Dim Form2 As WINBase.frmSelectData
+        Dim selectForm As WINBase.frmSelectData
         sfrmx = 3 + Me.Location.X + GroupBox1.Location.X + txSupplierName.Location.X
         ' Places the lookup just below the clicked control; adding the form and group box offsets
         ' gives screen coordinates.
@@ -46,19 +46,19 @@ Public Class frmAP230Dlg
 
         ' Mid from position 4 drops the "cbo" prefix, so "cboSupplierName" passes "SupplierName"
         ' to the lookup form.
-        Form2 = New WINBase.frmSelectData(sfrmx, sfrmy, Mid(sender.name, 4))
-        Form2.SetParentForm = Me
+        selectForm = New WINBase.frmSelectData(sfrmx, sfrmy, Mid(sender.name, 4))
+        selectForm.SetParentForm = Me
 
         Select Case sender.name
             Case "cboSupplierName"
-                Form2.OriDataID = ""
+                selectForm.OriDataID = ""
                 ' Cancel or an empty DataID leaves the current supplier text unchanged.
-                If Form2.ShowDialog = DialogResult.OK AndAlso Form2.DataID <> "" Then
-                    txSupplierName.Text = Form2.DataName
+                If selectForm.ShowDialog = DialogResult.OK AndAlso selectForm.DataID <> "" Then
+                    txSupplierName.Text = selectForm.DataName
                     txSupplierName.Focus()
                 End If
         End Select
-        Form2.Dispose()
+        selectForm.Dispose()
     End Sub
 #End Region
 

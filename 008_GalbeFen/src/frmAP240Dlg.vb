@@ -51,11 +51,11 @@ Public Class frmAP240Dlg
         Dim W_frmSelectData As New frmSelectData(mx, my, Mid(sender.name, 4))
         W_frmSelectData.SetParentForm = Me
 
-        Dim W_form As String = sender.name
+        Dim strSenderName As String = sender.name
 
         ' These strings must match the combo boxes' Name values. A renamed control falls through
         ' without opening the popup.
-        Select Case W_form
+        Select Case strSenderName
             Case "cboBegSupplierID"
                 W_frmSelectData.OriDataID = txBegID.Text
                 If W_frmSelectData.ShowDialog = DialogResult.OK Then

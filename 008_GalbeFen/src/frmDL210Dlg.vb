@@ -85,10 +85,10 @@ Public Class frmDL210Dlg
 
         ' Mid from 4 drops the "cbo" prefix, so "cboCustomerName" passes "CustomerName". The
         ' Select Case below also matches these names, so renaming a button breaks both.
-        Dim TexboxName As String = sender.name, Lsf As New frmSelectData(fgLoc2, fgLoc3, Mid(TexboxName, 4))
+        Dim strSenderName As String = sender.name, Lsf As New frmSelectData(fgLoc2, fgLoc3, Mid(strSenderName, 4))
         Lsf.SetParentForm = Me
 
-        Select Case TexboxName
+        Select Case strSenderName
             Case "cboCustomerName"
                 Lsf.OriDataID = ""
                 If Lsf.ShowDialog() = Windows.Forms.DialogResult.OK Then

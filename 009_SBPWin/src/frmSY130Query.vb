@@ -40,7 +40,7 @@ Public Class frmSY130Query
     End Sub
 
     Private Sub ShowSelectForm(ByVal sender As Object)
-        Dim A As WINBase.frmSelectData
+        Dim selectForm As WINBase.frmSelectData
         Dim iX, iY As Integer
         ' The x offset always comes from txBegID, so both the begin and end pickers open at the
         ' same left edge.
@@ -49,44 +49,44 @@ Public Class frmSY130Query
         ' The picker kind is the control name after its first six characters, so "cboBegUserID"
         ' passes "UserID" and "cboEndModuleID" passes "ModuleID"; renaming a drop button changes
         ' what the picker lists.
-        A = New WINBase.frmSelectData(iX, iY, Mid(sender.name, 7))
-        A.SetParentForm = Me
+        selectForm = New WINBase.frmSelectData(iX, iY, Mid(sender.name, 7))
+        selectForm.SetParentForm = Me
         ' These cases must match the designer control names exactly, or the click does nothing.
         Select Case CStr(sender.name)
             Case "cboBegUserID"
-                A.OriDataID = txBegID.Text
-                If A.ShowDialog() = DialogResult.OK Then
+                selectForm.OriDataID = txBegID.Text
+                If selectForm.ShowDialog() = DialogResult.OK Then
                     ' An OK with an empty selection leaves the box as it was.
-                    If A.DataID <> "" Then
-                        txBegID.Text = A.DataID
+                    If selectForm.DataID <> "" Then
+                        txBegID.Text = selectForm.DataID
                         txBegID.Focus()
                     End If
                 End If
             Case "cboEndUserID"
-                A.OriDataID = txEndID.Text.Trim
-                If A.ShowDialog() = DialogResult.OK Then
-                    If A.DataID <> "" Then
-                        txEndID.Text = A.DataID
+                selectForm.OriDataID = txEndID.Text.Trim
+                If selectForm.ShowDialog() = DialogResult.OK Then
+                    If selectForm.DataID <> "" Then
+                        txEndID.Text = selectForm.DataID
                         txEndID.Focus()
                     End If
                 End If
             Case "cboBegModuleID"
-                A.OriDataID = txBegModuleID.Text
-                If A.ShowDialog() = DialogResult.OK Then
-                    If A.DataID <> "" Then
-                        txBegModuleID.Text = A.DataID
+                selectForm.OriDataID = txBegModuleID.Text
+                If selectForm.ShowDialog() = DialogResult.OK Then
+                    If selectForm.DataID <> "" Then
+                        txBegModuleID.Text = selectForm.DataID
                         txBegModuleID.Focus()
                     End If
                 End If
             Case "cboEndModuleID"
-                A.OriDataID = txEndModuleID.Text.Trim
-                If A.ShowDialog() = DialogResult.OK Then
-                    If A.DataID <> "" Then
-                        txEndModuleID.Text = A.DataID
+                selectForm.OriDataID = txEndModuleID.Text.Trim
+                If selectForm.ShowDialog() = DialogResult.OK Then
+                    If selectForm.DataID <> "" Then
+                        txEndModuleID.Text = selectForm.DataID
                         txEndModuleID.Focus()
                     End If
                 End If
         End Select
-        A.Dispose()
+        selectForm.Dispose()
     End Sub
 End Class
