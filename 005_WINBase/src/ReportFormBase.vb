@@ -17,6 +17,17 @@ Public Class ReportFormBase
         Me.Controls.Add(Me.CRV)
     End Sub
 
+    ''' <summary>The report shown is released with the window.</summary>
+    Private Sub ReportFormBase_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
+            TryCast(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If shownReport IsNot Nothing Then
+            CRV.ReportSource = Nothing
+            shownReport.Close()
+            shownReport.Dispose()
+        End If
+    End Sub
+
     ''' <summary>The folder of the .rpt files, ending in a separator.</summary>
     Protected ReadOnly Property GetReportPath() As String
         Get

@@ -75,15 +75,6 @@ Public Class ReportForm
         End Try
     End Sub
 
-    Private Sub ReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
-        Dim rpt As ReportDocument = TryCast(CRV.ReportSource, ReportDocument)
-        If rpt IsNot Nothing Then
-            CRV.ReportSource = Nothing
-            rpt.Close()
-            rpt.Dispose()
-        End If
-    End Sub
-
     ''' <summary>
     ''' Copies the quotation dialog's filter values into QUReport before running the query.
     ''' </summary>

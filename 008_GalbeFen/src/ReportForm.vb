@@ -502,13 +502,4 @@ Public Class ReportForm
 
     End Sub
 
-    Private Sub ReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
-        Dim shownReport As ReportDocument = TryCast(CRV.ReportSource, ReportDocument)
-        If shownReport IsNot Nothing Then
-            CRV.ReportSource = Nothing
-            shownReport.Close()
-            shownReport.Dispose()
-        End If
-    End Sub
-
 End Class

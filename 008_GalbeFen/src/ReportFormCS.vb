@@ -177,14 +177,4 @@ Public Class ReportFormCS
         End Try
 
     End Sub
-
-    Private Sub ReportFormCS_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
-            TryCast(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-        If shownReport IsNot Nothing Then
-            CRV.ReportSource = Nothing
-            shownReport.Close()
-            shownReport.Dispose()
-        End If
-    End Sub
 End Class

@@ -192,16 +192,6 @@ Public Class ReportForm
         End Try
 
     End Sub
-
-    Private Sub ReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
-        Dim shownReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = _
-            TryCast(CRV.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-        If shownReport IsNot Nothing Then
-            CRV.ReportSource = Nothing
-            shownReport.Close()
-            shownReport.Dispose()
-        End If
-    End Sub
     ''' <summary>
     ''' Looks for an exact paper-name match in printdoc's printer list and sets it as both the
     ''' printer's and the document's default. If several papers share the name, the last one wins.
