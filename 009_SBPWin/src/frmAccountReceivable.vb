@@ -126,8 +126,9 @@ Partial Public Class frmAccountReceivable
         ' EndCurrentEdit does not take the boxes' text into the row, so it is written first.
         WriteBoundText()
         Me.bmMaster.EndCurrentEdit()
-        If Me.objAccountReceive.UpdateMaster(Me.dsAccountReceive) Then
-            ' After a successful save the rows are marked unchanged. The detail grid is enabled
+        If Me.objAccountReceive.UpdateData(Me.dsAccountReceive) Then
+            ' The detail lines are saved with the master, so they follow a changed number. After a
+            ' successful save the rows are marked unchanged. The detail grid is enabled
             ' only from this point, so allocations need a saved master row.
             Me.dsAccountReceive.AcceptChanges()
             Me.ChangeActionMode()

@@ -210,6 +210,12 @@ Public Class APARJobsTests
             Offset(frm, "17D03", 400)
             AnswerMessages(Sub() Handle(frm, "bnUpdate_Click"))
             Assert.AreEqual(400D, Received("17D03"))
+            ' a line changed before the number is changed is still saved, under the new number
+            Handle(frm, "bnEdit_Click")
+            CType(CType(Member(frm, "bmDetail"), BindingManagerBase).Current, DataRowView)("Balance") = 300
+            Enter(frm, "txReceiveID", "2017070602", "txReceiveID_Validating")
+            AnswerYes(Sub() Handle(frm, "bnUpdate_Click"))
+            Assert.AreEqual(300D, Scalar("SELECT Balance FROM AccountReceivableDetail WHERE ReceiveID = '2017070602'"))
             AnswerYes(Sub() Handle(frm, "bnDelete_Click"))
             Assert.AreEqual(0D, Received("17D03"))
             Assert.AreEqual(800D, Scalar("SELECT CreditBalance FROM Customer WHERE CustomerID = 'AR17C'"))
