@@ -232,8 +232,8 @@ Public Class QuotationOrder
             strSql.Append("WHERE QuotationNo = @oldQuotationNo And SEQ = @oldSEQ ")
             cmd = New SqlCommand(strSql.ToString, cnn)
             AddDetailParameters(cmd)
-            cmd.Parameters.Add("@oldQuotationNo", SqlDbType.VarChar, 12, "QuotationNo")
-            cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ")
+            cmd.Parameters.Add("@oldQuotationNo", SqlDbType.VarChar, 12, "QuotationNo").SourceVersion = DataRowVersion.Original
+            cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ").SourceVersion = DataRowVersion.Original
             sdaQuotationDetail.UpdateCommand = cmd
         Catch ex As Exception
 

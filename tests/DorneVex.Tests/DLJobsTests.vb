@@ -297,6 +297,11 @@ Public Class DLJobsTests
             Assert.AreEqual("2025082101", CType(Member(f, "txDeliveryID"), TextBox).Text)
             Assert.AreEqual("OK 訊息", String.Join("|", Handle(f, "butShift_Click").ToArray()), "結轉失敗!!")
             Assert.AreEqual(0, printNotShifted(), "shifted")
+
+            Assert.IsEmpty(Handle(f, "bnEdit_Click"))
+            Assert.IsTrue(Leave(f, "txQuotationNo", "2025082002", "txQuotationNo_Validating"))
+            Handle(f, "bnUpdate_Click")
+            Assert.AreEqual(2, Exec("SELECT COUNT(*) FROM QuotationDetail WHERE QuotationNo = '2025082002'"), "renumbered with its lines")
         End Using
         Assert.AreEqual(1, Exec("SELECT COUNT(*) FROM DeliveryMaster WHERE DeliveryID LIKE '20250821%'"))
         Using f As SBPWin.frmDeliveryOrder = OpenDL110()
