@@ -363,7 +363,7 @@ Public Class ARReport
 		cmdSQL1.Connection = cnKS
 		cmdSQL1.Parameters.Clear()
 		cmdSQL1.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "DeliveryDate"))
-		cmdSQL1.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 20, "CustomerAttribName"))
+		cmdSQL1.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 22, "CustomerAttribName"))
 
 		'應收帳款主檔，應收帳款總額欄
 		strSQL.Remove(0, strSQL.Length)
@@ -377,7 +377,7 @@ Public Class ARReport
 		cmdSQL2.Connection = cnKS
 		cmdSQL2.Parameters.Clear()
 		cmdSQL2.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "ReceiveDate"))
-		cmdSQL2.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 20, "CustomerAttribName"))
+		cmdSQL2.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 22, "CustomerAttribName"))
 
 
 		cnKS.ConnectionString = ConnectionString
@@ -515,7 +515,7 @@ Public Class ARReport
 		cmdSQL.Parameters.Add(New SqlParameter("@sDate", SqlDbType.DateTime, 8, "DeliveryDate"))
 		cmdSQL.Parameters.Add(New SqlParameter("@BegID", SqlDbType.VarChar, 10, "CustomerID"))
 		cmdSQL.Parameters.Add(New SqlParameter("@EndID", SqlDbType.VarChar, 10, "CustomerID"))
-		cmdSQL.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 20, "CustomerAttribName"))
+		cmdSQL.Parameters.Add(New SqlParameter("@CustomerAttribName", SqlDbType.NVarChar, 22, "CustomerAttribName"))
 
 		cnKS.ConnectionString = ConnectionString
 		dtAR = New DataTable
@@ -645,7 +645,7 @@ Public Class ARReport
 
 			cmdSQL2 = New SqlCommand(strSQL.ToString, cnSQL)
 			cmdSQL2.Parameters.Add("@BegDate", SqlDbType.DateTime, 10)
-			cmdSQL2.Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 20)
+			cmdSQL2.Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 22)
 			cmdSQL2.Parameters("@BegDate").Value = mstrBegDate
 			cmdSQL2.Parameters("@CustomerAttribName").Value = "%" & mStrCustomerName & "%"
 
@@ -736,7 +736,7 @@ Public Class ARReport
 			With sdaAR.SelectCommand
 				.Parameters.Add("@BegID", SqlDbType.VarChar, 8).Value = mstrBegID
 				.Parameters.Add("@EndID", SqlDbType.VarChar, 8).Value = mstrEndID
-				If mStrCustomerName <> "" Then .Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 20).Value = "%" & mStrCustomerName & "%"
+				If mStrCustomerName <> "" Then .Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 22).Value = "%" & mStrCustomerName & "%"
 
 				If IsNumeric(mdBegCreditLine) Then .Parameters.Add("@BegCreditLine", SqlDbType.Decimal, 9).Value = mdBegCreditLine
 				If IsNumeric(mdEndCreditLine) Then .Parameters.Add("@EndCreditLine", SqlDbType.Decimal, 9).Value = mdEndCreditLine
@@ -762,7 +762,7 @@ Public Class ARReport
 			.Parameters.Add("@EndID", SqlDbType.VarChar, 10)
 			.Parameters.Add("@BegDate", SqlDbType.DateTime, 10)
 			.Parameters.Add("@EndDate", SqlDbType.DateTime, 10)
-			.Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 20)
+			.Parameters.Add("@CustomerAttribName", SqlDbType.NVarChar, 22)
 			.Parameters("@BegID").Value = mstrBegID
 			.Parameters("@EndID").Value = mstrEndID
 			.Parameters("@BegDate").Value = mstrBegDate

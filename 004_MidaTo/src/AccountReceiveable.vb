@@ -177,7 +177,7 @@ Public Class AccountReceiveable
       .Parameters.Add("@EndID", SqlDbType.VarChar, 10)
       .Parameters.Add("@BegDate", SqlDbType.DateTime, 10)
       .Parameters.Add("@EndDate", SqlDbType.DateTime, 10)
-      .Parameters.Add("@CustomerName", SqlDbType.NVarChar, 10)
+      .Parameters.Add("@CustomerName", SqlDbType.NVarChar, 22)
       .Parameters.Add("@BankID", SqlDbType.VarChar, 8)
       .Parameters.Add("@BegCheckNo", SqlDbType.VarChar, 10)
       .Parameters.Add("@EndCheckNo", SqlDbType.VarChar, 10)

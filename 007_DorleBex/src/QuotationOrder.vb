@@ -172,8 +172,8 @@ Public Class QuotationOrder
             .Add("@CustomerID", SqlDbType.VarChar, 10).Value = mstrCustomerID
             ' Wrapping the value in % gives a contains-match. The empty case must produce exactly
             ' "%%" or the no-filter test in SetSQL stops matching.
-            .Add("@CustomerAttribName", SqlDbType.VarChar, 10).Value = "%" & mstrCustomerAttribName & "%"
-            .Add("@ChineseName", SqlDbType.VarChar, 8).Value = "%" & mstrChineseName & "%"
+            .Add("@CustomerAttribName", SqlDbType.VarChar, 22).Value = "%" & mstrCustomerAttribName & "%"
+            .Add("@ChineseName", SqlDbType.VarChar, 10).Value = "%" & mstrChineseName & "%"
         End With
     End Sub
 

@@ -301,4 +301,14 @@ Public Class APARJobsTests
         Next
     End Sub
 
+    ' The receipt list's customer filter as AR110's query hands it on, longer than nine letters.
+    <Test, Order(6)>
+    Public Sub ReceiptListFindsALongCustomerName()
+        Exec("INSERT INTO Customer(CustomerID, CustomerAttribName) VALUES ('AR17L', N'Harbor Trading Co')")
+        Exec("INSERT INTO AccountReceivableMaster(ReceiveID, ReceiveDate, CustomerID, DueDate, ReceiveType) VALUES ('17R01', '2017/07/20', 'AR17L', '2017/07/20', '0')")
+        Dim receipts As New MidaTo.AccountReceiveable
+        receipts.CustomerName = "Harbor Trading"
+        Assert.AreEqual(1, receipts.CreateDataSet().Tables("AccountReceivableMaster").Rows.Count)
+    End Sub
+
 End Class
