@@ -92,8 +92,8 @@ Public Class QUReport
 
             myBuf.Remove(0, myBuf.Length)
 
-            ' Only QuotationReport builds a query. Any other name runs an empty command and
-            ' returns an empty DataSet.
+            ' Only QuotationReport builds a query. Any other name runs an empty command, whose
+            ' error is passed on.
             Select Case strReportName
                 Case "QuotationReport"
                     strTable = "QuotationMaster"
@@ -123,8 +123,10 @@ Public Class QUReport
             AddSelectCommand_parm(sdaQuotationReport.SelectCommand)
             sdaQuotationReport.Fill(ds, strTable)
         Catch ex As Exception
+            Throw
+        Finally
+            If conDB IsNot Nothing Then conDB.Close()
         End Try
-        If conDB IsNot Nothing Then conDB.Close()
         Return ds
     End Function
 #End Region
