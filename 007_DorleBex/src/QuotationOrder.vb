@@ -137,7 +137,9 @@ Public Class QuotationOrder
 
             sdaQuotationDetail.Fill(ds, "QuotationMaster.QuotationOrder")
         Catch ex1 As SqlException
+            MyBase.SetErrorMsg(ex1.Message, ex1.Number)
         Catch ex As Exception
+            MyBase.SetErrorMsg(ex.Message)
         End Try
 
         ' The write commands are added after loading, so saving works only on a QuotationOrder
