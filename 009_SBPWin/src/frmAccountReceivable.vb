@@ -122,15 +122,14 @@ Partial Public Class frmAccountReceivable
             ' An empty number is regenerated from the receive date.
             Me.txReceiveID.Text = objAccountReceive.AddReceiveID(Me.txReceiveDate.Text)
         End If
-        ' Push pending control values into the row before UpdateMaster reads the dataset. Mono's
+        ' Push pending control values into the row before UpdateData reads the dataset. Mono's
         ' EndCurrentEdit does not take the boxes' text into the row, so it is written first.
         WriteBoundText()
         Me.bmMaster.EndCurrentEdit()
         If Me.objAccountReceive.UpdateData(Me.dsAccountReceive) Then
-            ' The detail lines are saved with the master, so they follow a changed number. After a
-            ' successful save the rows are marked unchanged. The detail grid is enabled
+            ' The detail lines are saved with the master, so they follow a changed number, and
+            ' UpdateData marks the rows unchanged after a successful save. The detail grid is enabled
             ' only from this point, so allocations need a saved master row.
-            Me.dsAccountReceive.AcceptChanges()
             Me.ChangeActionMode()
             Me.SetControlEnabled(Me.gdDetail)
         End If
